@@ -1,0 +1,52 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuTan15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan16 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan21 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan23 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuTan24 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuMameYes As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuMameNo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuMTurn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuM0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuM90R As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuM90L As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuM180 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuPaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuDel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuG5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuG6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuG7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuG8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuUndo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnPTChange1 As System.Windows.Forms.Button
+    Friend WithEvents btnPTChange2 As System.Windows.Forms.Button
+    Friend WithEvents btnPTChange3 As System.Windows.Forms.Button
+    Friend WithEvents PrtIndexPage As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Mnu_IndexP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrtPreviewIndex As System.Windows.Forms.PrintPreviewDialog
+    Friend WithEvents TolIndexP As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFontStyle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TxtTmp2 As System.Windows.Forms.TextBox
+    Friend WithEvents DragList As System.Windows.Forms.ListView
+    Friend WithEvents L_Path As System.Windows.Forms.ColumnHeader
+    Friend WithEvents L_Name As System.Windows.Forms.ColumnHeader
+    Friend WithEvents L_Date As System.Windows.Forms.ColumnHeader
+End Class
