@@ -17,7 +17,7 @@ Public Class FrmImgDel
     ''' <summary>
     ''' DrawTemp and Temp2 are created under this folder.
     ''' </summary>
-    Private EnvPath As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\WorkPhotoMaker" '格納パス
+    Private EnvPath As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "/WorkPhotoMaker" '格納パス
 
     Private Sub BtnCxl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCxl.Click
         Cxl = True
@@ -564,22 +564,22 @@ Public Class FrmImgDel
             ' shift, one slot's new name can be another slot's current name. Copying back from
             ' Temp2 lets each file take its new name without overwriting a file that another slot
             ' has yet to read.
-            Directory.CreateDirectory(EnvPath & "\Temp2")
+            Directory.CreateDirectory(EnvPath & "/Temp2")
 
             '-----編集データの入ったdrawTempを別名コピー
-            Dim di1 As New DirectoryInfo(EnvPath & "\DrawTemp\")
+            Dim di1 As New DirectoryInfo(EnvPath & "/DrawTemp/")
             Dim fi As FileInfo
 
             ' GetFiles throws if DrawTemp does not exist, so DrawTemp must exist whenever any slot
             ' has draw or cut data.
             For Each fi In di1.GetFiles()
-                fi.CopyTo(EnvPath & "\Temp2\" & fi.Name, True)
+                fi.CopyTo(EnvPath & "/Temp2/" & fi.Name, True)
             Next fi
 
             '-----drawTempの削除
-            Directory.Delete(EnvPath & "\DrawTemp", True)
+            Directory.Delete(EnvPath & "/DrawTemp", True)
             '-----drawTempの作成
-            Directory.CreateDirectory(EnvPath & "\DrawTemp")
+            Directory.CreateDirectory(EnvPath & "/DrawTemp")
 
             ' Files in DrawTemp that no slot points to are not copied back, and they are lost when
             ' Temp2 is deleted at the end.
@@ -589,19 +589,19 @@ Public Class FrmImgDel
 
                         ' Only the file name is kept and looked up in Temp2, so every DrawPath
                         ' must name a file that was in DrawTemp. Otherwise File.Copy below throws.
-                        DrawPath(Btnn, Pagep) = EnvPath & "\Temp2\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
+                        DrawPath(Btnn, Pagep) = EnvPath & "/Temp2/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
 
                         ' The target name is drawP{page}-{slot+1}, e.g. page 3 slot 1 gives
                         ' drawP3-2.png. Because of the Or, the current name is kept only when it
                         ' already starts with that full prefix. For pages of two or more digits
                         ' the 6-character test never matches, so this rename branch always runs.
                         If Microsoft.VisualBasic.Left(IO.Path.GetFileName(DrawPath(Btnn, Pagep)), 6) <> "drawP" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(DrawPath(Btnn, Pagep)), 8) <> "drawP" & CStr(Pagep) & "-" & CStr(Btnn + 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "\DrawTemp\drawP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".png", True)
-                            DrawPath(Btnn, Pagep) = EnvPath & "\DrawTemp\drawP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".png"
+                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "/DrawTemp/drawP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".png", True)
+                            DrawPath(Btnn, Pagep) = EnvPath & "/DrawTemp/drawP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".png"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "\DrawTemp\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep)), True)
-                            DrawPath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
+                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "/DrawTemp/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep)), True)
+                            DrawPath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
                         End If
                     End If
 
@@ -610,31 +610,31 @@ Public Class FrmImgDel
                         ' The image is moved through Temp2 only when PhotoCutSave is set, so a cut
                         ' image must live in DrawTemp. An uncut FilePath keeps pointing where it
                         ' was.
-                        FilePath(Btnn, Pagep) = EnvPath & "\Temp2\" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
+                        FilePath(Btnn, Pagep) = EnvPath & "/Temp2/" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
 
                         ' Same naming rule as the draw file: page 3 slot 1 gives CutImageP3-2.jpg.
                         If Microsoft.VisualBasic.Left(IO.Path.GetFileName(FilePath(Btnn, Pagep)), 10) <> "CutImageP" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(FilePath(Btnn, Pagep)), 12) <> "CutImageP" & CStr(Pagep) & "-" & CStr(Btnn + 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "\DrawTemp\CutImageP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg", True)
-                            FilePath(Btnn, Pagep) = EnvPath & "\DrawTemp\CutImageP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg"
+                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "/DrawTemp/CutImageP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg", True)
+                            FilePath(Btnn, Pagep) = EnvPath & "/DrawTemp/CutImageP" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "\DrawTemp\" & IO.Path.GetFileName(FilePath(Btnn, Pagep)), True)
-                            FilePath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
+                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "/DrawTemp/" & IO.Path.GetFileName(FilePath(Btnn, Pagep)), True)
+                            FilePath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
                         End If
                     End If
 
 
                     If MameCutSave(Btnn, Pagep) <> "" Then 'カットしたデータがある時
 
-                        MamePath(Btnn, Pagep) = EnvPath & "\Temp2\" & Path.GetFileName(MamePath(Btnn, Pagep))
+                        MamePath(Btnn, Pagep) = EnvPath & "/Temp2/" & Path.GetFileName(MamePath(Btnn, Pagep))
                         ' Cut sketches follow the same rule, e.g. CutImageM3-2.jpg.
                         If Microsoft.VisualBasic.Left(Path.GetFileName(MamePath(Btnn, Pagep)), 10) <> "CutImageM" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(MamePath(Btnn, Pagep)), 12) <> "CutImageM" & CStr(Pagep) & "-" & CStr(Btnn + 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "\DrawTemp\CutImageM" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg", True)
-                            MamePath(Btnn, Pagep) = EnvPath & "\DrawTemp\CutImageM" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg"
+                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "/DrawTemp/CutImageM" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg", True)
+                            MamePath(Btnn, Pagep) = EnvPath & "/DrawTemp/CutImageM" & CStr(Pagep) & "-" & CStr(Btnn + 1) & ".jpg"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Btnn, Pagep)), True)
-                            MamePath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Btnn, Pagep))
+                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Btnn, Pagep)), True)
+                            MamePath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Btnn, Pagep))
                         End If
                     End If
 
@@ -643,7 +643,7 @@ Public Class FrmImgDel
 
             ' Temp2 is removed only after every slot has been copied back. An exception above
             ' leaves Temp2 in place and DrawTemp only partly refilled.
-            Directory.Delete(EnvPath & "\Temp2", True)
+            Directory.Delete(EnvPath & "/Temp2", True)
 
         End If
 
@@ -669,68 +669,68 @@ Public Class FrmImgDel
         Next
 
         If How Then
-            Directory.CreateDirectory(EnvPath & "\Temp2")
+            Directory.CreateDirectory(EnvPath & "/Temp2")
 
             '-----編集データの入ったdrawTempを別名コピー
-            Dim di1 As New DirectoryInfo(EnvPath & "\DrawTemp\")
+            Dim di1 As New DirectoryInfo(EnvPath & "/DrawTemp/")
             Dim fi As FileInfo
 
             For Each fi In di1.GetFiles()
-                fi.CopyTo(EnvPath & "\Temp2\" & fi.Name, True)
+                fi.CopyTo(EnvPath & "/Temp2/" & fi.Name, True)
             Next fi
             '-----drawTempの削除
-            Directory.Delete(EnvPath & "\DrawTemp", True)
+            Directory.Delete(EnvPath & "/DrawTemp", True)
             '-----drawTempの作成
-            Directory.CreateDirectory(EnvPath & "\DrawTemp")
+            Directory.CreateDirectory(EnvPath & "/DrawTemp")
 
             For Pagep = MaxPage To 1 Step -1
                 For Btnn = 2 To 0 Step -1
                     If DrawPath(Btnn, Pagep) <> "" Then '節点データがある時
 
-                        DrawPath(Btnn, Pagep) = EnvPath & "\Temp2\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
+                        DrawPath(Btnn, Pagep) = EnvPath & "/Temp2/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
 
                         If Microsoft.VisualBasic.Left(IO.Path.GetFileName(DrawPath(Btnn, Pagep)), 6) <> "drawP" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(DrawPath(Btnn, Pagep)), 8) <> "drawP" & CStr(Pagep) & "-" & CStr(Btnn - 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "\DrawTemp\drawP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".png", True)
-                            DrawPath(Btnn, Pagep) = EnvPath & "\DrawTemp\drawP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".png"
+                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "/DrawTemp/drawP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".png", True)
+                            DrawPath(Btnn, Pagep) = EnvPath & "/DrawTemp/drawP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".png"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "\DrawTemp\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep)), True)
-                            DrawPath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
+                            System.IO.File.Copy(DrawPath(Btnn, Pagep), EnvPath & "/DrawTemp/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep)), True)
+                            DrawPath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & IO.Path.GetFileName(DrawPath(Btnn, Pagep))
                         End If
                     End If
 
 
                     If PhotoCutSave(Btnn, Pagep) <> "" Then 'カットしたデータがある時
 
-                        FilePath(Btnn, Pagep) = EnvPath & "\Temp2\" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
+                        FilePath(Btnn, Pagep) = EnvPath & "/Temp2/" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
 
                         If Microsoft.VisualBasic.Left(IO.Path.GetFileName(FilePath(Btnn, Pagep)), 10) <> "CutImageP" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(FilePath(Btnn, Pagep)), 12) <> "CutImageP" & CStr(Pagep) & "-" & CStr(Btnn - 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "\DrawTemp\CutImageP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg", True)
-                            FilePath(Btnn, Pagep) = EnvPath & "\DrawTemp\CutImageP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg"
+                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "/DrawTemp/CutImageP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg", True)
+                            FilePath(Btnn, Pagep) = EnvPath & "/DrawTemp/CutImageP" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "\DrawTemp\" & IO.Path.GetFileName(FilePath(Btnn, Pagep)), True)
-                            FilePath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
+                            System.IO.File.Copy(FilePath(Btnn, Pagep), EnvPath & "/DrawTemp/" & IO.Path.GetFileName(FilePath(Btnn, Pagep)), True)
+                            FilePath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & IO.Path.GetFileName(FilePath(Btnn, Pagep))
                         End If
                     End If
 
 
                     If MameCutSave(Btnn, Pagep) <> "" Then 'カットしたデータがある時
 
-                        MamePath(Btnn, Pagep) = EnvPath & "\Temp2\" & Path.GetFileName(MamePath(Btnn, Pagep))
+                        MamePath(Btnn, Pagep) = EnvPath & "/Temp2/" & Path.GetFileName(MamePath(Btnn, Pagep))
                         If Microsoft.VisualBasic.Left(Path.GetFileName(MamePath(Btnn, Pagep)), 10) <> "CutImageM" & CStr(Pagep) Or Microsoft.VisualBasic.Left(IO.Path.GetFileName(MamePath(Btnn, Pagep)), 12) <> "CutImageM" & CStr(Pagep) & "-" & CStr(Btnn - 1) Then '元データがdrawTempのものではない時
-                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "\DrawTemp\CutImageM" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg", True)
-                            MamePath(Btnn, Pagep) = EnvPath & "\DrawTemp\CutImageM" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg"
+                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "/DrawTemp/CutImageM" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg", True)
+                            MamePath(Btnn, Pagep) = EnvPath & "/DrawTemp/CutImageM" & CStr(Pagep) & "-" & CStr(Btnn - 1) & ".jpg"
                         Else
                             '-----drawTempに以前からデータがある時は同じ名前でコピー
-                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Btnn, Pagep)), True)
-                            MamePath(Btnn, Pagep) = EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Btnn, Pagep))
+                            System.IO.File.Copy(MamePath(Btnn, Pagep), EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Btnn, Pagep)), True)
+                            MamePath(Btnn, Pagep) = EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Btnn, Pagep))
                         End If
                     End If
 
                 Next
             Next
-            Directory.Delete(EnvPath & "\Temp2", True)
+            Directory.Delete(EnvPath & "/Temp2", True)
 
         End If
     End Sub

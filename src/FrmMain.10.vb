@@ -26,22 +26,22 @@ Partial Public Class FrmMain
         Dim relativeUri As Uri 'この写真帳ファイルが存在する場所を基準としてそこからの相対パスを記録するために使用、尚元の写真データが削除されていてもよいように
         Dim td, Fncnt, Lemp As Short
         '描画データ存在フォルダを一緒に保存する場合
-        If System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(tmpPathName) & "\描画データ") Then
+        If System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(tmpPathName) & "/描画データ") Then
             '既存の描画データは破棄
             tmpltxt = System.IO.Path.GetDirectoryName(tmpPathName)
             ' The existing folder is deleted with its contents and recreated, so files from an
             ' earlier save are removed before DrawTemp is copied.
-            System.IO.Directory.Delete(tmpltxt & "\描画データ", True)
-            System.IO.Directory.CreateDirectory(tmpltxt & "\描画データ")
+            System.IO.Directory.Delete(tmpltxt & "/描画データ", True)
+            System.IO.Directory.CreateDirectory(tmpltxt & "/描画データ")
             '現在の描画データをコピー
-            Dim di As New DirectoryInfo(EnvPath & "\DrawTemp")
+            Dim di As New DirectoryInfo(EnvPath & "/DrawTemp")
             '指定されたディレクトリにあるすべてのファイルを取得する
             For Each f As System.IO.FileInfo In di.GetFiles
                 'コピー先のディレクトリにファイルをコピーする
                 'VBによるコピー元とコピー先のファイル名を変えれば別名でコピーできる。
                 'コピー先に同じファイル名が存在しているときは、
                 'OverwriteにTrueを指定すると上書きコピーされる。
-                f.CopyTo(tmpltxt & "\描画データ\" & f.Name, True)
+                f.CopyTo(tmpltxt & "/描画データ/" & f.Name, True)
             Next
             '描画データのパスを基準パスに置き換え
             For td = 0 To MdlMain.MaxPage
@@ -50,7 +50,7 @@ Partial Public Class FrmMain
                         ' Only the file name is kept, and the path is moved into the folder beside
                         ' the album. The copy above must run first, or the new path points at a
                         ' missing file.
-                        MdlMain.DrawPath(Fncnt, td) = tmpltxt & "\描画データ\" & System.IO.Path.GetFileName(MdlMain.DrawPath(Fncnt, td))
+                        MdlMain.DrawPath(Fncnt, td) = tmpltxt & "/描画データ/" & System.IO.Path.GetFileName(MdlMain.DrawPath(Fncnt, td))
                     End If
                     'トリミング画像更新
                     If MdlMain.PhotoCutSave(Fncnt, td) <> "" Then
@@ -59,13 +59,13 @@ Partial Public Class FrmMain
                         MdlMain.FilePath(Fncnt, td) = MdlMain.PhotoCutSave(Fncnt, td)
                         ' The cut image name comes from the page and the 1-based slot; for example
                         ' td=3, Fncnt=0 gives CutImageP3-1.jpg.
-                        MdlMain.PhotoCutSave(Fncnt, td) = tmpltxt & "\描画データ" & "\CutImageP" & td & "-" & (Fncnt + 1) & ".jpg"
+                        MdlMain.PhotoCutSave(Fncnt, td) = tmpltxt & "/描画データ" & "/CutImageP" & td & "-" & (Fncnt + 1) & ".jpg"
                     End If
                     If MdlMain.MameCutSave(Fncnt, td) <> "" Then
                         ' Same order rule as for the photo cut: MamePath gets the old MameCutSave
                         ' value before MameCutSave is replaced.
                         MdlMain.MamePath(Fncnt, td) = MdlMain.MameCutSave(Fncnt, td)
-                        MdlMain.MameCutSave(Fncnt, td) = tmpltxt & "\描画データ" & "\CutImageM" & td & "-" & (Fncnt + 1) & ".jpg"
+                        MdlMain.MameCutSave(Fncnt, td) = tmpltxt & "/描画データ" & "/CutImageM" & td & "-" & (Fncnt + 1) & ".jpg"
                     End If
                 Next Fncnt
             Next
@@ -82,37 +82,37 @@ Partial Public Class FrmMain
                 MsgBox("写真データに描画データもしくはトリミングデータが含まれているため、ファイル名と同名のフォルダ内に写真帳ファイルと描画データを保存します。", MsgBoxStyle.Information)
                 '写真ファイル名で作成
                 '名称保存
-                tmpltxt = Path.GetDirectoryName(tmpPathName) & "\" & Path.GetFileNameWithoutExtension(tmpPathName)
+                tmpltxt = Path.GetDirectoryName(tmpPathName) & "/" & Path.GetFileNameWithoutExtension(tmpPathName)
                 System.IO.Directory.CreateDirectory(tmpltxt)    '同名のフォルダを作成
-                System.IO.Directory.CreateDirectory(tmpltxt & "\描画データ")
+                System.IO.Directory.CreateDirectory(tmpltxt & "/描画データ")
                 ' tmpPathName is ByRef, so the caller now holds the path inside the new folder
                 ' named after the album.
-                tmpPathName = tmpltxt & "\" & System.IO.Path.GetFileName(tmpPathName)
+                tmpPathName = tmpltxt & "/" & System.IO.Path.GetFileName(tmpPathName)
 
                 '現在の描画データをコピー
-                Dim di As New DirectoryInfo(EnvPath & "\DrawTemp")
+                Dim di As New DirectoryInfo(EnvPath & "/DrawTemp")
                 '指定されたディレクトリにあるすべてのファイルを取得する
                 For Each f As System.IO.FileInfo In di.GetFiles
                     'コピー先のディレクトリにファイルをコピーする
                     'VBによるコピー元とコピー先のファイル名を変えれば別名でコピーできる。
                     'コピー先に同じファイル名が存在しているときは、
                     'OverwriteにTrueを指定すると上書きコピーされる。
-                    f.CopyTo(tmpltxt & "\描画データ\" & f.Name, True)
+                    f.CopyTo(tmpltxt & "/描画データ/" & f.Name, True)
                 Next
                 '描画データのパスを基準パスに置き換え
                 For td = 0 To MdlMain.MaxPage
                     For Fncnt = 0 To 2
                         If MdlMain.DrawPath(Fncnt, td) <> "" Then
-                            MdlMain.DrawPath(Fncnt, td) = tmpltxt & "\描画データ\" & System.IO.Path.GetFileName(MdlMain.DrawPath(Fncnt, td))
+                            MdlMain.DrawPath(Fncnt, td) = tmpltxt & "/描画データ/" & System.IO.Path.GetFileName(MdlMain.DrawPath(Fncnt, td))
                         End If
                         'トリミング画像更新
                         If MdlMain.PhotoCutSave(Fncnt, td) <> "" Then
                             MdlMain.FilePath(Fncnt, td) = MdlMain.PhotoCutSave(Fncnt, td)
-                            MdlMain.PhotoCutSave(Fncnt, td) = tmpltxt & "\描画データ" & "\CutImageP" & td & "-" & (Fncnt + 1) & ".jpg"
+                            MdlMain.PhotoCutSave(Fncnt, td) = tmpltxt & "/描画データ" & "/CutImageP" & td & "-" & (Fncnt + 1) & ".jpg"
                         End If
                         If MdlMain.MameCutSave(Fncnt, td) <> "" Then
                             MdlMain.MamePath(Fncnt, td) = MdlMain.MameCutSave(Fncnt, td)
-                            MdlMain.MameCutSave(Fncnt, td) = tmpltxt & "\描画データ" & "\CutImageM" & td & "-" & (Fncnt + 1) & ".jpg"
+                            MdlMain.MameCutSave(Fncnt, td) = tmpltxt & "/描画データ" & "/CutImageM" & td & "-" & (Fncnt + 1) & ".jpg"
                         End If
                     Next Fncnt
                 Next

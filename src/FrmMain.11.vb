@@ -89,14 +89,13 @@ Partial Public Class FrmMain
                         ' In a .wpb project the stored value is a bare file name under
                         ' EnvPath\Temp, and no relative resolution is done.
                         If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                            FilePath(i, n) = EnvPath & "\Temp\" & MojiWk
+                            FilePath(i, n) = EnvPath & "/Temp/" & MojiWk
                         Else
                             ' Example: with a saved path of C:\A\p.wpf and the name img\1.jpg,
                             ' LocalPath gives C:\A\img\1.jpg.
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             FilePath(i, n) = RelUri.LocalPath
                             FilePath(i, n) = System.Web.HttpUtility.UrlDecode(FilePath(i, n))
-                            FilePath(i, n) = FilePath(i, n).Replace("/", "\")
                         End If
                     Else
                         FilePath(i, n) = ""
@@ -276,12 +275,11 @@ Partial Public Class FrmMain
                     MojiWk = LineInput(fn)
                     If MojiWk <> "" Then
                         If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                            MamePath(i, n) = EnvPath & "\Temp\" & MojiWk
+                            MamePath(i, n) = EnvPath & "/Temp/" & MojiWk
                         Else
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             MamePath(i, n) = RelUri.LocalPath
                             MamePath(i, n) = System.Web.HttpUtility.UrlDecode(MamePath(i, n))
-                            MamePath(i, n) = MamePath(i, n).Replace("/", "\")
                         End If
                     Else
                         MamePath(i, n) = ""
@@ -323,12 +321,11 @@ Partial Public Class FrmMain
                     MojiWk = LineInput(fn)
                     If MojiWk <> "" Then
                         If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                            DrawPath(i, n) = EnvPath & "\Temp\" & MojiWk
+                            DrawPath(i, n) = EnvPath & "/Temp/" & MojiWk
                         Else
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             DrawPath(i, n) = RelUri.LocalPath
                             DrawPath(i, n) = System.Web.HttpUtility.UrlDecode(DrawPath(i, n))
-                            DrawPath(i, n) = DrawPath(i, n).Replace("/", "\")
                         End If
                     Else
                         DrawPath(i, n) = ""
@@ -364,12 +361,11 @@ Partial Public Class FrmMain
                         MojiWk = LineInput(fn)
                         If MojiWk <> "" Then
                             If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                                PhotoCutSave(i, n) = EnvPath & "\Temp\" & MojiWk
+                                PhotoCutSave(i, n) = EnvPath & "/Temp/" & MojiWk
                             Else
                                 RelUri = New System.Uri(BaseUri, MojiWk)
                                 PhotoCutSave(i, n) = RelUri.LocalPath
                                 PhotoCutSave(i, n) = System.Web.HttpUtility.UrlDecode(PhotoCutSave(i, n))
-                                PhotoCutSave(i, n) = PhotoCutSave(i, n).Replace("/", "\")
                             End If
                         Else
                             PhotoCutSave(i, n) = ""
@@ -385,12 +381,11 @@ Partial Public Class FrmMain
                         MojiWk = LineInput(fn)
                         If MojiWk <> "" Then
                             If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                                MameCutSave(i, n) = EnvPath & "\Temp\" & MojiWk
+                                MameCutSave(i, n) = EnvPath & "/Temp/" & MojiWk
                             Else
                                 RelUri = New System.Uri(BaseUri, MojiWk)
                                 MameCutSave(i, n) = RelUri.LocalPath
                                 MameCutSave(i, n) = System.Web.HttpUtility.UrlDecode(MameCutSave(i, n))
-                                MameCutSave(i, n) = MameCutSave(i, n).Replace("/", "\")
                             End If
                         Else
                             MameCutSave(i, n) = ""
@@ -461,35 +456,35 @@ Partial Public Class FrmMain
             ' above.
             If DrawData = True Or MsgFlg3 = True Then
                 If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
-                    FileNameBase = EnvPath & "\Temp"
+                    FileNameBase = EnvPath & "/Temp"
                 End If
-                System.IO.Directory.CreateDirectory(EnvPath & "\DrawTemp")
+                System.IO.Directory.CreateDirectory(EnvPath & "/DrawTemp")
                 Dim di As New DirectoryInfo(FileNameBase)
                 Dim fi As FileInfo
                 For Each fi In di.GetFiles
                     ' Only names starting with "drawP" or "CutIma" are copied. Existing copies in
                     ' DrawTemp are overwritten.
                     If Strings.Left(fi.Name, 5) = "drawP" Or Strings.Left(fi.Name, 6) = "CutIma" Then
-                        fi.CopyTo(EnvPath & "\DrawTemp\" & fi.Name, True)
+                        fi.CopyTo(EnvPath & "/DrawTemp/" & fi.Name, True)
                     End If
                 Next
                 For n = 0 To MaxPage
                     For i = 0 To 2
                         If DrawPath(i, n) <> "" Then
-                            DrawPath(i, n) = EnvPath & "\DrawTemp\" & Path.GetFileName(DrawPath(i, n))
+                            DrawPath(i, n) = EnvPath & "/DrawTemp/" & Path.GetFileName(DrawPath(i, n))
                         End If
                         If PhotoCutSave(i, n) <> "" Then
                             ' The swap leaves FilePath pointing at the cut image copied to
                             ' DrawTemp and moves the photo path read from the file into
                             ' PhotoCutSave.
-                            PhotoCutSave(i, n) = EnvPath & "\DrawTemp\" & Path.GetFileName(PhotoCutSave(i, n))
+                            PhotoCutSave(i, n) = EnvPath & "/DrawTemp/" & Path.GetFileName(PhotoCutSave(i, n))
                             'フォトと保存を入れ替える
                             Dim wPath As String = PhotoCutSave(i, n)
                             PhotoCutSave(i, n) = FilePath(i, n)
                             FilePath(i, n) = wPath
                         End If
                         If MameCutSave(i, n) <> "" Then
-                            MameCutSave(i, n) = EnvPath & "\DrawTemp\" & Path.GetFileName(MameCutSave(i, n))
+                            MameCutSave(i, n) = EnvPath & "/DrawTemp/" & Path.GetFileName(MameCutSave(i, n))
                             'マメと保存を入れ替える
                             Dim wPath As String = MameCutSave(i, n)
                             MameCutSave(i, n) = MamePath(i, n)
@@ -504,29 +499,29 @@ Partial Public Class FrmMain
             ' "image" are copied there.
             If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
                 'Tempから画像をコピー（PDF化の為）
-                FileNameBase = EnvPath & "\Temp"
-                System.IO.Directory.CreateDirectory(EnvPath & "\ImgTemp")
+                FileNameBase = EnvPath & "/Temp"
+                System.IO.Directory.CreateDirectory(EnvPath & "/ImgTemp")
                 Dim di2 As New DirectoryInfo(FileNameBase)
                 Dim fi2 As FileInfo
                 For Each fi2 In di2.GetFiles
                     If Strings.Left(fi2.Name, 5) = "image" Then
-                        fi2.CopyTo(EnvPath & "\ImgTemp\" & fi2.Name, True)
+                        fi2.CopyTo(EnvPath & "/ImgTemp/" & fi2.Name, True)
                     End If
                 Next
                 '格納ファイル名変更
                 For n = 0 To MaxPage
                     For i = 0 To 2
                         If FilePath(i, n) <> "" Then
-                            FilePath(i, n) = EnvPath & "\ImgTemp\" & Path.GetFileName(FilePath(i, n))
+                            FilePath(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(FilePath(i, n))
                         End If
                         If PhotoCutSave(i, n) <> "" Then
-                            PhotoCutSave(i, n) = EnvPath & "\ImgTemp\" & Path.GetFileName(PhotoCutSave(i, n))
+                            PhotoCutSave(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(PhotoCutSave(i, n))
                         End If
                         If MamePath(i, n) <> "" Then
-                            MamePath(i, n) = EnvPath & "\ImgTemp\" & Path.GetFileName(MamePath(i, n))
+                            MamePath(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(MamePath(i, n))
                         End If
                         If MameCutSave(i, n) <> "" Then
-                            MameCutSave(i, n) = EnvPath & "\ImgTemp\" & Path.GetFileName(MameCutSave(i, n))
+                            MameCutSave(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(MameCutSave(i, n))
                         End If
                     Next
                 Next n

@@ -59,8 +59,7 @@ Partial Public Class FrmMain
             u = New Uri(uriSave, sLine)
             abspath = u.LocalPath
             FindPath = HttpUtility.UrlDecode(abspath)
-            FindPath = FindPath.Replace("/", "\")
-            FindPath = Path.GetDirectoryName(FindPath) & "\"
+            FindPath = Path.GetDirectoryName(FindPath) & "/"
         End If
         FileClose(FF)
     End Sub
@@ -196,10 +195,10 @@ Partial Public Class FrmMain
 #End Region
 
 #Region "t@C"
-    Private Sub Mnu_BSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_BSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_BSave.Click
         Call FileNewSaveB()
     End Sub
-    Private Sub Mnu_NewSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_NewSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_NewSave.Click
         ' Once a second-format path exists, Save As always stays in that format.
         If PathNameB = "" Then
             If D_SaveType = 1 Then
@@ -221,7 +220,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub Mnu_NewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_NewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_NewFile.Click
         ' NewFile returns False only on Cancel, and then nothing below runs.
         If Not NewFile() Then Exit Sub
         PathName = "（無題）"
@@ -231,71 +230,71 @@ Partial Public Class FrmMain
 
         ' Temp folders from the previous album are removed. Errors are ignored so a locked file
         ' does not stop the new album.
-        If System.IO.Directory.Exists(EnvPath & "\Temp") = True Then       'tHg_tel
+        If System.IO.Directory.Exists(EnvPath & "/Temp") = True Then       'tHg_tel
             Try
-                System.IO.Directory.Delete(EnvPath & "\Temp", True)
+                System.IO.Directory.Delete(EnvPath & "/Temp", True)
             Catch ex As Exception
             End Try
         End If
-        If System.IO.Directory.Exists(EnvPath & "\DrawTemp") = True Then       'tHg_tel
+        If System.IO.Directory.Exists(EnvPath & "/DrawTemp") = True Then       'tHg_tel
             Try
-                System.IO.Directory.Delete(EnvPath & "\DrawTemp", True)
+                System.IO.Directory.Delete(EnvPath & "/DrawTemp", True)
             Catch ex As Exception
             End Try
         End If
-        If System.IO.Directory.Exists(EnvPath & "\ImgTemp") = True Then       'tHg_tel
+        If System.IO.Directory.Exists(EnvPath & "/ImgTemp") = True Then       'tHg_tel
             Try
-                System.IO.Directory.Delete(EnvPath & "\ImgTemp", True)
+                System.IO.Directory.Delete(EnvPath & "/ImgTemp", True)
             Catch ex As Exception
             End Try
         End If
     End Sub
-    Private Sub Mnu_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Open.Click
         '@11\tt@CJ
         FileOpen_Sub()
     End Sub
     'tt@C
-    Private Sub Mnu_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Save.Click
         FileUpdate()
     End Sub
-    Private Sub Mnu_PDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_PDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_PDFSave.Click
         PDF_Save()
     End Sub
-    Private Sub Mnu_CoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_CoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_CoverP.Click
         Coverpreview()
     End Sub
     Private Sub Mnu_IndexP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_IndexP.Click
         Indexpreview()
     End Sub
-    Private Sub Mnu_MainP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_MainP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_MainP.Click
         Printpreview()
     End Sub
-    Private Sub Mnu_Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Print.Click
         PrintReady()
     End Sub
-    Private Sub Mnu_End_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_End_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_End.Click
         Me.Close()
     End Sub
 #End Region
 
 #Region "Ăݒ"
-    Private Sub Mnu_Setup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Setup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Setup.Click
         Setupdia()
     End Sub
 
-    Private Sub Mnu_AutoNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_AutoNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_AutoNo.Click
         Autonumber()
     End Sub
 #End Region
 
 #Region "w"
-    Private Sub Mnu_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Help.Click
         ' The help file is taken from HelpProvider1.HelpNamespace, so it must be set before this
         ' menu is used.
         System.Windows.Forms.Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.Topic)
     End Sub
 
-    Private Sub Mnu_Regist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_Regist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Regist.Click
         ' Only an exact match with the stored key counts as registered. Otherwise the key entry
         ' form opens.
         If RegComp = "405100586-186-08" Then
@@ -306,7 +305,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub Mnu_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mnu_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_About.Click
         ' SS decides which About form is shown.
         If SS = False Then
             Dim dA As New FrmAbout  'About_Erro

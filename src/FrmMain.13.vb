@@ -33,7 +33,7 @@ Partial Public Class FrmMain
 
         End If
 
-        DelFile = EnvPath & "\setup.ini"
+        DelFile = EnvPath & "/setup.ini"
 
         TmpText = ""
 
@@ -41,7 +41,7 @@ Partial Public Class FrmMain
         ' window geometry is replaced. The read order must match the PrintLine order exactly. A
         ' missing line or a value that does not convert throws here, before the file is rewritten.
         FileAtr = CShort(FreeFile())
-        FileOpen(FileAtr, EnvPath & "\setup.ini", OpenMode.Input)
+        FileOpen(FileAtr, EnvPath & "/setup.ini", OpenMode.Input)
 
         Tmp = LineInput(FileAtr) 'Ver.
         Tmp = LineInput(FileAtr) 'LocateX
@@ -229,7 +229,7 @@ Partial Public Class FrmMain
         End If
 
         FileAtr = CShort(FreeFile())
-        FileOpen(FileAtr, EnvPath & "\setup.ini", OpenMode.Output)
+        FileOpen(FileAtr, EnvPath & "/setup.ini", OpenMode.Output)
         ' The first line must stay in this position. The reader above discards it as the version
         ' line.
         PrintLine(FileAtr, "5.0.0")
@@ -295,23 +295,23 @@ Partial Public Class FrmMain
 
         ' Temp folders are deleted recursively. Errors are swallowed so a locked file cannot stop
         ' the window closing, and anything that could not be removed stays on disk.
-        If System.IO.Directory.Exists(EnvPath & "\Temp") Then
+        If System.IO.Directory.Exists(EnvPath & "/Temp") Then
             Try
-                System.IO.Directory.Delete(EnvPath & "\Temp", True)
+                System.IO.Directory.Delete(EnvPath & "/Temp", True)
             Catch Exc As Exception
             End Try
         End If
 
-        If System.IO.Directory.Exists(EnvPath & "\DrawTemp") Then
+        If System.IO.Directory.Exists(EnvPath & "/DrawTemp") Then
             Try
-                System.IO.Directory.Delete(EnvPath & "\DrawTemp", True)
+                System.IO.Directory.Delete(EnvPath & "/DrawTemp", True)
             Catch Exc As Exception
             End Try
         End If
 
-        If System.IO.Directory.Exists(EnvPath & "\ImgTemp") Then
+        If System.IO.Directory.Exists(EnvPath & "/ImgTemp") Then
             Try
-                System.IO.Directory.Delete(EnvPath & "\ImgTemp", True)
+                System.IO.Directory.Delete(EnvPath & "/ImgTemp", True)
             Catch Exc As Exception
             End Try
         End If
@@ -369,7 +369,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Marks the album as changed for the save prompt on close and adds " *" to the title bar.
     ''' </summary>
-    Private Sub CoverText_Changed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CoverText_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtNoYear.TextChanged, TxtKou.TextChanged, TxtTitle.TextChanged, TxtPlace.TextChanged, TxtAddress.TextChanged, TxtYear1.TextChanged, TxtMonth1.TextChanged, TxtDate1.TextChanged, TxtYear2.TextChanged, TxtMonth2.TextChanged, TxtDate2.TextChanged, TxtCoName.TextChanged
         ChangeTag = "変更"
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & System.IO.Path.GetFileNameWithoutExtension(PathName) & "  *"
 
@@ -380,14 +380,14 @@ Partial Public Class FrmMain
     ''' Month1, Date1, Year2, Month2, Date2, CoName, then back to NoYear. Handled stops the TextBox
     ''' from acting on the Enter key itself.
     ''' </summary>
-    Private Sub TxtNoYear_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtNoYear_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNoYear.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtKou.Focus()
         End If
     End Sub
 
-    Private Sub TxtKou_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtKou_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtKou.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtTitle.Focus()
@@ -395,7 +395,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub Txttitle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Txttitle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtTitle.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtPlace.Focus()
@@ -403,14 +403,14 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtPlace_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtPlace_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPlace.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtAddress.Focus()
         End If
     End Sub
 
-    Private Sub TxtAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtAddress_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtAddress.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtYear1.Focus()
@@ -418,7 +418,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtYear1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtYear1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtYear1.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtMonth1.Focus()
@@ -426,7 +426,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtMonth1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtMonth1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtMonth1.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtDate1.Focus()
@@ -434,7 +434,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtDate1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtDate1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDate1.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtYear2.Focus()
@@ -442,7 +442,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtYear2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtYear2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtYear2.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtMonth2.Focus()
@@ -450,7 +450,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtMonth2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtMonth2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtMonth2.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtDate2.Focus()
@@ -458,7 +458,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub TxtDate2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtDate2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtDate2.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtCoName.Focus()
@@ -469,7 +469,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' The last field in the chain wraps back to the first.
     ''' </summary>
-    Private Sub TxtConame_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtConame_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtCoName.KeyPress
         If e.KeyChar = Chr(13) Then
             e.Handled = True
             TxtNoYear.Focus()

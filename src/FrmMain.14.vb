@@ -49,7 +49,7 @@ Partial Public Class FrmMain
 
         ' Fonts are read from the Windows fonts folder, so msmincho.ttc and msgothic.ttc must
         ' exist there.
-        FontPath = System.Environment.GetEnvironmentVariable("windir") & "\fonts\"
+        FontPath = System.Environment.GetEnvironmentVariable("windir") & "/fonts/"
         ' D_PagePrint is checked at the end of each page to decide whether a page number is
         ' written.
         If RdbPrintNo.Checked Then
@@ -703,11 +703,11 @@ Partial Public Class FrmMain
                                             MojiHeight = 245
                                         End If
                                         'PRINTIMGパスから一旦画像を書き出し
-                                        tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                        tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                                         ' Every photo and drawing goes through the same
                                         ' EnvPath\temp.jpg, which the next image overwrites. The
                                         ' file is deleted after the document closes.
-                                        sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                        sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                         sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                         ' This centres the photo in the 333×250 frame: 205.5 = 39
                                         ' + 333/2, and ypos + 125 is the frame's mid-height.
@@ -772,8 +772,8 @@ Partial Public Class FrmMain
                                             MojiHeight = 90
                                         End If
                                         'PRINTIMGパスから一旦画像を書き出し
-                                        tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                        sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                        tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                        sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                         sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                         ' x 478 is the box centre (416 + 124/2), and ypos + 47 is
                                         ' half the box height.
@@ -830,8 +830,8 @@ Partial Public Class FrmMain
                                         MojiHeight = 329
                                     End If
                                     'PRINTIMGパスから一旦画像を書き出し
-                                    tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                    tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                     sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                     ' 207 = 82 + 250/2, and ypos + 167 is about half of the
                                     ' 333-high frame.
@@ -915,8 +915,8 @@ Partial Public Class FrmMain
                                         MojiHeight = 90
                                     End If
                                     'PRINTIMGパスから一旦画像を書き出し
-                                    tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                    tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                     sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                     sImg.setAbsolutePosition(478 - MojiWidth / 2 + CovSpaceAdd, (ypos + 100) - MojiHeight / 2)
                                     worddoc.add(sImg)
@@ -1068,8 +1068,8 @@ Partial Public Class FrmMain
                                     MojiHeight = 245
                                 End If
                                 'PRINTIMGパスから一旦画像を書き出し
-                                tmpImg(0).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                tmpImg(0).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                 sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                 sImg.setAbsolutePosition(205.5 - MojiWidth / 2 + CovSpaceAdd, 672 - MojiHeight / 2)
                                 worddoc.add(sImg)
@@ -1113,8 +1113,8 @@ Partial Public Class FrmMain
                                     MojiHeight = 329
                                 End If
                                 'PRINTIMGパスから一旦画像を書き出し
-                                tmpImg(1).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                tmpImg(1).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                 sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                 sImg.setAbsolutePosition(207 - MojiWidth / 2 + CovSpaceAdd, 252 - MojiHeight / 2)
                                 worddoc.add(sImg)
@@ -1199,8 +1199,8 @@ Partial Public Class FrmMain
                                         MojiHeight = 90
                                     End If
                                     'PRINTIMGパスから一旦画像を書き出し
-                                    tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                    tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                     sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                     sImg.setAbsolutePosition(478 - MojiWidth / 2 + CovSpaceAdd, (ypos + 47) - MojiHeight / 2)
                                     worddoc.add(sImg)
@@ -1411,8 +1411,8 @@ Partial Public Class FrmMain
                                     MojiHeight = 245
                                 End If
                                 'PRINTIMGパスから一旦画像を書き出し
-                                tmpImg(1).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                tmpImg(1).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                 sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                 sImg.setAbsolutePosition(205.5 - MojiWidth / 2 + CovSpaceAdd, 203 - MojiHeight / 2)
                                 worddoc.add(sImg)
@@ -1457,8 +1457,8 @@ Partial Public Class FrmMain
                                     MojiHeight = 329
                                 End If
                                 'PRINTIMGパスから一旦画像を書き出し
-                                tmpImg(0).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                tmpImg(0).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                 sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                 sImg.setAbsolutePosition(207 - MojiWidth / 2 + CovSpaceAdd, 616 - MojiHeight / 2)
                                 worddoc.add(sImg)
@@ -1547,8 +1547,8 @@ Partial Public Class FrmMain
                                         MojiHeight = 90
                                     End If
                                     'PRINTIMGパスから一旦画像を書き出し
-                                    tmpImg(ppos).Save(EnvPath & "\temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
-                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "\temp.jpg")
+                                    tmpImg(ppos).Save(EnvPath & "/temp.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                                    sImg = com.lowagie.text.Image.getInstance(EnvPath & "/temp.jpg")
                                     sImg.scaleAbsolute(MojiWidth, MojiHeight)
                                     sImg.setAbsolutePosition(478 - MojiWidth / 2 + CovSpaceAdd, (ypos + 47) - MojiHeight / 2)
                                     worddoc.add(sImg)
@@ -1748,7 +1748,7 @@ Partial Public Class FrmMain
         ' this.
         worddoc.close()
         ' The shared temporary JPEG is removed only after all pages have been written.
-        System.IO.File.Delete(EnvPath & "\temp.jpg")
+        System.IO.File.Delete(EnvPath & "/temp.jpg")
         LblText.Text = ""
         lblStatus.Text = ""
         ProBar.Value = 0

@@ -16,17 +16,17 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Only the label follows the slider while it moves; the page is loaded on mouse up or Enter.
     ''' </summary>
-    Private Sub TrackBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TrackBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar.ValueChanged
         LblPage.Text = "Page " & TrackBar.Value & "/ " & MaxPage
     End Sub
 
-    Private Sub TrackBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TrackBar_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrackBar.MouseUp
         ' Skips reloading when the slider was released on the current page.
         If TrackBar.Value = Page Then Exit Sub
         TrackbarMove()
     End Sub
 
-    Private Sub TrackBar_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TrackBar_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TrackBar.KeyPress
         If e.KeyChar = vbCr Then
             e.Handled = True
             TrackbarMove()

@@ -8,7 +8,7 @@ Partial Public Class FrmMain
     ''' span, the free-text fields shrink as they grow wider, and the period fields end near a fixed
     ''' x.
     ''' </summary>
-    Private Sub PrtCoverPage_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrtCoverPage_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrtCoverPage.PrintPage
 
         '外枠線ペン
         '------------------------------------------------------------------------------------------------

@@ -7,7 +7,7 @@ Partial Public Class FrmMain
     ''' Draws one album page per call, or two side by side on an A3 sheet, then advances PrtPage and
     ''' sets HasMorePages while pages remain.
     ''' </summary>
-    Private Sub PrtDocPage_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrtDocPage_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrtDocPage.PrintPage
 
         ' All coordinates, sizes and pen widths below are millimetres on the page.
         e.Graphics.PageUnit = GraphicsUnit.Millimeter

@@ -19,31 +19,31 @@ Partial Public Class FrmMain
         lblStatus.Text = "【データ入れ替えボタン】　現在のページのイメージ３と次ページのイメージ１のデータを入れ替えます。"
     End Sub
 
-    Private Sub TrackBar_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TrackBar_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar.MouseEnter
         lblStatus.Text = "【ページ移動バー】　バーをマウスで操作すると任意のページへ移動することができます。"
     End Sub
 
-    Private Sub BtnLayout_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnLayout_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLayout.MouseEnter
         lblStatus.Text = "【レイアウト変更ボタン】　ページのレイアウトを変更できます。"
     End Sub
 
-    Private Sub BtnPageDel_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnPageDel_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPageDel.MouseEnter
         lblStatus.Text = "【消去・挿入ボタン】　ページの消去や削除、挿入ができます。"
     End Sub
 
-    Private Sub BtnTop_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnTop_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTop.MouseEnter
         lblStatus.Text = "【ページ移動ボタン】　先頭のページへ移動します。"
     End Sub
 
-    Private Sub BtnBack_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBack_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBack.MouseEnter
         lblStatus.Text = "【ページ移動ボタン】　１ページ前へ移動します。"
     End Sub
 
-    Private Sub BtnNext_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnNext_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNext.MouseEnter
         lblStatus.Text = "【ページ移動ボタン】　次のページへ移動します。"
     End Sub
 
-    Private Sub BtnLast_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnLast_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLast.MouseEnter
         lblStatus.Text = "【ページ移動ボタン】　最後のページへ移動します。"
     End Sub
 

@@ -424,7 +424,7 @@ Partial Public Class FrmMain
 
                         Dim fis As New java.io.FileInputStream(PathName)
                         Dim zis As New java.util.zip.ZipInputStream(fis)
-                        OutPath = EnvPath & "\Temp"
+                        OutPath = EnvPath & "/Temp"
 
                         While True
                             Dim ze As java.util.zip.ZipEntry = zis.getNextEntry()
@@ -467,7 +467,7 @@ Partial Public Class FrmMain
                         ' file is what gets loaded. The archive path is kept in PathNameB so the
                         ' loaded document still knows where it came from.
                         PathNameB = PathName
-                        PathName = EnvPath & "\Temp\b_file.wpf"
+                        PathName = EnvPath & "/Temp/b_file.wpf"
                         lblStatus.Text = ""
                         FileLoad()
                     Catch ex As Exception

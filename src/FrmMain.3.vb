@@ -18,7 +18,7 @@ Partial Public Class FrmMain
         Dim RtnText As String
         Dim RecNum As Short
         Dim i As Short
-        RtnIni = EnvPath & "\setup.ini"
+        RtnIni = EnvPath & "/setup.ini"
         ' A missing file is created with defaults here, so the version read below always finds a
         ' file.
         If File.Exists(RtnIni) = False Then Call Setupini()
@@ -29,7 +29,7 @@ Partial Public Class FrmMain
 
         ' Only the version line is read here, and the file is closed again so Setupini can reopen
         ' it for output.
-        FileOpen(RecNum, EnvPath & "\setup.ini", OpenMode.Input)
+        FileOpen(RecNum, EnvPath & "/setup.ini", OpenMode.Input)
         Dim buf As String
         buf = LineInput(RecNum)
         FileClose(RecNum)
@@ -46,7 +46,7 @@ Partial Public Class FrmMain
         Try
             RecNum = FreeFile()
 
-            FileOpen(RecNum, EnvPath & "\setup.ini", OpenMode.Input)
+            FileOpen(RecNum, EnvPath & "/setup.ini", OpenMode.Input)
             ' Skips the version line so that the next read is the X coordinate.
             buf = LineInput(RecNum)
 
@@ -303,7 +303,7 @@ Partial Public Class FrmMain
             ' A field added in one place shifts every later value.
             RecNum = FreeFile()
 
-            FileOpen(RecNum, EnvPath & "\setup.ini", OpenMode.Input)
+            FileOpen(RecNum, EnvPath & "/setup.ini", OpenMode.Input)
             buf = LineInput(RecNum)
 
             '画面座標 X
@@ -553,7 +553,7 @@ Partial Public Class FrmMain
 
         ' Output mode truncates an existing file. The lines must be written in exactly the order
         ' SetupLoad reads them.
-        FileOpen(RecNum, EnvPath & "\setup.ini", OpenMode.Output)
+        FileOpen(RecNum, EnvPath & "/setup.ini", OpenMode.Output)
 
         'バージョン
         PrintLine(RecNum, "5.0.0")

@@ -415,7 +415,7 @@ Partial Public Class FrmMain
 
 #Region "ファイル選択イベント"
 
-    Private Sub BtnFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BtnFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnFolder.Click
         FolderBr.SelectedPath = TxtFilePath.Text
         Try
             If FolderBr.ShowDialog() <> DialogResult.Cancel Then
@@ -472,7 +472,7 @@ Partial Public Class FrmMain
     Private Sub imgListReflesh()
         Dim f As Integer
         Dim H, W As Integer
-        Dim GetDir As New DirectoryInfo(TxtFilePath.Text & "\")
+        Dim GetDir As New DirectoryInfo(TxtFilePath.Text & "/")
         If RdoImageN.Checked Then LstFile.View = View.List
         If RdoImageS.Checked Then
             LstFile.View = View.LargeIcon
@@ -522,7 +522,7 @@ Partial Public Class FrmMain
                         Dim lvi As New ListViewItem(fi.Name, LstFile.Items.Count)
                         LstFile.Items.Add(lvi)
                         If RdoImageN.Checked = False Then
-                            Using fs As FileStream = File.OpenRead(TxtFilePath.Text & "\" & fi.Name)
+                            Using fs As FileStream = File.OpenRead(TxtFilePath.Text & "/" & fi.Name)
                                 Dim openedImage As Image = Image.FromStream(fs, (False), (False))
                                 Dim thumb As Image = createThumbnail(openedImage, W, H)
                                 ImgView.Images.Add(thumb)
@@ -553,7 +553,7 @@ Partial Public Class FrmMain
         Cxl = False
     End Sub
 
-    Private Sub RdbImage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RdbImage(ByVal sender As Object, ByVal e As System.EventArgs) Handles RdoImageN.Click, RdoImageS.Click, RdoImageM.Click, RdoImageL.Click
         imgListReflesh()
     End Sub
 

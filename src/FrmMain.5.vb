@@ -14,7 +14,7 @@ Partial Public Class FrmMain
     ''' Page data is indexed as (slot, page) with slot 0 to 2, and TextTmp as (row 0 to 7, slot,
     ''' page).
     ''' </summary>
-    Private Sub BtnLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLayout.Click
 
         ' NowLayout keeps the layout from before the dialog, and every cancel path below writes it
         ' back into PageLayout(Page).
@@ -627,7 +627,7 @@ Partial Public Class FrmMain
     End Sub
 
 
-    Private Sub LstFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LstFile_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LstFile.SelectedIndexChanged
 
         Dim i As Short
 
@@ -646,14 +646,14 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub LstFile_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LstFile_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LstFile.DoubleClick
 
 
         Call PhotoPreview1()
 
     End Sub
 
-    Private Sub 拡大表示ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 拡大表示ToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 拡大表示ToolStripMenuItem.Click, BtnPreview.Click
 
         Call PhotoPreview1()
 
@@ -667,7 +667,7 @@ Partial Public Class FrmMain
 
         PreviewBool2 = True
 
-        PreviewPath = TxtFilePath.Text & "\" & LstFile.FocusedItem.Text
+        PreviewPath = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
 
         Dim FormPreview As New FrmPreview
 
@@ -682,7 +682,7 @@ Partial Public Class FrmMain
         ' The overwrite prompt appears only when the slot already holds a different file, so
         ' reloading the same path skips it. Activate brings the form forward before the message
         ' box.
-        If FilePath(Btn_No, Page) <> "" And FilePath(Btn_No, Page) <> TxtFilePath.Text & "\" & LstFile.FocusedItem.Text Then
+        If FilePath(Btn_No, Page) <> "" And FilePath(Btn_No, Page) <> TxtFilePath.Text & "/" & LstFile.FocusedItem.Text Then
 
             Activate()
 
@@ -697,7 +697,7 @@ Partial Public Class FrmMain
 
         ' The path must be stored before ImgRead, which reads FilePath(Btn_No, Page) and clears it
         ' again on failure.
-        FilePath(Btn_No, Page) = TxtFilePath.Text & "\" & LstFile.FocusedItem.Text
+        FilePath(Btn_No, Page) = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
 
         Call ImgRead()
 

@@ -484,20 +484,20 @@ Partial Public Class FrmMain
     End Sub
 #End Region
 #Region " 写真１追加"
-    Private Sub BtnImage1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnImage1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImage1.Click, イメージ１へToolStripMenuItem.Click
         ' The slot index, 0 to 2, reaches PhotoOpen through Btn_No.
         Btn_No = 0
         PhotoOpen()
     End Sub
 #End Region
 #Region " 写真２追加"
-    Private Sub BtnImage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnImage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImage2.Click, イメージ２へToolStripMenuItem.Click
         Btn_No = 1
         PhotoOpen()
     End Sub
 #End Region
 #Region " 写真３追加"
-    Private Sub BtnImage3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnImage3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImage3.Click, イメージ３へToolStripMenuItem.Click
         Btn_No = 2
         PhotoOpen()
     End Sub
@@ -526,7 +526,7 @@ Partial Public Class FrmMain
             ' and the bar never reaches 100 inside the loop.
             f2.P_Bar.Value = Int(i / LstFile.SelectedItems.Count * 100)
             f2.Refresh()
-            tmpPath = TxtFilePath.Text & "\" & LstFile.SelectedItems(i).Text
+            tmpPath = TxtFilePath.Text & "/" & LstFile.SelectedItems(i).Text
             bImg = New Bitmap(tmpPath)
             Shooting_flg = 0
             nFmt = "99" & IO.Path.GetFileName(tmpPath)

@@ -18,7 +18,7 @@ Partial Public Class FrmMain
     ''' Drop on slot 1. Files from the list or from outside go into this slot or, when there are
     ''' several, through the add dialog.
     ''' </summary>
-    Private Sub PctPhoto1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto1.DragDrop
         DragList.Items.Clear()
         ' The form is disabled and kept on top while the drop is handled; every exit path below
         ' sets Enabled back to True and TopMost back to False.
@@ -125,7 +125,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub PctPhoto1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto1.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         Else
@@ -136,7 +136,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Same as PctPhoto1_DragDrop, but for slot 2 (Btn_No = 1).
     ''' </summary>
-    Private Sub PctPhoto2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto2.DragDrop
         DragList.Items.Clear()
         Enabled = False
         Me.TopMost = True
@@ -217,7 +217,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub PctPhoto2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto2.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         Else
@@ -228,7 +228,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Same as PctPhoto1_DragDrop, but for slot 3 (Btn_No = 2).
     ''' </summary>
-    Private Sub PctPhoto3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto3.DragDrop
         DragList.Items.Clear()
         Enabled = False
         Me.TopMost = True
@@ -307,17 +307,17 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub PctPhoto3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub PctPhoto3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto3.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
         Else
             e.Effect = DragDropEffects.Copy
         End If
     End Sub
-    Private Sub LstFile_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs)
+    Private Sub LstFile_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LstFile.ItemDrag
         ' The path is the folder box plus the focused item. It stays set until a drop with a
         ' single selection clears it.
-        Dragpath = TxtFilePath.Text & "\" & LstFile.FocusedItem.Text
+        Dragpath = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
         LstFile.DoDragDrop(Dragpath, DragDropEffects.All)
     End Sub
 
@@ -387,17 +387,17 @@ Partial Public Class FrmMain
         PageReflesh()
     End Sub
 
-    Private Sub BtnTurn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnTurn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTurn1.Click
         Btn_No = 0
         ImgTurn()
     End Sub
 
-    Private Sub BtnTurn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnTurn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTurn2.Click
         Btn_No = 1
         ImgTurn()
     End Sub
 
-    Private Sub BtnTurn3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnTurn3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTurn3.Click
         Btn_No = 2
         ImgTurn()
     End Sub
@@ -406,7 +406,7 @@ Partial Public Class FrmMain
 
 #Region "写真のプレビュー"
 
-    Private Sub PctPhoto1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PctPhoto1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PctPhoto1.DoubleClick
         Me.PctPhoto1.Focus()
 
         ' Double-clicking an empty slot does nothing, while the View buttons open the preview even
@@ -417,12 +417,12 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnView1.Click
         Btn_No = 0
         Preview_Draw()
     End Sub
 
-    Private Sub PctPhoto2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PctPhoto2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PctPhoto2.DoubleClick
         Me.PctPhoto2.Focus()
 
         If FilePath(1, Page) <> "" Then
@@ -431,12 +431,12 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnView2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnView2.Click
         Btn_No = 1
         Preview_Draw()
     End Sub
 
-    Private Sub PctPhoto3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PctPhoto3_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PctPhoto3.DoubleClick
         Me.PctPhoto3.Focus()
 
         If FilePath(2, Page) <> "" Then
@@ -445,7 +445,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnView3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnView3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnView3.Click
         Btn_No = 2
         Preview_Draw()
     End Sub
@@ -511,7 +511,7 @@ Partial Public Class FrmMain
         PageReflesh()
     End Sub
 
-    Private Sub BtnText1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnText1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnText1.Click
         Text1()
 
         ' The company name and folder are filled from the defaults only when empty, so text
@@ -548,7 +548,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnText2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnText2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnText2.Click
 
         Text2()
 
@@ -582,7 +582,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnText3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnText3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnText3.Click
         Text3()
 
         If TxtCoName.Text = "" Then

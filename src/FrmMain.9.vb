@@ -24,7 +24,7 @@ Partial Public Class FrmMain
 #Region "基本操作"
 
 
-    Private Sub txtStartPage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartPage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartPage.TextChanged
         '開始ページ番号を設定
         ChangeTag = "変更"
         Me.Text = Reflection.Assembly.GetExecutingAssembly().GetName().Name & " - " & _
@@ -48,7 +48,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReset.Click
         TxtTitle2.Text = D_Title       '部数（タイトル2に表示）
         txtKouNo.Text = D_KouNo        '工事番号
         txtNendo.Text = D_Nendo        '年度
@@ -63,7 +63,7 @@ Partial Public Class FrmMain
     End Sub
 
 
-    Private Sub TolScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolScreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolScreen.Click
         ' A maximized window is first restored to 1024x746. Because that width is not 665, the
         ' check below then narrows it. So from maximized, this always ends in the narrow view.
         If Me.WindowState = FormWindowState.Maximized Then  '最大化されている場
@@ -85,11 +85,11 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub BtnLastpage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnLastpage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLastpage.Click
         LastPage()
     End Sub
 
-    Private Sub BtnNext10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnNext10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNext10.Click
         '１０ページ飛ばす
         If Page + 10 < MaxPage Then
             Page = Page + 10
@@ -125,15 +125,15 @@ Partial Public Class FrmMain
         lblStatus.Text = ""
     End Sub
 
-    Private Sub BtnNextpage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnNextpage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextpage.Click
         NextPage()
     End Sub
 
-    Private Sub BtnBackPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBackPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBackPage.Click
         PageBack()
     End Sub
 
-    Private Sub BtnBack10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnBack10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBack10.Click
         '１０ページ戻る
         If Page - 10 > 1 Then
             Page = Page - 10
@@ -163,7 +163,7 @@ Partial Public Class FrmMain
         lblStatus.Text = ""
     End Sub
 
-    Private Sub BtnToppage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnToppage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnToppage.Click
         TopPage()
     End Sub
 
@@ -171,13 +171,13 @@ Partial Public Class FrmMain
         Indexpreview()
     End Sub
 
-    Private Sub TolAutoNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolAutoNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolAutoNo.Click
         '自動採番ダイアログを開く
         Autonumber()
     End Sub
 
 
-    Private Sub TolSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolSetup.Click
         Setupdia()
     End Sub
 
@@ -185,7 +185,7 @@ Partial Public Class FrmMain
 
 #Region "印刷"
 
-    Private Sub TolPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolPrint.Click
         '印刷設定ダイアログを開く
         PrintReady()
     End Sub
@@ -213,15 +213,15 @@ Partial Public Class FrmMain
         FilePrint()
     End Sub
 
-    Private Sub TolMainP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolMainP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolMainP.Click
         Printpreview()
     End Sub
 
-    Private Sub TolCoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolCoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolCoverP.Click
         Coverpreview()
     End Sub
 
-    Private Sub TolPDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolPDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolPDFSave.Click
         PDF_Save()
     End Sub
 
@@ -229,16 +229,16 @@ Partial Public Class FrmMain
 
 #Region "ファイル操作"
 
-    Private Sub TolSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolSave.Click
         'ファイル更新ボタンを押下時
         FileUpdate()
     End Sub
 
-    Private Sub TolOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolOpen.Click
         FileOpen_Sub()
     End Sub
 
-    Private Sub TolNewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TolNewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolNewFile.Click
         '新規作成ボタンを押すと・・・
         NewFile()
 
@@ -270,7 +270,7 @@ Partial Public Class FrmMain
 
 #Region "画像・写真帳登録"
 
-    Private Sub PctMame1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PctMame1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PctMame1.DoubleClick
         ' Slots 0 to 2 index the first dimension of MamePath. An empty path means nothing is
         ' placed in that slot, so no preview opens.
         If MamePath(0, Page) = "" Then Exit Sub
@@ -289,7 +289,7 @@ Partial Public Class FrmMain
         MamePreview = False
     End Sub
 
-    Private Sub PctMame2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PctMame2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PctMame2.DoubleClick
         If MamePath(1, Page) = "" Then Exit Sub
 
         MamePreview = True
@@ -306,7 +306,7 @@ Partial Public Class FrmMain
         MamePreview = False
     End Sub
 
-    Private Sub PctMame3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PctMame3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PctMame3.DoubleClick
 
         If MamePath(2, Page) = "" Then Exit Sub
 

@@ -20,7 +20,7 @@ Partial Public Class FrmMain
     ''' Settings sit under each user's roaming application data folder, so every Windows user keeps
     ''' separate files.
     ''' </summary>
-    Private EnvPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\WorkPhotoMaker"
+    Private EnvPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/WorkPhotoMaker"
 #End Region
 
     Public Sub New()

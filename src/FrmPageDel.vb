@@ -3,7 +3,7 @@ Public Class FrmPageDel
     ''' <summary>
     ''' DrawTemp and Temp2 are kept under the user's roaming application data folder.
     ''' </summary>
-    Dim EnvPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\WorkPhotoMaker"
+    Dim EnvPath As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/WorkPhotoMaker"
     Private Sub BtnCxl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCxl.Click
         ' Cancel closes the dialog without touching any page data.
         Cxl = True
@@ -203,31 +203,31 @@ Public Class FrmPageDel
             ' copies are written into DrawTemp while the sources are read from Temp2, so a new
             ' name can never overwrite a file that another slot still has to read. Files that no
             ' slot refers to are not copied back.
-            Directory.CreateDirectory(EnvPath & "\Temp2")
+            Directory.CreateDirectory(EnvPath & "/Temp2")
 
-            di = New System.IO.DirectoryInfo(EnvPath & "\DrawTemp\")
+            di = New System.IO.DirectoryInfo(EnvPath & "/DrawTemp/")
             Dim FiNames() As System.IO.FileInfo = di.GetFiles
             For Each fin In FiNames
                 '指定されたファイル名でコピーする
-                fin.CopyTo(EnvPath & "\Temp2\" & fin.Name, True)
+                fin.CopyTo(EnvPath & "/Temp2/" & fin.Name, True)
             Next
 
-            Directory.Delete(EnvPath & "\DrawTemp", True)
-            Directory.CreateDirectory(EnvPath & "\DrawTemp")
+            Directory.Delete(EnvPath & "/DrawTemp", True)
+            Directory.CreateDirectory(EnvPath & "/DrawTemp")
 
             For j = 0 To MaxPage
                 For i = 0 To 2
                     If DrawPath(i, j) <> "" Then
-                        DrawPath(i, j) = EnvPath & "\Temp2\" & Path.GetFileName(DrawPath(i, j))
+                        DrawPath(i, j) = EnvPath & "/Temp2/" & Path.GetFileName(DrawPath(i, j))
                         ' A drawing is copied under the name for its current page and slot unless
                         ' its name already starts with that name. For example, after page 3 is
                         ' deleted, a drawing that was drawP4-2.png ends up as drawP3-2.png.
                         If Strings.Left(Path.GetFileName(DrawPath(i, j)), 6) <> "drawP" & j Or Strings.Left(Path.GetFileName(DrawPath(i, j)), 8) <> "drawP" & j & "-" & i + 1 Then
-                            File.Copy(DrawPath(i, j), EnvPath & "\DrawTemp\drawP" & j & "-" & i + 1 & ".png", True)
-                            DrawPath(i, j) = EnvPath & "\DrawTemp\drawP" & j & "-" & i + 1 & ".png"
+                            File.Copy(DrawPath(i, j), EnvPath & "/DrawTemp/drawP" & j & "-" & i + 1 & ".png", True)
+                            DrawPath(i, j) = EnvPath & "/DrawTemp/drawP" & j & "-" & i + 1 & ".png"
                         Else
-                            File.Copy(DrawPath(i, j), EnvPath & "\DrawTemp\" & Path.GetFileName(DrawPath(i, j)), True)
-                            DrawPath(i, j) = EnvPath & "\DrawTemp\" & Path.GetFileName(DrawPath(i, j))
+                            File.Copy(DrawPath(i, j), EnvPath & "/DrawTemp/" & Path.GetFileName(DrawPath(i, j)), True)
+                            DrawPath(i, j) = EnvPath & "/DrawTemp/" & Path.GetFileName(DrawPath(i, j))
                         End If
                     End If
 
@@ -235,31 +235,31 @@ Public Class FrmPageDel
                         ' A cropped photo is tracked through FilePath, and only when PhotoCutSave
                         ' is non-empty. The renaming follows the same rule as the drawings, using
                         ' CutImageP.
-                        FilePath(i, j) = EnvPath & "\Temp2\" & Path.GetFileName(FilePath(i, j))
+                        FilePath(i, j) = EnvPath & "/Temp2/" & Path.GetFileName(FilePath(i, j))
                         If Strings.Left(Path.GetFileName(FilePath(i, j)), 10) <> "CutImageP" & j Or Strings.Left(Path.GetFileName(FilePath(i, j)), 12) <> "CutImageP" & j & "-" & i + 1 Then
-                            File.Copy(FilePath(i, j), EnvPath & "\DrawTemp\CutImageP" & j & "-" & i + 1 & ".jpg", True)
-                            FilePath(i, j) = EnvPath & "\DrawTemp\CutImageP" & j & "-" & i + 1 & ".jpg"
+                            File.Copy(FilePath(i, j), EnvPath & "/DrawTemp/CutImageP" & j & "-" & i + 1 & ".jpg", True)
+                            FilePath(i, j) = EnvPath & "/DrawTemp/CutImageP" & j & "-" & i + 1 & ".jpg"
                         Else
-                            File.Copy(FilePath(i, j), EnvPath & "\DrawTemp\" & Path.GetFileName(FilePath(i, j)), True)
-                            FilePath(i, j) = EnvPath & "\DrawTemp\" & Path.GetFileName(FilePath(i, j))
+                            File.Copy(FilePath(i, j), EnvPath & "/DrawTemp/" & Path.GetFileName(FilePath(i, j)), True)
+                            FilePath(i, j) = EnvPath & "/DrawTemp/" & Path.GetFileName(FilePath(i, j))
                         End If
                     End If
 
                     If MameCutSave(i, j) <> "" Then
                         ' A cropped mame image is tracked through MamePath, and only when
                         ' MameCutSave is non-empty. It is renamed with CutImageM.
-                        MamePath(i, j) = EnvPath & "\Temp2\" & Path.GetFileName(MamePath(i, j))
+                        MamePath(i, j) = EnvPath & "/Temp2/" & Path.GetFileName(MamePath(i, j))
                         If Strings.Left(Path.GetFileName(MamePath(i, j)), 10) <> "CutImageM" & j Or Strings.Left(Path.GetFileName(MamePath(i, j)), 12) <> "CutImageM" & j & "-" & i + 1 Then
-                            File.Copy(MamePath(i, j), EnvPath & "\DrawTemp\CutImageM" & j & "-" & i + 1 & ".jpg", True)
-                            MamePath(i, j) = EnvPath & "\DrawTemp\CutImageM" & j & "-" & i + 1 & ".jpg"
+                            File.Copy(MamePath(i, j), EnvPath & "/DrawTemp/CutImageM" & j & "-" & i + 1 & ".jpg", True)
+                            MamePath(i, j) = EnvPath & "/DrawTemp/CutImageM" & j & "-" & i + 1 & ".jpg"
                         Else
-                            File.Copy(MamePath(i, j), EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(i, j)), True)
-                            MamePath(i, j) = EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(i, j))
+                            File.Copy(MamePath(i, j), EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(i, j)), True)
+                            MamePath(i, j) = EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(i, j))
                         End If
                     End If
                 Next
             Next
-            Directory.Delete(EnvPath & "\Temp2", True)
+            Directory.Delete(EnvPath & "/Temp2", True)
         End If
 
         ' This is reached only after an action has run. Answering No at any prompt exits earlier

@@ -4,7 +4,7 @@ Public Class FrmPhotoADD
     Private Ren As Short
     Private TxtCtrl As String = ""
     Dim EnvPath As String = System.Environment.GetFolderPath( _
-    System.Environment.SpecialFolder.ApplicationData) & "\WorkPhotoMaker"
+    System.Environment.SpecialFolder.ApplicationData) & "/WorkPhotoMaker"
     Private Sub FrmPhotoADD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '一括取込枚数
         lblPhoto.Text = FrmMain.DragList.Items.Count & "枚の写真データを取り込もうとしています。"
@@ -629,21 +629,21 @@ Public Class FrmPhotoADD
 
         If CutImageEx = True Then
             '一時フォルダ作成---------------------
-            System.IO.Directory.CreateDirectory(EnvPath & "\Temp2")
+            System.IO.Directory.CreateDirectory(EnvPath & "/Temp2")
             ' Every file in DrawTemp is moved out to Temp2 first. Files are then copied back under
             ' the names for their new pages, so a renamed file cannot overwrite one that still has
             ' to be read.
-            Dim curDir As New DirectoryInfo(EnvPath & "\DrawTemp\")
+            Dim curDir As New DirectoryInfo(EnvPath & "/DrawTemp/")
             For Each finfo As FileInfo In curDir.GetFiles
-                finfo.CopyTo(EnvPath & "\Temp2\" & finfo.Name, True)
-                File.Delete(EnvPath & "\DrawTemp\" & finfo.Name)
+                finfo.CopyTo(EnvPath & "/Temp2/" & finfo.Name, True)
+                File.Delete(EnvPath & "/DrawTemp/" & finfo.Name)
 
             Next
             'イメージを消したことにより、DrawPath、FilePath、MamePathのファイルへの参照先が変わってしまうので補正する
             For Cnt = 1 To MaxPage
                 For Lin = 0 To 2
                     If DrawPath(Lin, Cnt) <> "" Then
-                        DrawPath(Lin, Cnt) = EnvPath & "\Temp2\" & Path.GetFileName(DrawPath(Lin, Cnt))
+                        DrawPath(Lin, Cnt) = EnvPath & "/Temp2/" & Path.GetFileName(DrawPath(Lin, Cnt))
                         ' Temp files carry their page and slot in the name, so a shifted page
                         ' would still point at a file named for its old page. For example, slot 1
                         ' moved from page 3 to page 4 has "drawP3-1.png". That fails the
@@ -651,40 +651,40 @@ Public Class FrmPhotoADD
                         ' that already matches is copied back unchanged.
                         If Not Strings.Left(Path.GetFileName(DrawPath(Lin, Cnt)), 5 + Cnt.ToString.Length) = "drawP" & Cnt Or _
                         Not Strings.Left(Path.GetFileName(DrawPath(Lin, Cnt)), 7 + Cnt.ToString.Length) = "drawP" & Cnt & "-" & Lin + 1 Then
-                            File.Copy(DrawPath(Lin, Cnt), EnvPath & "\DrawTemp\drawP" & Cnt & "-" & Lin + 1 & ".png", True)
-                            DrawPath(Lin, Cnt) = EnvPath & "\DrawTemp\drawP" & Cnt & "-" & Lin + 1 & ".png"
+                            File.Copy(DrawPath(Lin, Cnt), EnvPath & "/DrawTemp/drawP" & Cnt & "-" & Lin + 1 & ".png", True)
+                            DrawPath(Lin, Cnt) = EnvPath & "/DrawTemp/drawP" & Cnt & "-" & Lin + 1 & ".png"
                         Else
-                            File.Copy(DrawPath(Lin, Cnt), EnvPath & "\DrawTemp\" & Path.GetFileName(DrawPath(Lin, Cnt)), True)
-                            DrawPath(Lin, Cnt) = EnvPath & "\DrawTemp\" & Path.GetFileName(DrawPath(Lin, Cnt))
+                            File.Copy(DrawPath(Lin, Cnt), EnvPath & "/DrawTemp/" & Path.GetFileName(DrawPath(Lin, Cnt)), True)
+                            DrawPath(Lin, Cnt) = EnvPath & "/DrawTemp/" & Path.GetFileName(DrawPath(Lin, Cnt))
                         End If
                     End If
                     If PhotoCutSave(Lin, Cnt) <> "" Then
                         ' When PhotoCutSave is set, FilePath is taken to name a file in DrawTemp.
                         ' The rewrite below looks it up in Temp2 by file name only.
-                        FilePath(Lin, Cnt) = EnvPath & "\Temp2\" & Path.GetFileName(FilePath(Lin, Cnt))
+                        FilePath(Lin, Cnt) = EnvPath & "/Temp2/" & Path.GetFileName(FilePath(Lin, Cnt))
                         If Not Strings.Left(Path.GetFileName(FilePath(Lin, Cnt)), 9 + Cnt.ToString.Length) = "CutImageP" & Cnt Or _
                         Not Strings.Left(Path.GetFileName(FilePath(Lin, Cnt)), 11 + Cnt.ToString.Length) = "CutImageP" & Cnt & "-" & Lin + 1 Then
-                            File.Copy(FilePath(Lin, Cnt), EnvPath & "\DrawTemp\CutImageP" & Cnt & "-" & Lin + 1 & ".jpg", True)
-                            FilePath(Lin, Cnt) = EnvPath & "\DrawTemp\CutImageP" & Cnt & "-" & Lin + 1 & ".jpg"
+                            File.Copy(FilePath(Lin, Cnt), EnvPath & "/DrawTemp/CutImageP" & Cnt & "-" & Lin + 1 & ".jpg", True)
+                            FilePath(Lin, Cnt) = EnvPath & "/DrawTemp/CutImageP" & Cnt & "-" & Lin + 1 & ".jpg"
                         Else
-                            File.Copy(FilePath(Lin, Cnt), EnvPath & "\DrawTemp\" & Path.GetFileName(FilePath(Lin, Cnt)), True)
-                            FilePath(Lin, Cnt) = EnvPath & "\DrawTemp\" & Path.GetFileName(FilePath(Lin, Cnt))
+                            File.Copy(FilePath(Lin, Cnt), EnvPath & "/DrawTemp/" & Path.GetFileName(FilePath(Lin, Cnt)), True)
+                            FilePath(Lin, Cnt) = EnvPath & "/DrawTemp/" & Path.GetFileName(FilePath(Lin, Cnt))
                         End If
                     End If
                     If MameCutSave(Lin, Cnt) <> "" Then
-                        MamePath(Lin, Cnt) = EnvPath & "\Temp2\" & Path.GetFileName(MamePath(Lin, Cnt))
+                        MamePath(Lin, Cnt) = EnvPath & "/Temp2/" & Path.GetFileName(MamePath(Lin, Cnt))
                         If Not Strings.Left(Path.GetFileName(MamePath(Lin, Cnt)), 9 + Cnt.ToString.Length) = "CutImageM" & Cnt Or _
                         Not Strings.Left(Path.GetFileName(MamePath(Lin, Cnt)), 11 + Cnt.ToString.Length) = "CutImageM" & Cnt & "-" & Lin + 1 Then
-                            File.Copy(MamePath(Lin, Cnt), EnvPath & "\DrawTemp\CutImageM" & Cnt & "-" & Lin + 1 & ".jpg", True)
-                            MamePath(Lin, Cnt) = EnvPath & "\DrawTemp\CutImageM" & Cnt & "-" & Lin + 1 & ".jpg"
+                            File.Copy(MamePath(Lin, Cnt), EnvPath & "/DrawTemp/CutImageM" & Cnt & "-" & Lin + 1 & ".jpg", True)
+                            MamePath(Lin, Cnt) = EnvPath & "/DrawTemp/CutImageM" & Cnt & "-" & Lin + 1 & ".jpg"
                         Else
-                            File.Copy(MamePath(Lin, Cnt), EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Lin, Cnt)), True)
-                            MamePath(Lin, Cnt) = EnvPath & "\DrawTemp\" & Path.GetFileName(MamePath(Lin, Cnt))
+                            File.Copy(MamePath(Lin, Cnt), EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Lin, Cnt)), True)
+                            MamePath(Lin, Cnt) = EnvPath & "/DrawTemp/" & Path.GetFileName(MamePath(Lin, Cnt))
                         End If
                     End If
                 Next
             Next
-            System.IO.Directory.Delete(EnvPath & "\Temp2", True)
+            System.IO.Directory.Delete(EnvPath & "/Temp2", True)
 
         End If
 

@@ -1,0 +1,141 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's forms on one UI thread, as the program does, and answers the modal dialogs
+''' and message boxes that they open while a test's action runs.
+''' </summary>
+Public Module Ui
+    Private marshal As Control
+    Private ReadOnly answers As New List(Of Func(Of Form, Boolean))
+    Private unexpected As String
+    ''' <summary>Caption and text of each message box shown, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The folder that stands for the user's application data in the tests.</summary>
+    Public ReadOnly ConfigHome As String = Path.Combine(Path.GetTempPath(), "galdatia-tests-" & Process.GetCurrentProcess().Id)
+
+    Private Sub EnsureStarted()
+        If marshal IsNot Nothing Then Return
+        Directory.CreateDirectory(ConfigHome)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", ConfigHome)
+        Dim ready As New ManualResetEvent(False)
+        Dim t As New Thread(Sub()
+                                marshal = New Control()
+                                marshal.CreateControl()
+                                Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler timer.Tick, AddressOf AnswerOpenDialogs
+                                timer.Start()
+                                ready.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        ready.WaitOne()
+    End Sub
+
+    Private waitedSince As Date = Date.MaxValue
+
+    Private Sub AnswerOpenDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso f.Modal)
+        If top Is Nothing Then
+            waitedSince = Date.MaxValue
+            Return
+        End If
+        For Each a As Func(Of Form, Boolean) In answers.ToList()
+            Try
+                If a(top) Then
+                    answers.Remove(a)
+                    waitedSince = Date.MaxValue
+                    Return
+                End If
+            Catch ex As Exception
+                answers.Remove(a)
+                unexpected = "answering " & top.GetType().Name & ": " & ex.ToString()
+            End Try
+        Next
+        If waitedSince = Date.MaxValue Then waitedSince = Date.Now
+        If (Date.Now - waitedSince).TotalSeconds > 5 Then
+            ' Nobody expected this dialog: close it so that the test fails instead of hanging.
+            unexpected = "unexpected dialog " & top.GetType().Name & ": " & top.Text & " " & MessageText(top)
+            top.DialogResult = DialogResult.Cancel
+            top.Close()
+            waitedSince = Date.MaxValue
+        End If
+    End Sub
+
+    ''' <summary>The text of a message box form.</summary>
+    Public Function MessageText(ByVal f As Form) As String
+        Dim fi = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(fi Is Nothing, "", CStr(fi.GetValue(f)))
+    End Function
+
+    ''' <summary>Runs action on the UI thread and waits for it; the expected dialogs must all have
+    ''' been answered by its end.</summary>
+    Public Sub Run(ByVal action As Action)
+        EnsureStarted()
+        Dim err As Exception = Nothing
+        marshal.Invoke(Sub()
+                           unexpected = Nothing
+                           Try
+                               action()
+                           Catch ex As Exception
+                               err = ex
+                           End Try
+                       End Sub)
+        Dim left As Integer = 0
+        marshal.Invoke(Sub()
+                           left = answers.Count
+                           answers.Clear()
+                       End Sub)
+        If err IsNot Nothing Then Throw New Exception("on the UI thread: " & err.ToString(), err)
+        If unexpected IsNot Nothing Then Throw New Exception(unexpected)
+        If left > 0 Then Throw New Exception(left & " expected dialog(s) never opened")
+    End Sub
+
+    ''' <summary>Answers the next modal form of type T with handler (on the UI thread).</summary>
+    Public Sub Answer(Of T As Form)(ByVal handler As Action(Of T))
+        answers.Add(Function(f As Form)
+                        If TypeOf f IsNot T Then Return False
+                        handler(DirectCast(f, T))
+                        Return True
+                    End Function)
+    End Sub
+
+    ''' <summary>Answers the next message box by pressing the button that gives result.</summary>
+    Public Sub AnswerMsgBox(ByVal result As DialogResult)
+        answers.Add(Function(f As Form)
+                        If f.GetType().Name <> "MessageBoxForm" Then Return False
+                        Messages.Add(f.Text & ": " & MessageText(f))
+                        f.DialogResult = result
+                        Return True
+                    End Function)
+    End Sub
+
+    Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>Starts the main window as the program does: a new FrmMain is shown, its Load runs
+    ''' and the start dialog is answered. Load takes the command line as an album path: the test
+    ''' host's own arguments are none, and the program says so.</summary>
+    Public Function StartMain() As FrmMain
+        Dim main As FrmMain = Nothing
+        Run(Sub()
+                galdatia.My.MyProject.Forms.FrmMain = Nothing
+                Answer(Of FrmAboutStart)(Sub(f) f.BtnOK.PerformClick())
+                If Interaction.Command() <> "" Then AnswerMsgBox(DialogResult.OK)
+                main = galdatia.My.MyProject.Forms.FrmMain
+                main.Show()
+            End Sub)
+        Return main
+    End Function
+
+    ''' <summary>The folder of the program's own files (EnvPath).</summary>
+    Public ReadOnly Property EnvPath As String
+        Get
+            Return Path.Combine(ConfigHome, "WorkPhotoMaker")
+        End Get
+    End Property
+End Module
