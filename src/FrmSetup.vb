@@ -1,0 +1,2 @@
+' Temporary empty shell that keeps the build green until its own issue lands.
+Public Class FrmSetup : Inherits Form : End Class
