@@ -117,13 +117,31 @@ Public Module Ui
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
+    Private fresh As Dictionary(Of Reflection.FieldInfo, Object)
+
+    ''' <summary>Puts MdlMain's globals back as a new process has them, so that each test starts
+    ''' from the program's own start state.</summary>
+    Private Sub ResetGlobals()
+        Dim fields = GetType(MdlMain).GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).Where(Function(f) Not f.IsLiteral AndAlso Not f.IsInitOnly)
+        If fresh Is Nothing Then
+            fresh = fields.ToDictionary(Function(f) f, Function(f) If(TypeOf f.GetValue(Nothing) Is Array, DirectCast(f.GetValue(Nothing), Array).Clone(), f.GetValue(Nothing)))
+        End If
+        For Each kv In fresh
+            kv.Key.SetValue(Nothing, If(TypeOf kv.Value Is Array, DirectCast(kv.Value, Array).Clone(), kv.Value))
+        Next
+    End Sub
+
     ''' <summary>Starts the main window as the program does: a new FrmMain is shown, its Load runs
-    ''' and the start dialog is answered. Load takes the command line as an album path: the test
-    ''' host's own arguments are none, and the program says so.</summary>
-    Public Function StartMain() As FrmMain
+    ''' and the start dialog is answered. Unless keepFiles is set, the program's folder is emptied
+    ''' first, as on a machine where it never ran. Load takes the command line as an album path:
+    ''' the test host's own arguments are none, and the program says so.</summary>
+    Public Function StartMain(Optional ByVal keepFiles As Boolean = False) As FrmMain
         Dim main As FrmMain = Nothing
+        EnsureStarted()
+        If Not keepFiles AndAlso Directory.Exists(EnvPath) Then Directory.Delete(EnvPath, True)
         Run(Sub()
                 galdatia.My.MyProject.Forms.FrmMain = Nothing
+                ResetGlobals()
                 Answer(Of FrmAboutStart)(Sub(f) f.BtnOK.PerformClick())
                 If Interaction.Command() <> "" Then AnswerMsgBox(DialogResult.OK)
                 main = galdatia.My.MyProject.Forms.FrmMain
@@ -138,4 +156,16 @@ Public Module Ui
             Return Path.Combine(ConfigHome, "WorkPhotoMaker")
         End Get
     End Property
+
+    ''' <summary>Writes a plain JPEG photo of the given size and colour for a test to use.</summary>
+    Public Function MakePhoto(ByVal file As String, ByVal w As Integer, ByVal h As Integer, ByVal c As Color) As String
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Using b As New Bitmap(w, h)
+            Using g As Graphics = Graphics.FromImage(b)
+                g.Clear(c)
+            End Using
+            b.Save(file, Imaging.ImageFormat.Jpeg)
+        End Using
+        Return file
+    End Function
 End Module
