@@ -80,6 +80,12 @@ Partial Public Class FrmMain
 
         PrtCoverPage.PrinterSettings.PrinterName = PrinterN
         PrtDocPage.PrinterSettings.PrinterName = PrinterN
+        PrtIndexPage.PrinterSettings.PrinterName = PrinterN
+        ' A preview under Mono leaves its own controller on the document it showed, which would
+        ' print into the preview again; these are the default controllers of Windows Forms.
+        PrtCoverPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
+        PrtIndexPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
+        PrtDocPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
         PrtDocPage.DefaultPageSettings.Color = PageColor
         ' Starts every print single-sided; duplex is switched on below only when Ryomen is set.
         If PrtDocPage.PrinterSettings.CanDuplex Then PrtDocPage.PrinterSettings.Duplex = Printing.Duplex.Simplex
@@ -343,6 +349,27 @@ Partial Public Class FrmMain
 
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Every print or preview of the pages or the index starts from the first page of the range,
+    ''' on a front side, whatever page the previous job ended on.
+    ''' </summary>
+    Private Sub PrtPage_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrtDocPage.BeginPrint, PrtIndexPage.BeginPrint
+        PrtPage = startPrtPage
+        RyoumenH = 0
+    End Sub
+
+    ''' <summary>
+    ''' Draws s with its top left corner at x, y in page units, as g.DrawString(s, f, b, x, y) does.
+    ''' Mono's libgdiplus takes DrawString's x and y as device units whatever the PageUnit, but
+    ''' converts a translation, so the text is moved there and drawn at 0, 0.
+    ''' </summary>
+    Private Sub PrtString(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal b As Brush, ByVal x As Single, ByVal y As Single)
+        Dim st As Drawing2D.GraphicsState = g.Save()
+        g.TranslateTransform(x, y)
+        g.DrawString(s, f, b, 0, 0)
+        g.Restore(st)
     End Sub
 
 End Class

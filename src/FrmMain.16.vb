@@ -97,7 +97,7 @@ Partial Public Class FrmMain
         ' = 19.5 becomes 20, so x = 64, 84, 104, 124, 144. Empty text gives a negative step, the
         ' loop does not run, and nothing is drawn.
         For D = 64 + D_Left To 144 + D_Left Step 78 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 24), Brushes.Black, D, 60)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 24), Brushes.Black, D, 60)
             V_D = V_D + 1
         Next
 
@@ -122,7 +122,7 @@ Partial Public Class FrmMain
         ' This is a 19 mm span. With 3 characters the step is 9, so x = 35, 44, 53. Because the
         ' step is rounded, the number of positions can differ from the number of characters.
         For D = 35 + D_Left To 54 + D_Left Step 18 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 96)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 96)
             V_D = V_D + 1
 
         Next
@@ -145,7 +145,7 @@ Partial Public Class FrmMain
         End If
 
         For D = 35 + D_Left To 54 + D_Left Step 18 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 118)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 118)
             V_D = V_D + 1
 
         Next
@@ -168,7 +168,7 @@ Partial Public Class FrmMain
         End If
 
         For D = 35 + D_Left To 54 + D_Left Step 18 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 140)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 140)
             V_D = V_D + 1
 
         Next
@@ -191,7 +191,7 @@ Partial Public Class FrmMain
         End If
 
         For D = 35 + D_Left To 54 + D_Left Step 18 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 162)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 162)
             V_D = V_D + 1
 
         Next
@@ -215,7 +215,7 @@ Partial Public Class FrmMain
 
 
         For D = 35 + D_Left To 54 + D_Left Step 18 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 184)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 184)
             V_D = V_D + 1
 
         Next
@@ -239,7 +239,7 @@ Partial Public Class FrmMain
 
 
         For D = 33 + D_Left To 54 + D_Left Step 19 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 237)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 14), Brushes.Black, D, 237)
             V_D = V_D + 1
 
         Next
@@ -262,7 +262,7 @@ Partial Public Class FrmMain
         End If
 
         For D = 70 + D_Left To 89 + D_Left Step 16 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 12), Brushes.Black, D, 185)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 12), Brushes.Black, D, 185)
             V_D = V_D + 1
 
         Next
@@ -286,32 +286,32 @@ Partial Public Class FrmMain
 
 
         For D = 70 + D_Left To 89 + D_Left Step 16 / (Len(FF) - 1)
-            e.Graphics.DrawString(D_F(V_D), New System.Drawing.Font(D_FF, 12), Brushes.Black, D, 203)
+            PrtString(e.Graphics, D_F(V_D), New System.Drawing.Font(D_FF, 12), Brushes.Black, D, 203)
             V_D = V_D + 1
 
         Next
         '担当者用----------------------------------------------------------------------------
 
         '年号
-        e.Graphics.DrawString(txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 105 + D_Left, 185)
-        e.Graphics.DrawString("年", New System.Drawing.Font(D_FF, 12), Brushes.Black, 131 + D_Left, 185)
+        PrtString(e.Graphics, txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 105 + D_Left, 185)
+        PrtString(e.Graphics, "年", New System.Drawing.Font(D_FF, 12), Brushes.Black, 131 + D_Left, 185)
         '月日
-        e.Graphics.DrawString("月", New System.Drawing.Font(D_FF, 12), Brushes.Black, 153 + D_Left, 185)
-        e.Graphics.DrawString("日", New System.Drawing.Font(D_FF, 12), Brushes.Black, 174 + D_Left, 185)
+        PrtString(e.Graphics, "月", New System.Drawing.Font(D_FF, 12), Brushes.Black, 153 + D_Left, 185)
+        PrtString(e.Graphics, "日", New System.Drawing.Font(D_FF, 12), Brushes.Black, 174 + D_Left, 185)
 
         '施工日用----------------------------------------------------------------------------
 
         '年号
-        e.Graphics.DrawString(txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 105 + D_Left, 203)
-        e.Graphics.DrawString("年", New System.Drawing.Font(D_FF, 12), Brushes.Black, 131 + D_Left, 203)
+        PrtString(e.Graphics, txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 105 + D_Left, 203)
+        PrtString(e.Graphics, "年", New System.Drawing.Font(D_FF, 12), Brushes.Black, 131 + D_Left, 203)
         '月日
-        e.Graphics.DrawString("月", New System.Drawing.Font(D_FF, 12), Brushes.Black, 153 + D_Left, 203)
-        e.Graphics.DrawString("日", New System.Drawing.Font(D_FF, 12), Brushes.Black, 174 + D_Left, 203)
+        PrtString(e.Graphics, "月", New System.Drawing.Font(D_FF, 12), Brushes.Black, 153 + D_Left, 203)
+        PrtString(e.Graphics, "日", New System.Drawing.Font(D_FF, 12), Brushes.Black, 174 + D_Left, 203)
 
         ' The era and fiscal year are printed on the project number line at y = 96, left of TxtKou
         ' at x = 108.
-        e.Graphics.DrawString(txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 69 + D_Left, 96)
-        e.Graphics.DrawString(txtNendo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 96 + D_Left, 96)
+        PrtString(e.Graphics, txtNengo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 69 + D_Left, 96)
+        PrtString(e.Graphics, txtNendo.Text, New System.Drawing.Font(D_FF, 12), Brushes.Black, 96 + D_Left, 96)
         '-----------------------------------------------------------------------------------------
 
         '発注者、工事件名、場所、住所
@@ -333,7 +333,7 @@ Partial Public Class FrmMain
                 V_D = 1
             End If
         End If
-        e.Graphics.DrawString(TxtCoName.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 236 + V_D)
+        PrtString(e.Graphics, TxtCoName.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 236 + V_D)
 
         LblText.Text = TxtTitle.Text
         V_D = 0
@@ -345,7 +345,7 @@ Partial Public Class FrmMain
                 V_D = 1
             End If
         End If
-        e.Graphics.DrawString(TxtTitle.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 117 + V_D)
+        PrtString(e.Graphics, TxtTitle.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 117 + V_D)
         LblText.Text = TxtPlace.Text
         V_D = 0
         If LblText.Width < 330 Then
@@ -356,7 +356,7 @@ Partial Public Class FrmMain
                 V_D = 1
             End If
         End If
-        e.Graphics.DrawString(TxtPlace.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 139 + V_D)
+        PrtString(e.Graphics, TxtPlace.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 139 + V_D)
         LblText.Text = TxtAddress.Text
         V_D = 0
         If LblText.Width < 330 Then
@@ -367,7 +367,7 @@ Partial Public Class FrmMain
                 V_D = 1
             End If
         End If
-        e.Graphics.DrawString(TxtAddress.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 161 + V_D)
+        PrtString(e.Graphics, TxtAddress.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 161 + V_D)
         LblText.Text = TxtKou.Text
         V_D = 0
         ' This field has less room, so the limits are tighter. At 260 px, 16 - 60 / 20 = 13 pt.
@@ -379,7 +379,7 @@ Partial Public Class FrmMain
                 V_D = 1
             End If
         End If
-        e.Graphics.DrawString(TxtKou.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 108 + D_Left, 95 + V_D)
+        PrtString(e.Graphics, TxtKou.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 108 + D_Left, 95 + V_D)
         '-----------------------------------------------------------------------------------------
 
         LblText.Text = ""
@@ -396,37 +396,37 @@ Partial Public Class FrmMain
         For V_D = 0 To Len(TxtYear1.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtYear1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
+        PrtString(e.Graphics, TxtYear1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
 
         D = 127 + D_Left
         For V_D = 0 To Len(TxtYear2.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtYear2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
+        PrtString(e.Graphics, TxtYear2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
 
         D = 148 + D_Left
         For V_D = 0 To Len(TxtMonth1.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtMonth1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
+        PrtString(e.Graphics, TxtMonth1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
 
         D = 148 + D_Left
         For V_D = 0 To Len(TxtMonth2.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtMonth2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
+        PrtString(e.Graphics, TxtMonth2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
 
         D = 170 + D_Left
         For V_D = 0 To Len(TxtDate1.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtDate1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
+        PrtString(e.Graphics, TxtDate1.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 184)
 
         D = 170 + D_Left
         For V_D = 0 To Len(TxtDate2.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtDate2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
+        PrtString(e.Graphics, TxtDate2.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 202)
 
         'No.の年
         D = 92 + D_Left
@@ -435,13 +435,13 @@ Partial Public Class FrmMain
         For V_D = 0 To Len(TxtNoYear.Text)
             D = D - 2.5
         Next
-        e.Graphics.DrawString(TxtNoYear.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 95)
+        PrtString(e.Graphics, TxtNoYear.Text, New System.Drawing.Font(D_FF, 16), Brushes.Black, D, 95)
         '-----------------------------------------------------------------------------------------------------
 
         If D_HojoLine = 2 Then
             ' Binding marks are drawn only when D_HojoLine is 2. The arrow is at the sheet's left
             ' edge (x = 0 + D_Left), and the short ticks are at y = 65 and y = 224.
-            e.Graphics.DrawString("◀", New System.Drawing.Font("ＭＳ ゴシック", 9), Brushes.Black, 0 + D_Left, 142)
+            PrtString(e.Graphics, "◀", New System.Drawing.Font("ＭＳ ゴシック", 9), Brushes.Black, 0 + D_Left, 142)
             ' This 0.05 mm hairline keeps the marks faint. The pen is not reset afterwards because
             ' nothing else is drawn.
             myPen.Width = 0.05

@@ -62,7 +62,7 @@ Partial Public Class FrmMain
 					'ページ番号書く
                     If D_PagePrint = True Then
                         ' Example: D_CountStart 1 and PrtPage 1 print "P.1".
-                        e.Graphics.DrawString("P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+                        PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
                     End If
                     Cnt = 0
                     ' Two landscape frames 46 mm apart: 38 mm frame plus caption, with the caption
@@ -124,20 +124,20 @@ Partial Public Class FrmMain
                             If D_Blank = True Then
                                 ' Shown only for an empty slot. A slot whose file fails to load
                                 ' does not reach this branch.
-                                e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
+                                PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
                             End If
                         End If
                         ' The caption is drawn just above the title line (+39 against +42). Index
                         ' 8 selects which of the page's texts is shown.
                         RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                        e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
+                        PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
                         Cnt = Cnt + 1
                     Next 
 				Case 1 ' 38*52
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
 					'ページ番号書く
 					If D_PagePrint = True Then
-						e.Graphics.DrawString("P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = (0)
                     ' Two portrait frames 78 mm apart: 52 mm frame, caption line at +56, second
@@ -180,11 +180,11 @@ Partial Public Class FrmMain
                             End If
                         Else
                             If D_Blank = True Then
-                                e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
+                                PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
                             End If
                         End If
                         RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                        e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
+                        PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
                         Cnt = Cnt + 1
                     Next
 				' Landscape on top, portrait at +78, matching the portrait slot of layout 1.
@@ -192,7 +192,7 @@ Partial Public Class FrmMain
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
 					'ページ番号書く
 					If D_PagePrint = True Then
-						e.Graphics.DrawString("P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = (0)
                     Ypos = Y_Pos
@@ -228,11 +228,11 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
                         End If
                     End If
                     RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                    e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
+                    PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
                     Cnt = (1)
                     Ypos = Ypos + 78
                     e.Graphics.DrawRectangle(penBlack, X_Pos + 7, Ypos, 38, 52)
@@ -267,18 +267,18 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
                         End If
                     End If
                     RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                    e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
+                    PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
                 ' Portrait on top, landscape at +92, so its bottom at +130 lines up with the lower
                 ' portrait in layouts 1 and 2.
                 Case 3 ' 38*52 52*38
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
 					'ページ番号書く
 					If D_PagePrint = True Then
-						e.Graphics.DrawString("P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = 0
                     Ypos = Y_Pos
@@ -314,11 +314,11 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 25, Ypos + 23)
                         End If
                     End If
                     RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                    e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
+                    PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 53)
                     Cnt = 1
                     Ypos = Ypos + 92
                     e.Graphics.DrawRectangle(penBlack, X_Pos, Ypos, 52, 38)
@@ -353,11 +353,11 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontName, 8), Brushes.DimGray, X_Pos + 23, Ypos + 18)
                         End If
                     End If
                     RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
-                    e.Graphics.DrawString(RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
+                    PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
             End Select
 			' Checked before PrtPage advances, so LastPrtPage is the final page drawn even in the
 			' middle of a sheet. Leaving here keeps HasMorePages False and ends the job.

@@ -90,7 +90,7 @@ Partial Public Class FrmMain
                             ' 0.254 mm is one hundredth of an inch. The label height is scaled by
                             ' it to lift each character so its foot sits near baseline Ht. The
                             ' font is drawn one point smaller than the stored size.
-                            e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
+                            PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
                             Wcm = Wcm + LblText.Width * (59 / HH)
                         Next
                         Ht = Ht + 91
@@ -160,7 +160,7 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = 1
                                 LblText.Text = RTxtWord.SelectedText
                                 LblText.Font = RTxtWord.SelectionFont
-                                e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
+                                PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
                                 Wcm = Wcm + LblText.Width * (59 / WW)
                             Next
                             HH += 1
@@ -254,7 +254,7 @@ Partial Public Class FrmMain
                             If D_Blank = True Then
                                 ' The blank-slot text uses FontF, which holds D_TextF at this
                                 ' point.
-                                e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, j * 91 + 46)
+                                PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, j * 91 + 46)
                             End If
                         End If
                     Next
@@ -380,7 +380,7 @@ Partial Public Class FrmMain
                             End If
                         Else
                             If D_Blank = True Then
-                                e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, j * 128 + 73)
+                                PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, j * 128 + 73)
                             End If
                         End If
                         ' The frame is drawn after the white bands. If it were drawn earlier, the
@@ -452,7 +452,7 @@ Partial Public Class FrmMain
                             RTxtWord.SelectionLength = 1
                             LblText.Text = RTxtWord.SelectedText
                             LblText.Font = RTxtWord.SelectionFont
-                            e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
+                            PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
                             Wcm = Wcm + LblText.Width * (59 / HH)
                         Next
                         Ht = Ht + 128
@@ -507,7 +507,7 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = 1
                                 LblText.Text = RTxtWord.SelectedText
                                 LblText.Font = RTxtWord.SelectionFont
-                                e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
+                                PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
                                 Wcm = Wcm + LblText.Width * (59 / WW)
                             Next
                             HH += 1
@@ -578,7 +578,7 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 56)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 56)
                         End If
                     End If
                     If FilePath(1, PrtPage) <> "" Then
@@ -631,7 +631,7 @@ Partial Public Class FrmMain
                     Else
 
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 201)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 201)
                         End If
                     End If
                     ' WX is worked out again here because the photo blocks set it only when a
@@ -747,7 +747,7 @@ Partial Public Class FrmMain
                             RTxtWord.SelectionLength = 1
                             LblText.Text = RTxtWord.SelectedText
                             LblText.Font = RTxtWord.SelectionFont
-                            e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
+                            PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
                             Wcm = Wcm + LblText.Width * (59 / HH)
                         Next
                         Ht = Ht + 145
@@ -803,7 +803,7 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = 1
                                 LblText.Text = RTxtWord.SelectedText
                                 LblText.Font = RTxtWord.SelectionFont
-                                e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
+                                PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
                                 Wcm = Wcm + LblText.Width * (59 / WW)
                             Next
                             HH += 1
@@ -879,7 +879,7 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 73)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 73)
                         End If
                     End If
                     If FilePath(1, PrtPage) <> "" Then
@@ -924,7 +924,7 @@ Partial Public Class FrmMain
                         End If
                     Else
                         If D_Blank = True Then
-                            e.Graphics.DrawString(D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 218)
+                            PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 218)
                         End If
                     End If
 
@@ -1039,7 +1039,7 @@ Partial Public Class FrmMain
                             RTxtWord.SelectionLength = 1
                             LblText.Text = RTxtWord.SelectedText
                             LblText.Font = RTxtWord.SelectionFont
-                            e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
+                            PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, Ht - LblText.Height * 0.254)
                             Wcm = Wcm + LblText.Width * (59 / HH)
                         Next
                         Ht = Ht + 145
@@ -1095,7 +1095,7 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = 1
                                 LblText.Text = RTxtWord.SelectedText
                                 LblText.Font = RTxtWord.SelectionFont
-                                e.Graphics.DrawString(LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
+                                PrtString(e.Graphics, LblText.Text, New System.Drawing.Font(LblText.Font.Name, LblText.Font.Size - 1, LblText.Font.Style), New SolidBrush(RTxtWord.SelectionColor), Wcm + hoseiX - WX, it - LblText.Height * 0.254)
                                 Wcm = Wcm + LblText.Width * (59 / WW)
                             Next
                             HH += 1
@@ -1125,7 +1125,7 @@ Partial Public Class FrmMain
                         hoseiP = 29
                     End If
                 End If
-                e.Graphics.DrawString("- " & (D_CountStart + PrtPage - 1) & " -", New Font(FontF, 10), Brushes.Black, 185 + hoseiP, 277)
+                PrtString(e.Graphics, "- " & (D_CountStart + PrtPage - 1) & " -", New Font(FontF, 10), Brushes.Black, 185 + hoseiP, 277)
             End If
 
             ' On A3 with pages left, advance and run the second pass for the right half of the

@@ -1,0 +1,143 @@
+Imports System.Drawing.Printing
+
+''' <summary>
+''' Printing through the program's own menu to the cups-pdf printer (queue PDF, which writes each
+''' job as a PDF into ~/PDF), and the three print previews.
+''' </summary>
+Public Class PrintTests
+    Private Shared ReadOnly PdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+
+    ''' <summary>A two-page album with photos, titles, captions and a cover, put in as the photo
+    ''' buttons, the caption editor and the cover fields would.</summary>
+    Private Function StartAlbum() As FrmMain
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                main.TolNewFile.PerformClick()
+                MaxPage = 2
+                For p As Short = 1 To 2
+                    For s As Short = 0 To 1
+                        FilePath(s, p) = MakePhoto(Path.Combine(EnvPath, "photos", "p" & p & s & ".jpg"), 640, 480, If(s = 0, Color.Red, Color.Blue))
+                        PhotoTitle(s, p) = Rtf("Title" & p & s)
+                        TextData(s, p) = Rtf("Caption" & p & s)
+                        TextTmp(0, s, p) = TextData(s, p)
+                    Next
+                Next
+                main.TxtTitle.Text = "Bridge"
+                main.TxtCoName.Text = "SampleCo"
+            End Sub)
+        Return main
+    End Function
+
+    Private Function Rtf(ByVal text As String) As String
+        Using box As New RichTextBox
+            box.Text = text
+            Return box.Rtf
+        End Using
+    End Function
+
+    ''' <summary>The PDFs that cups-pdf writes after the queue has emptied.</summary>
+    Private Function PdfFiles() As String()
+        For i As Integer = 1 To 120
+            If ShellOutput("lpstat -o PDF").Trim() = "" Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Return If(Directory.Exists(PdfFolder), Directory.GetFiles(PdfFolder, "*.pdf"), New String() {})
+    End Function
+
+    Private Function ShellOutput(ByVal command As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("sh", "-c """ & command & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return output
+    End Function
+
+    <Fact>
+    Public Sub PrintsCoverIndexAndPagesToThePdfPrinter()
+        Dim main As FrmMain = StartAlbum()
+        Dim before As String() = PdfFiles()
+        Run(Sub()
+                ' The pages are previewed first, as a user does before printing.
+                Answer(Of PrintPreviewDialog)(Sub(f)
+                                                  Application.DoEvents()
+                                                  f.Close()
+                                              End Sub)
+                main.TolMainP.PerformClick()
+                Answer(Of FrmPrint)(Sub(f)
+                                        Assert.Equal("PDF", f.CmbPrinter.Text)
+                                        f.NumCopy.Value = 1
+                                        f.NumStart.Value = 1
+                                        f.NumLast.Value = 2
+                                        f.ChkCover.Checked = True
+                                        f.RdbIndexWith.Checked = True
+                                        f.BtnOK.PerformClick()
+                                    End Sub)
+                main.Mnu_Print.PerformClick()
+            End Sub)
+        ' The padded caption rows read back, as the page's caption boxes read them, as the caption
+        ' and blanks.
+        Using box As New RichTextBox
+            box.Rtf = TextTmp(0, 0, 1)
+            Assert.StartsWith("Caption10　", box.Text)
+        End Using
+        Dim made As String() = PdfFiles().Except(before).ToArray()
+        ' Cover, index and pages are three jobs: one sheet each for the cover and the index, and
+        ' the two album pages.
+        Dim words As String = String.Join("", made.Select(Function(f) ShellOutput("pdftotext -bbox '" & f & "' -")))
+        Assert.Equal(3, made.Length)
+        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(words, "<page ").Count)
+        Assert.Contains(">Bridge<", words)
+        Assert.Contains(">Title20<", words)
+        ' Captions stand in the right-hand column, 138 to 198 mm from the left (391 to 561 pt).
+        Dim x As Double = Text.RegularExpressions.Regex.Match(words, "xMin=""([0-9.]+)""[^>]*>Caption21<").Groups(1).Value
+        Assert.InRange(x, 390, 561)
+        Run(Sub()
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelPrintsNothing()
+        Dim main As FrmMain = StartAlbum()
+        Dim before As String() = PdfFiles()
+        Run(Sub()
+                Answer(Of FrmPrint)(Sub(f) f.BtnCxl.PerformClick())
+                main.TolPrint.PerformClick()
+                Assert.True(Cxl)
+            End Sub)
+        Assert.Equal(before, PdfFiles())
+        Run(Sub()
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewsShowCoverIndexAndPages()
+        Dim main As FrmMain = StartAlbum()
+        Dim pages As New List(Of Integer)
+        Dim count As Action(Of PrintPreviewDialog) = Sub(f)
+                                                          Dim c As New PreviewPrintController
+                                                          f.Document.PrintController = c
+                                                          f.Document.Print()
+                                                          pages.Add(c.GetPreviewPageInfo().Length)
+                                                          ' The first page is drawn on, not blank.
+                                                          Using b As New Bitmap(c.GetPreviewPageInfo()(0).Image)
+                                                              Assert.Contains(Enumerable.Range(0, b.Width * b.Height \ 97), Function(i) b.GetPixel(i * 97 Mod b.Width, i * 97 \ b.Width).GetBrightness() < 0.5)
+                                                          End Using
+                                                          f.Close()
+                                                      End Sub
+        Run(Sub()
+                Answer(count)
+                main.TolCoverP.PerformClick()
+                Answer(count)
+                main.TolIndexP.PerformClick()
+                Answer(count)
+                main.TolMainP.PerformClick()
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+        Assert.Equal({1, 1, 2}, pages)
+    End Sub
+
+End Class
