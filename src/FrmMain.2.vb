@@ -3,9 +3,9 @@ Imports System.IO
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Dim RTxtPhotoTitle1 As RichTextBox
-    Dim RTxtPhotoTitle2 As RichTextBox
-    Dim RTxtPhotoTitle3 As RichTextBox
+    Dim RTxtPhotoTitle1 As RoundTripRichTextBox
+    Dim RTxtPhotoTitle2 As RoundTripRichTextBox
+    Dim RTxtPhotoTitle3 As RoundTripRichTextBox
 
 #Region " Windows フォーム デザイナ で生成されたコード "
 
@@ -60,7 +60,7 @@ Partial Public Class FrmMain
             AddHandler Line3(i).Click, AddressOf Text3_Click
         Next
         For i As Integer = 0 To 7
-            Me.RTxtLabel1(i) = New System.Windows.Forms.RichTextBox()
+            Me.RTxtLabel1(i) = New RoundTripRichTextBox()
             Me.Controls.Add(Me.RTxtLabel1(i))
             ' Text rows are 21 px apart and start 2 px above their nominal top. Row i therefore
             ' spans 90+21i to 109+21i, ending exactly on ruling line Line1(i) at 109+21i. The
@@ -78,7 +78,7 @@ Partial Public Class FrmMain
 
             AddHandler Me.RTxtLabel1(i).Click, AddressOf Text1_Click
             'L2
-            Me.RTxtLabel2(i) = New System.Windows.Forms.RichTextBox()
+            Me.RTxtLabel2(i) = New RoundTripRichTextBox()
             Me.Controls.Add(Me.RTxtLabel2(i))
             Me.RTxtLabel2(i).Top = 304 + (21 * i) - 2
             Me.RTxtLabel2(i).Left = 372
@@ -92,7 +92,7 @@ Partial Public Class FrmMain
 
             AddHandler Me.RTxtLabel2(i).Click, AddressOf Text2_Click
             'L3
-            Me.RTxtLabel3(i) = New System.Windows.Forms.RichTextBox()
+            Me.RTxtLabel3(i) = New RoundTripRichTextBox()
             Me.Controls.Add(Me.RTxtLabel3(i))
             Me.RTxtLabel3(i).Top = 516 + (21 * i) - 2
             Me.RTxtLabel3(i).Left = 372
@@ -107,7 +107,7 @@ Partial Public Class FrmMain
             AddHandler Me.RTxtLabel3(i).Click, AddressOf Text3_Click
         Next
         '
-        Me.RTxtPhotoTitle1 = New System.Windows.Forms.RichTextBox()
+        Me.RTxtPhotoTitle1 = New RoundTripRichTextBox()
         Me.Controls.Add(Me.RTxtPhotoTitle1)
         Me.RTxtPhotoTitle1.Top = 58
         Me.RTxtPhotoTitle1.Left = 372
@@ -120,7 +120,7 @@ Partial Public Class FrmMain
         Me.RTxtPhotoTitle1.AutoSize = True
         AddHandler Me.RTxtPhotoTitle1.Click, AddressOf RTxtPhotoTitle1_Click
 
-        Me.RTxtPhotoTitle2 = New System.Windows.Forms.RichTextBox()
+        Me.RTxtPhotoTitle2 = New RoundTripRichTextBox()
         Me.Controls.Add(Me.RTxtPhotoTitle2)
         Me.RTxtPhotoTitle2.Top = 270
         Me.RTxtPhotoTitle2.Left = 372
@@ -134,7 +134,7 @@ Partial Public Class FrmMain
         Me.RTxtPhotoTitle2.AutoSize = True
         AddHandler Me.RTxtPhotoTitle2.Click, AddressOf RTxtPhotoTitle2_Click
 
-        Me.RTxtPhotoTitle3 = New System.Windows.Forms.RichTextBox()
+        Me.RTxtPhotoTitle3 = New RoundTripRichTextBox()
         Me.Controls.Add(Me.RTxtPhotoTitle3)
         Me.RTxtPhotoTitle3.Top = 482
         Me.RTxtPhotoTitle3.Left = 372

@@ -126,9 +126,9 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = i '一文字増やしながら選択してみる
                                 If RTxtWord.GetLineFromCharIndex(RTxtWord.SelectionLength) <> 0 Then '一行下に到達した場合、処理を分岐
                                     RTxtTemp.Rtf = RTxtWord.SelectedRtf
-                                    ' ck1 is reused here as a character index. It runs one past
-                                    ' the last character.
-                                    For ck1 = 0 To RTxtTemp.Text.Length
+                                    ' ck1 is reused here as a character index, up to the last
+                                    ' character.
+                                    For ck1 = 0 To RTxtTemp.Text.Length - 1
                                         RTxtTemp.SelectionStart = ck1
                                         RTxtTemp.SelectionLength = 1
                                         RTxtTemp.SelectionFont = cmbFontName

@@ -136,6 +136,20 @@ Partial Public Class FrmMain
 #End Region
 
 #Region "文章入力イベント"
+    ''' <summary>
+    ''' The caption rows and the titles drawn over the frames are disabled, so Windows hands a click
+    ''' on them to the frame below. Mono hands it to the form instead; this passes it on to the
+    ''' frame under the pointer.
+    ''' </summary>
+    Private Sub FrmMain_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
+        If TxtBox(0).Visible AndAlso TxtBox(0).Bounds.Contains(e.Location) Then Text1_Click(sender, e)
+        If TxtBox(1).Visible AndAlso TxtBox(1).Bounds.Contains(e.Location) Then Text2_Click(sender, e)
+        If TxtBox(2).Visible AndAlso TxtBox(2).Bounds.Contains(e.Location) Then Text3_Click(sender, e)
+        If TTxtBox(0).Visible AndAlso TTxtBox(0).Bounds.Contains(e.Location) Then RTxtPhotoTitle1_Click(sender, e)
+        If TTxtBox(1).Visible AndAlso TTxtBox(1).Bounds.Contains(e.Location) Then RTxtPhotoTitle2_Click(sender, e)
+        If TTxtBox(2).Visible AndAlso TTxtBox(2).Bounds.Contains(e.Location) Then RTxtPhotoTitle3_Click(sender, e)
+    End Sub
+
     Private Sub Text1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         RTxtBoxR1.HideSelection = False
         Refresh()
@@ -187,7 +201,7 @@ Partial Public Class FrmMain
     Private Sub RTxtPhotoTitle1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtPhotoTitleR1.LostFocus
         ' When focus moves to the font, size or style combo, or while TxtFont is set, the editor
         ' stays open and nothing is saved. This lets the toolbar format the selection.
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtPhotoTitleR1.Visible = False
         If PhotoTitle(0, Page) <> RTxtPhotoTitleR1.Rtf Then
             ChangeTag = "変更"
@@ -212,7 +226,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RTxtPhotoTitle2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtPhotoTitleR2.LostFocus
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtPhotoTitleR2.Visible = False
         If PhotoTitle(1, Page) <> RTxtPhotoTitleR2.Rtf Then
             ChangeTag = "変更"
@@ -236,7 +250,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RTxtPhotoTitle3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtPhotoTitleR3.LostFocus
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtPhotoTitleR3.Visible = False
         If PhotoTitle(2, Page) <> RTxtPhotoTitleR3.Rtf Then
             ChangeTag = "変更"
@@ -276,7 +290,7 @@ Partial Public Class FrmMain
             ' shortest prefix that ends the first line, as the control has wrapped or broken it.
             If RTxtPhotoTitle.GetLineFromCharIndex(RTxtPhotoTitle.SelectionLength) Then
                 RTxtTemp.Rtf = RTxtPhotoTitle.SelectedRtf
-                For StrLength2 = 0 To CShort(RTxtTemp.Text.Length)
+                For StrLength2 = 0 To CShort(RTxtTemp.Text.Length) - 1
                     RTxtTemp.SelectionStart = StrLength2
                     RTxtTemp.SelectionLength = 1
                     RTxtTemp.SelectionFont = New Font(RTxtTemp.SelectionFont.FontFamily, RTxtTemp.SelectionFont.Size, RTxtTemp.SelectionFont.Style)
@@ -318,7 +332,7 @@ Partial Public Class FrmMain
                 RTxtWord.SelectionLength = i
                 If RTxtWord.GetLineFromCharIndex(RTxtWord.SelectionLength) Then
                     RTxtTemp.Rtf = RTxtWord.SelectedRtf
-                    For StrLength2 = 0 To RTxtTemp.Text.Length
+                    For StrLength2 = 0 To RTxtTemp.Text.Length - 1
                         RTxtTemp.SelectionStart = StrLength2
                         RTxtTemp.SelectionLength = 1
                         RTxtTemp.SelectionFont = New Font(RTxtTemp.SelectionFont.FontFamily, RTxtTemp.SelectionFont.Size, RTxtTemp.SelectionFont.Style)
@@ -339,7 +353,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RTxtboxR1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtBoxR1.LostFocus
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtBoxR1.Visible = False
         If TextData(0, Page) <> RTxtBoxR1.Rtf Then
             ChangeTag = "変更"
@@ -365,7 +379,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RTxtboxR2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtBoxR2.LostFocus
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtBoxR2.Visible = False
         If TextData(1, Page) <> RTxtBoxR2.Rtf Then
             ChangeTag = "変更"
@@ -389,7 +403,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RTxtboxR3_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTxtBoxR3.LostFocus
-        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Then Exit Sub
+        If cmbStyle.Focused Or cmbSize.Focused Or cmbFont.Focused Or TxtFont Or ToolStrip2.ContainsFocus Then Exit Sub
         RTxtBoxR3.Visible = False
         If TextData(2, Page) <> RTxtBoxR3.Rtf Then
             ChangeTag = "変更"

@@ -128,15 +128,15 @@ Partial Class FrmMain
         Me.BtnDel2 = New System.Windows.Forms.Button
         Me.BtnDel3 = New System.Windows.Forms.Button
         Me.BtnPageDel = New System.Windows.Forms.Button
-        Me.RTxtPhotoTitleR1 = New System.Windows.Forms.RichTextBox
-        Me.RTxtPhotoTitleR2 = New System.Windows.Forms.RichTextBox
-        Me.RTxtPhotoTitleR3 = New System.Windows.Forms.RichTextBox
-        Me.RTxtBoxR1 = New System.Windows.Forms.RichTextBox
-        Me.RTxtBoxR2 = New System.Windows.Forms.RichTextBox
-        Me.RTxtBoxR3 = New System.Windows.Forms.RichTextBox
-        Me.RTxtWord = New System.Windows.Forms.RichTextBox
-        Me.RTxtTemp = New System.Windows.Forms.RichTextBox
-        Me.RTxtPhotoTitle = New System.Windows.Forms.RichTextBox
+        Me.RTxtPhotoTitleR1 = New RoundTripRichTextBox
+        Me.RTxtPhotoTitleR2 = New RoundTripRichTextBox
+        Me.RTxtPhotoTitleR3 = New RoundTripRichTextBox
+        Me.RTxtBoxR1 = New RoundTripRichTextBox
+        Me.RTxtBoxR2 = New RoundTripRichTextBox
+        Me.RTxtBoxR3 = New RoundTripRichTextBox
+        Me.RTxtWord = New RoundTripRichTextBox
+        Me.RTxtTemp = New RoundTripRichTextBox
+        Me.RTxtPhotoTitle = New RoundTripRichTextBox
         Me.TxtTmp2 = New System.Windows.Forms.TextBox
         Me.LblText = New System.Windows.Forms.Label
         Me.LblPage = New System.Windows.Forms.Label
@@ -430,9 +430,11 @@ Partial Class FrmMain
         'ToolStrip2
         '
         Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TolNewFile, Me.TolOpen, Me.TolSave, Me.ToolStripSeparator5, Me.TolPDFSave, Me.TolCoverP, Me.TolIndexP, Me.TolMainP, Me.TolPrint, Me.ToolStripSeparator6, Me.TolSetup, Me.TolAutoNo, Me.TolScreen, Me.ToolStripSeparator13, Me.cmbFont, Me.cmbSize, Me.cmbStyle, Me.ColorBox})
-        Me.ToolStrip2.Location = New System.Drawing.Point(0, 24)
+        Me.ToolStrip2.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolStrip2.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip2.Location = New System.Drawing.Point(140, 24)
         Me.ToolStrip2.Name = "ToolStrip2"
-        Me.ToolStrip2.Size = New System.Drawing.Size(1008, 25)
+        Me.ToolStrip2.Size = New System.Drawing.Size(700, 25)
         '
         'TolNewFile
         '
@@ -557,11 +559,12 @@ Partial Class FrmMain
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.None
+        Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BtnToppage, Me.BtnBack10, Me.BtnBackPage, Me.BtnNextpage, Me.BtnNext10, Me.BtnLastpage})
-        Me.ToolStrip1.Location = New System.Drawing.Point(0, 660)
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 24)
         Me.ToolStrip1.Name = "ToolStrip1"
-        Me.ToolStrip1.Size = New System.Drawing.Size(1008, 25)
+        Me.ToolStrip1.Size = New System.Drawing.Size(140, 25)
         '
         'BtnToppage
         '
@@ -2199,15 +2202,15 @@ Partial Class FrmMain
     Friend WithEvents btnUP2 As System.Windows.Forms.Button
     Friend WithEvents btnDown3 As System.Windows.Forms.Button
     Friend WithEvents btnUP3 As System.Windows.Forms.Button
-    Friend WithEvents RTxtBoxR1 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtPhotoTitleR1 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtBoxR2 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtBoxR3 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtPhotoTitleR2 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtPhotoTitleR3 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtTemp As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtWord As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtPhotoTitle As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtBoxR1 As RoundTripRichTextBox
+    Friend WithEvents RTxtPhotoTitleR1 As RoundTripRichTextBox
+    Friend WithEvents RTxtBoxR2 As RoundTripRichTextBox
+    Friend WithEvents RTxtBoxR3 As RoundTripRichTextBox
+    Friend WithEvents RTxtPhotoTitleR2 As RoundTripRichTextBox
+    Friend WithEvents RTxtPhotoTitleR3 As RoundTripRichTextBox
+    Friend WithEvents RTxtTemp As RoundTripRichTextBox
+    Friend WithEvents RTxtWord As RoundTripRichTextBox
+    Friend WithEvents RTxtPhotoTitle As RoundTripRichTextBox
     Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmbFont As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents cmbSize As System.Windows.Forms.ToolStripComboBox

@@ -8,9 +8,9 @@ Partial Public Class FrmMain
     ''' VB bounds are upper indices, so each of these arrays holds eight controls, 0 through 7; the
     ''' (2) arrays below hold three.
     ''' </summary>
-    Private RTxtLabel1(7) As System.Windows.Forms.RichTextBox
-    Private RTxtLabel2(7) As System.Windows.Forms.RichTextBox
-    Private RTxtLabel3(7) As System.Windows.Forms.RichTextBox
+    Private RTxtLabel1(7) As RoundTripRichTextBox
+    Private RTxtLabel2(7) As RoundTripRichTextBox
+    Private RTxtLabel3(7) As RoundTripRichTextBox
     Private Line1(7) As System.Windows.Forms.Label
     Private Line2(7) As System.Windows.Forms.Label
     Private Line3(7) As System.Windows.Forms.Label

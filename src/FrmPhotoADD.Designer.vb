@@ -24,8 +24,8 @@ Partial Class FrmPhotoADD
     Private Sub InitializeComponent()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
         Me.TextP = New System.Windows.Forms.Panel
-        Me.RTxtTemp = New System.Windows.Forms.RichTextBox
-        Me.RTxtWord = New System.Windows.Forms.RichTextBox
+        Me.RTxtTemp = New RoundTripRichTextBox
+        Me.RTxtWord = New RoundTripRichTextBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.GroupBox6 = New System.Windows.Forms.GroupBox
         Me.Button2 = New System.Windows.Forms.Button
@@ -42,7 +42,7 @@ Partial Class FrmPhotoADD
         Me.NoP = New System.Windows.Forms.Panel
         Me.lblRei = New System.Windows.Forms.Label
         Me.Label10 = New System.Windows.Forms.Label
-        Me.RTxtPhotoTitle = New System.Windows.Forms.RichTextBox
+        Me.RTxtPhotoTitle = New RoundTripRichTextBox
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.StartNum = New System.Windows.Forms.NumericUpDown
@@ -648,8 +648,8 @@ Partial Class FrmPhotoADD
     End Sub
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents TextP As System.Windows.Forms.Panel
-    Friend WithEvents RTxtTemp As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtWord As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtTemp As RoundTripRichTextBox
+    Friend WithEvents RTxtWord As RoundTripRichTextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
     Friend WithEvents Button2 As System.Windows.Forms.Button
@@ -666,7 +666,7 @@ Partial Class FrmPhotoADD
     Friend WithEvents NoP As System.Windows.Forms.Panel
     Friend WithEvents lblRei As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents RTxtPhotoTitle As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtPhotoTitle As RoundTripRichTextBox
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents StartNum As System.Windows.Forms.NumericUpDown

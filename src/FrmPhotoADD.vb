@@ -171,7 +171,7 @@ Public Class FrmPhotoADD
                 RTxtPhotoTitle.Text = txtMae.Text & StrConv(Ren.ToString, VbStrConv.Wide, 0) & txtAto.Text
             End If
 
-            For Cnt = 0 To RTxtPhotoTitle.Text.Length
+            For Cnt = 0 To RTxtPhotoTitle.Text.Length - 1
                 RTxtPhotoTitle.SelectionStart = Cnt
                 RTxtPhotoTitle.SelectionLength = 1
                 RTxtPhotoTitle.SelectionColor = RTxtPhotoTitle.SelectionColor
@@ -185,7 +185,6 @@ Public Class FrmPhotoADD
         End If
         If cbText.Checked = True Then
 
-            RTxtWord.Visible = False
 
             'テキスト貼り付け
             TextData(Btn_No, Page) = RTxtWord.Rtf
@@ -214,7 +213,7 @@ Public Class FrmPhotoADD
 
 
                         RTxtTemp.Rtf = RTxtWord.SelectedRtf
-                        For Rc = 0 To RTxtTemp.Text.Length
+                        For Rc = 0 To RTxtTemp.Text.Length - 1
                             RTxtTemp.SelectionStart = Rc
                             RTxtTemp.SelectionLength = 1
                             RTxtTemp.SelectionFont = New Drawing.Font(RTxtTemp.SelectionFont.FontFamily, _

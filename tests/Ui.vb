@@ -25,6 +25,9 @@ Public Module Ui
                                 marshal.CreateControl()
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
                                 AddHandler timer.Tick, AddressOf AnswerOpenDialogs
+                                ' An exception that escapes an event handler fails the test; without
+                                ' a handler Mono would end every message loop instead.
+                                AddHandler Application.ThreadException, Sub(s, e) unexpected = "unhandled exception: " & e.Exception.ToString()
                                 timer.Start()
                                 ready.Set()
                                 Application.Run()
