@@ -17,7 +17,7 @@ Public Class FrmImgDel
     ''' <summary>
     ''' DrawTemp and Temp2 are created under this folder.
     ''' </summary>
-    Private EnvPath As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "/WorkPhotoMaker" '格納パス
+    Private Shared EnvPath As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "/WorkPhotoMaker" '格納パス
 
     Private Sub BtnCxl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCxl.Click
         Cxl = True
@@ -542,7 +542,7 @@ Public Class FrmImgDel
     '----------------------------------------------------------------------------------
     'イメージの場所を変更して格納している為、引っ張ってくるパスの修正を行う
     '----------------------------------------------------------------------------------
-    Private Sub PhotoChange()
+    Friend Shared Sub PhotoChange()
 
         Dim Pagep As Short  'ページループ用　ｐａｇｅ
         Dim Btnn As Short   'ボタン選択用   ｂｔｎｎｏ

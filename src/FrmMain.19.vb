@@ -19,6 +19,10 @@ Partial Public Class FrmMain
         lblStatus.Text = "【データ入れ替えボタン】　現在のページのイメージ３と次ページのイメージ１のデータを入れ替えます。"
     End Sub
 
+    Private Sub btnDown1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown1.MouseEnter, btnUP2.MouseEnter
+        lblStatus.Text = "【データ入れ替えボタン】　イメージ１とイメージ２のデータを入れ替えます。"
+    End Sub
+
     Private Sub TrackBar_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar.MouseEnter
         lblStatus.Text = "【ページ移動バー】　バーをマウスで操作すると任意のページへ移動することができます。"
     End Sub

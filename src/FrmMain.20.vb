@@ -867,4 +867,82 @@ Partial Public Class FrmMain
 
     End Sub
 
+    '----------------------------------------------------------------------------------
+    'データ入れ替え
+    '----------------------------------------------------------------------------------
+    Private Sub btnUP1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUP1.Click
+        ' Slot 0 goes to the last slot of the previous page: slot 2 in layout 0, slot 1 otherwise.
+        If PageLayout(Page - 1) = 0 Then
+            DataChange(0, Page, 2, Page - 1)
+        Else
+            DataChange(0, Page, 1, Page - 1)
+        End If
+    End Sub
+
+    Private Sub btnDown1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown1.Click, btnUP2.Click
+        DataChange(0, Page, 1, Page)
+    End Sub
+
+    ''' <summary>
+    ''' Shared by btnDown2 and btnUP3, as their help text is. Slot 2 and btnUP3 are shown only in
+    ''' layout 0.
+    ''' </summary>
+    Private Sub btnDown2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown2.Click, btnUP3.Click
+        If PageLayout(Page) = 0 Then
+            DataChange(1, Page, 2, Page)
+        Else
+            DataChange(1, Page, 0, Page + 1)
+        End If
+    End Sub
+
+    Private Sub btnDown3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown3.Click
+        DataChange(2, Page, 0, Page + 1)
+    End Sub
+
+    ''' <summary>
+    ''' Exchanges every per-slot field of slot (A_BtnNo, A_Page) with slot (B_BtnNo, B_Page). The
+    ''' DrawTemp files then take the names of their new slots, and the current page is redrawn.
+    ''' </summary>
+    Private Sub DataChange(ByVal A_BtnNo As Short, ByVal A_Page As Short, ByVal B_BtnNo As Short, ByVal B_Page As Short)
+        Dim Storage As Short
+
+        DataSwap(FilePath(A_BtnNo, A_Page), FilePath(B_BtnNo, B_Page))
+        DataSwap(DrawPath(A_BtnNo, A_Page), DrawPath(B_BtnNo, B_Page))
+        DataSwap(DrawSize(A_BtnNo, A_Page), DrawSize(B_BtnNo, B_Page))
+        DataSwap(FileSize(A_BtnNo, A_Page), FileSize(B_BtnNo, B_Page))
+        DataSwap(TextData(A_BtnNo, A_Page), TextData(B_BtnNo, B_Page))
+        DataSwap(PhotoTitle(A_BtnNo, A_Page), PhotoTitle(B_BtnNo, B_Page))
+        DataSwap(TextLine(A_BtnNo, A_Page), TextLine(B_BtnNo, B_Page))
+        DataSwap(PhotoTurn(A_BtnNo, A_Page), PhotoTurn(B_BtnNo, B_Page))
+        DataSwap(Mamezu(A_BtnNo, A_Page), Mamezu(B_BtnNo, B_Page))
+        DataSwap(MamePath(A_BtnNo, A_Page), MamePath(B_BtnNo, B_Page))
+        DataSwap(MameSize(A_BtnNo, A_Page), MameSize(B_BtnNo, B_Page))
+        DataSwap(MameTurn(A_BtnNo, A_Page), MameTurn(B_BtnNo, B_Page))
+        DataSwap(PhotoCutSave(A_BtnNo, A_Page), PhotoCutSave(B_BtnNo, B_Page))
+        DataSwap(MameCutSave(A_BtnNo, A_Page), MameCutSave(B_BtnNo, B_Page))
+        DataSwap(PT_Change(A_BtnNo, A_Page), PT_Change(B_BtnNo, B_Page))
+        ' Rows 0 to 7 are the caption rows and 8 is the title.
+        For Storage = 0 To 8
+            DataSwap(TextTmp(Storage, A_BtnNo, A_Page), TextTmp(Storage, B_BtnNo, B_Page))
+            DataSwap(TextTmpF(Storage, A_BtnNo, A_Page), TextTmpF(Storage, B_BtnNo, B_Page))
+        Next Storage
+
+        'イメージデータの変更
+        FrmImgDel.PhotoChange()
+
+        ' PT_Change may differ between the two slots, so the layout is rebuilt too.
+        LayoutChange()
+        ImgCash()
+        PageReflesh()
+        ChangeTag = "変更"
+        Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & Path.GetFileNameWithoutExtension(PathName) & "  *"
+
+    End Sub
+
+    Private Sub DataSwap(Of T)(ByRef A As T, ByRef B As T)
+        Dim Wk As T = A
+        A = B
+        B = Wk
+    End Sub
+
 End Class
