@@ -1,2 +1,7 @@
-' Temporary empty shell that keeps the build green until its own issue lands.
-Public Class FrmAbout : Inherits Form : End Class
+''' <summary>
+''' The About box of Mnu_About_Click: the start dialog (FrmAboutStart) shown again, with the program's
+''' name, version and OK button.
+''' </summary>
+Public Class FrmAbout
+
+End Class

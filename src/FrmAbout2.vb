@@ -1,2 +1,7 @@
-' Temporary empty shell that keeps the build green until its own issue lands.
-Public Class FrmAbout2 : Inherits Form : End Class
+''' <summary>
+''' The About box that Mnu_About_Click shows in the SS edition: the same name, version and OK
+''' button as FrmAbout.
+''' </summary>
+Public Class FrmAbout2
+
+End Class

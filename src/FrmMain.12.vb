@@ -297,11 +297,30 @@ Partial Public Class FrmMain
     Private Sub Mnu_Regist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Regist.Click
         ' Only an exact match with the stored key counts as registered. Otherwise the key entry
         ' form opens.
-        If RegComp = "405100586-186-08" Then
+        If RegCheck(RegComp) Then
             MsgBox("ライセンスキーはすでに登録済みです。", MsgBoxStyle.Information, "ライセンス入力")
         Else
             Dim dA As New FrmPass
             dA.ShowDialog()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The program's one licence check: only an exact match with the registered key counts.
+    ''' Mnu_Regist_Click asks it about the stored key (RegComp), FrmPass about the key entered.
+    ''' </summary>
+    Friend Shared Function RegCheck(ByVal Key As String) As Boolean
+        Return Key = "405100586-186-08"
+    End Function
+
+    '登録コントロール
+    ''' <summary>
+    ''' Loads the licence key that FrmPass stored into RegComp. Without one RegComp stays empty,
+    ''' and Mnu_Regist_Click offers FrmPass.
+    ''' </summary>
+    Private Sub RegCon()
+        If File.Exists(EnvPath & "/regist.ini") Then
+            RegComp = File.ReadAllText(EnvPath & "/regist.ini").Trim
         End If
     End Sub
 

@@ -25,6 +25,8 @@ Partial Public Class FrmMain
 
     Public Sub New()
         InitializeComponent()
+        ' The help file ships beside the program; Mnu_Help_Click hands it to Help.ShowHelp.
+        HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "/help.html"
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
