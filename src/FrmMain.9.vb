@@ -283,7 +283,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(0, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False
@@ -300,7 +300,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(1, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False
@@ -318,7 +318,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(2, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False
