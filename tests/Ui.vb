@@ -97,6 +97,16 @@ Public Module Ui
         If left > 0 Then Throw New Exception(left & " expected dialog(s) never opened")
     End Sub
 
+    ''' <summary>Answers the next file or folder dialog, which Mono shows as a CommonDialog form,
+    ''' with handler (e.g. press its OK button).</summary>
+    Public Sub AnswerCommonDialog(ByVal handler As Action(Of Form))
+        answers.Add(Function(f As Form)
+                        If f.GetType().Name <> "DialogForm" Then Return False
+                        handler(f)
+                        Return True
+                    End Function)
+    End Sub
+
     ''' <summary>Answers the next modal form of type T with handler (on the UI thread).</summary>
     Public Sub Answer(Of T As Form)(ByVal handler As Action(Of T))
         answers.Add(Function(f As Form)
