@@ -509,6 +509,10 @@ Partial Public Class FrmMain
         LstFile.Clear()
         ImgView.Images.Clear()
         GroupBox1.Enabled = False
+        ' Mono drops the keys while no control has the focus, as after the folder dialog closes
+        ' with no window manager to hand it back; the list takes it, so that Esc reaches
+        ' FrmMain_KeyPress.
+        If Not ContainsFocus Then LstFile.Focus()
         Cxl = False
         TxtImage.Visible = False
         ' Any exception, such as an unreadable image, ends the listing with whatever has been

@@ -315,10 +315,11 @@ Partial Public Class FrmMain
         End If
     End Sub
     Private Sub LstFile_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LstFile.ItemDrag
-        ' The path is the folder box plus the focused item. It stays set until a drop with a
-        ' single selection clears it.
+        ' The path is the folder box plus the focused item. A drop on a slot reads it while
+        ' DoDragDrop runs; a drag that ends elsewhere must not leave it for the next drop.
         Dragpath = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
         LstFile.DoDragDrop(Dragpath, DragDropEffects.All)
+        Dragpath = ""
     End Sub
 
     Public Sub DragOpen()
