@@ -98,6 +98,8 @@ Partial Public Class FrmMain
                 RTxtBoxR3.SelectionColor = ColorBox.ForeColor
             End If
         End If
+        ' Mono does not give the focus back to the editor when the dialog closes, as Windows does.
+        If ActiveControl IsNot Nothing Then ActiveControl.Focus()
         TxtFont = False
     End Sub
 
@@ -294,7 +296,6 @@ Partial Public Class FrmMain
                 RTxtBoxR3.Focus()   'フォーカス
             End If
         Else
-            lblStatus.Text = "SelLength <> 0 :  " & SelLength
             For i = SelPosition To SelPosition + SelLength - 1
                 RTxtWord.SelectionStart = i ' 選択された開始位置
                 RTxtWord.SelectionLength = 1 ' 選択された長さ

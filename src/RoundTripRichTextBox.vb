@@ -19,12 +19,16 @@ Public Class RoundTripRichTextBox
         End Set
     End Property
 
+    ''' <summary>Setting it leaves the caret after the inserted text, as Windows does; Mono leaves it
+    ''' one short when it inserts at the end.</summary>
     Public Shadows Property SelectedRtf() As String
         Get
             Return Mend(MyBase.SelectedRtf, MyBase.SelectedText)
         End Get
         Set(ByVal value As String)
+            Dim rest As Integer = TextLength - SelectionStart - SelectionLength
             MyBase.SelectedRtf = value
+            [Select](TextLength - rest, 0)
         End Set
     End Property
 

@@ -1,0 +1,167 @@
+''' <summary>Titles and captions edited in place on the page.</summary>
+Public Class TextTests
+
+    Private Shared ReadOnly Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+
+    ''' <summary>Clicks the page where a user would, as Mono hands the click to the form.</summary>
+    Private Shared Sub ClickPage(ByVal main As FrmMain, ByVal x As Integer, ByVal y As Integer)
+        GetType(Form).GetMethod("OnMouseClick", Flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>A key typed into the focused control: its KeyDown, then its KeyPress.</summary>
+    Private Shared Sub Press(ByVal c As Control, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(c, {New KeyEventArgs(key)})
+        GetType(Control).GetMethod("OnKeyPress", Flags).Invoke(c, {New KeyPressEventArgs(ChrW(key))})
+    End Sub
+
+    ''' <summary>The plain text of an RTF value.</summary>
+    Private Shared Function Plain(ByVal rtf As String) As String
+        Using b As New RichTextBox
+            b.Rtf = If(rtf, "")
+            Return b.Text.TrimEnd(vbLf(0))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub CaptionTypedOnThePageIsSplitIntoRowsAtTheBoxWidth()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                Assert.True(main.RTxtBoxR1.Visible)
+                main.RTxtBoxR1.SelectedText = "工事写真の説明文です。日本語の長いキャプションを入力します。三行目まで続きます。"
+                Press(main.RTxtBoxR1, Keys.Escape)
+                Assert.False(main.RTxtBoxR1.Visible)
+                Assert.Equal({"工事写真の説明文です。日本語の長", "いキャプションを入力します。三行", "目まで続きます。", ""},
+                             Enumerable.Range(0, 4).Select(Function(k) Plain(TextTmp(k, 0, 1))))
+                Assert.Equal("galdatia - （無題）  *", main.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitleClosesOnEnterAndKeepsItsText()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 60)
+                Assert.True(main.RTxtPhotoTitleR1.Visible)
+                main.RTxtPhotoTitleR1.SelectedText = "写真番号１　基礎配筋状況"
+                Press(main.RTxtPhotoTitleR1, Keys.Enter)
+                Assert.False(main.RTxtPhotoTitleR1.Visible)
+                Assert.Equal("写真番号１　基礎配筋状況", Plain(PhotoTitle(0, 1)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarStyleSizeAndColourChangeTheSelectedText()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                main.RTxtBoxR1.SelectedText = "基礎工事 abc"
+                main.RTxtBoxR1.SelectAll()
+                main.cmbStyle.ComboBox.Focus()
+                main.cmbStyle.SelectedIndex = 2
+                main.cmbSize.ComboBox.Focus()
+                main.cmbSize.SelectedItem = "16"
+                AnswerCommonDialog(Sub(f)
+                                       Dim dialog = DirectCast(f.GetType().GetField("owner", Flags).GetValue(f), ColorDialog)
+                                       dialog.Color = Color.Red
+                                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                   End Sub)
+                main.ColorBox.PerformClick()
+                Assert.True(main.RTxtBoxR1.Visible)
+                main.RTxtBoxR1.Select(1, 1)
+                Assert.Equal(Color.Red.ToArgb(), main.RTxtBoxR1.SelectionColor.ToArgb())
+                Assert.True(main.RTxtBoxR1.SelectionFont.Bold)
+                Assert.Equal(16.0F, main.RTxtBoxR1.SelectionFont.Size)
+                main.TabCon.Focus()
+                Assert.Equal(16S, TextTmpF(0, 0, 1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ContextMenuCutsCopiesPastesDeletesSelectsAllAndUndoes()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                Dim box As RichTextBox = main.RTxtBoxR1
+                box.SelectedText = "掘削工事"
+                box.Select(0, 2)
+                main.MenuDel.PerformClick()
+                Assert.Equal("工事", box.Text.TrimEnd(vbLf(0)))
+                main.MenuUndo.PerformClick()
+                ' Mono's RichTextBox undoes the typing along with the delete.
+                Assert.NotEqual("工事", box.Text.TrimEnd(vbLf(0)))
+                box.Text = "掘削工事"
+                box.Select(0, 2)
+                main.MenuCopy.PerformClick()
+                box.Select(box.TextLength, 0)
+                main.MenuPaste.PerformClick()
+                Assert.Equal("掘削工事掘削", box.Text.TrimEnd(vbLf(0)))
+                box.Select(4, 2)
+                main.MenuCut.PerformClick()
+                Assert.Equal("掘削工事", box.Text.TrimEnd(vbLf(0)))
+                main.MenuAll.PerformClick()
+                Assert.Equal(box.TextLength, box.SelectionLength)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StockPhrasesAndTextsGoIntoTheCaption()
+        StartMain()
+        Dim ini As String = Path.Combine(EnvPath, "setup.ini")
+        Dim lines As List(Of String) = File.ReadAllLines(ini).ToList()
+        lines(lines.Count - 24) = "既設管撤去"
+        lines(lines.IndexOf("コメント終了サイン") - 1) = "施工状況を示す。"
+        File.WriteAllLines(ini, lines)
+        Dim main As FrmMain = StartMain(keepFiles:=True)
+        Run(Sub()
+                Assert.Equal("既設管撤去", main.MenuTan1.Text)
+                Assert.False(main.MenuTan2.Enabled)
+                ClickPage(main, 420, 130)
+                main.MenuTan1.PerformClick()
+                main.MenuText1.PerformClick()
+                Assert.Equal("既設管撤去施工状況を示す。", main.RTxtBoxR1.Text.TrimEnd(vbLf(0)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FiveRowsLeaveTheLastThreeRowsOff()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                main.MenuG5.PerformClick()
+                main.TabCon.Focus()
+                Assert.Equal(5S, TextLine(0, 1))
+                Assert.True(main.MenuG5.Checked)
+                Dim rows = DirectCast(GetType(FrmMain).GetField("RTxtLabel1", Flags).GetValue(main), RichTextBox())
+                Assert.Equal({True, True, True, True, True, False, False, False}, rows.Select(Function(r) r.Visible))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FontStyleGoesToEveryCaptionOfTheAlbum()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                main.BtnNext.PerformClick()
+                ClickPage(main, 420, 130)
+                main.RTxtBoxR1.SelectedText = "二頁目の説明"
+                main.TabCon.Focus()
+                main.BtnBack.PerformClick()
+                ClickPage(main, 420, 130)
+                main.cmbStyle.ComboBox.Focus()
+                main.cmbStyle.SelectedIndex = 2
+                main.cmbSize.ComboBox.Focus()
+                main.cmbSize.SelectedItem = "14"
+                AnswerMsgBox(DialogResult.Yes)
+                main.MenuFontStyle.PerformClick()
+                main.TabCon.Focus()
+                Assert.Equal(14S, TextTmpF(0, 0, 2))
+                Using b As New RichTextBox
+                    b.Rtf = TextData(0, 2)
+                    b.Select(0, 1)
+                    Assert.True(b.SelectionFont.Bold)
+                    Assert.Equal("二頁目の説明", b.Text.TrimEnd(vbLf(0)))
+                End Using
+            End Sub)
+    End Sub
+
+End Class
