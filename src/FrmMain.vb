@@ -24,6 +24,7 @@ Partial Public Class FrmMain
 #End Region
 
     Public Sub New()
+        MonoRtf()
         InitializeComponent()
     End Sub
 

@@ -39,6 +39,13 @@ Public Class FrmPhotoADD
         cmbSize.SelectedIndex = 4
         cmbStyle.SelectedIndex = 0
     End Sub
+    ''' <summary>
+    ''' Mono does not close a disabled form, and BtnOK_Click disables this one before it closes it.
+    ''' </summary>
+    Private Shadows Sub Close()
+        Me.Enabled = True
+        MyBase.Close()
+    End Sub
     Private Sub BtnCxl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCxl.Click
         Me.Close()
     End Sub
