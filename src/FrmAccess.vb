@@ -1,5 +1,7 @@
-' Temporary empty shell that keeps the build green until its own issue lands.
+''' <summary>
+''' Progress window shown while several photos are checked before the bulk import. The callers
+''' Show it, set its title, move P_Bar (0 to 100), Refresh it and Close it. It is TopMost, since
+''' the main window is made TopMost while it is shown.
+''' </summary>
 Public Class FrmAccess
-    Inherits Form
-    Public P_Bar As New ProgressBar
 End Class

@@ -825,6 +825,7 @@ Partial Public Class FrmMain
         ' LayoutChange runs after the flag is flipped so it lays out using the new value. Screen
         ' is hidden only after the layout is rebuilt.
         LayoutChange()
+        PageReflesh()
         Screen.Visible = False
         ChangeTag = "変更"
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & Path.GetFileNameWithoutExtension(PathName) & "  *"
@@ -843,6 +844,7 @@ Partial Public Class FrmMain
         End If
 
         LayoutChange()
+        PageReflesh()
         Screen.Visible = False
         ChangeTag = "変更"
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & Path.GetFileNameWithoutExtension(PathName) & "  *"
@@ -861,6 +863,7 @@ Partial Public Class FrmMain
         End If
 
         LayoutChange()
+        PageReflesh()
         Screen.Visible = False
         ChangeTag = "変更"
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & Path.GetFileNameWithoutExtension(PathName) & "  *"

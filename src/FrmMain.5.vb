@@ -699,9 +699,9 @@ Partial Public Class FrmMain
         ' again on failure.
         FilePath(Btn_No, Page) = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
 
+        PhotoTurn(Btn_No, Page) = 0
         Call ImgRead()
 
-        PhotoTurn(Btn_No, Page) = 0
         ChangeTag = "変更"
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & System.IO.Path.GetFileNameWithoutExtension(PathName) & "  *"
 

@@ -1126,7 +1126,6 @@ Partial Class FrmMain
         Me.BtnText1.Text = "文字"
         Me.BtnText1.Location = New System.Drawing.Point(2, 89)
         Me.BtnText1.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText1.Enabled = False
         '
         'btnPTChange1
         '
@@ -1194,7 +1193,6 @@ Partial Class FrmMain
         Me.BtnText2.Text = "文字"
         Me.BtnText2.Location = New System.Drawing.Point(2, 89)
         Me.BtnText2.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText2.Enabled = False
         '
         'btnPTChange2
         '
@@ -1262,7 +1260,6 @@ Partial Class FrmMain
         Me.BtnText3.Text = "文字"
         Me.BtnText3.Location = New System.Drawing.Point(2, 89)
         Me.BtnText3.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText3.Enabled = False
         '
         'btnPTChange3
         '
