@@ -45,19 +45,23 @@ Public Class FrmTextEdit
     ''' keeps the other two.
     ''' </summary>
     Private Sub Format_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFont.SelectionChangeCommitted, cmbSize.SelectionChangeCommitted, cmbStyle.SelectionChangeCommitted
-        Dim s As Integer = Edit.SelectionStart
-        Dim n As Integer = Edit.SelectionLength
+        Dim Rtb As RichTextBox = Edit
+        Dim s As Integer = Rtb.SelectionStart
+        Dim n As Integer = Rtb.SelectionLength
         Dim b As Integer = s
+        ' The combo boxes do not follow the selection while it moves over the characters.
+        Edit = Nothing
         Do
-            If n > 0 Then Edit.Select(b, 1)
-            Dim f As Font = Edit.SelectionFont
-            Edit.SelectionFont = New Font(If(sender Is cmbFont, cmbFont.SelectedItem.ToString, f.FontFamily.Name), _
+            If n > 0 Then Rtb.Select(b, 1)
+            Dim f As Font = Rtb.SelectionFont
+            Rtb.SelectionFont = New Font(If(sender Is cmbFont, cmbFont.SelectedItem.ToString, f.FontFamily.Name), _
                 If(sender Is cmbSize, CSng(cmbSize.SelectedItem), f.Size), _
                 If(sender Is cmbStyle, Styles(cmbStyle.SelectedIndex), f.Style))
             b = b + 1
         Loop While b < s + n
-        Edit.Select(s, n)
-        Edit.Focus()
+        Rtb.Select(s, n)
+        Edit = Rtb
+        Rtb.Focus()
     End Sub
 
     Private Sub ColorBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColorBox.Click

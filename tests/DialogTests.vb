@@ -82,11 +82,17 @@ Public Class DialogTests
                 Answer(Of FrmTextEdit)(Sub(f)
                                            f.RTxtPhotoTitle.Text = "基礎工事"
                                            f.RTxtWord.Text = caption
+                                           ' The title is set in 16 point, as choosing 16 in the size box does.
+                                           f.RTxtPhotoTitle.Focus()
+                                           f.RTxtPhotoTitle.SelectAll()
+                                           f.cmbSize.SelectedItem = "16"
+                                           GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbSize, {EventArgs.Empty})
                                            f.BtnOK.PerformClick()
                                        End Sub)
                 main.BtnText2.PerformClick()
                 Assert.Equal("変更", ChangeTag)
                 Assert.Equal("基礎工事", Field(main, "RTxtPhotoTitle2").Text.TrimEnd())
+                Assert.Equal(16S, TextTmpF(8, 1, 1))
                 ' The 30 characters wrap at the caption's width, so they fill more than one row
                 ' before the second paragraph starts its own.
                 Dim shown As String() = DirectCast(Field(main, "RTxtLabel2"), RichTextBox()).Select(Function(r) r.Text.TrimEnd()).ToArray()
