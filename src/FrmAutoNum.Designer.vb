@@ -34,7 +34,7 @@ Partial Class FrmAutoNum
         Me.rdbHan = New System.Windows.Forms.RadioButton
         Me.Label10 = New System.Windows.Forms.Label
         Me.lblRei = New System.Windows.Forms.Label
-        Me.RTxtPhotoTitle = New System.Windows.Forms.RichTextBox
+        Me.RTxtPhotoTitle = New RoundTripRichTextBox
         Me.BtnOK = New System.Windows.Forms.Button
         Me.BtnCxl = New System.Windows.Forms.Button
         CType(Me.StartNum, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -224,7 +224,7 @@ Partial Class FrmAutoNum
     Friend WithEvents rdbHan As System.Windows.Forms.RadioButton
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents lblRei As System.Windows.Forms.Label
-    Friend WithEvents RTxtPhotoTitle As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtPhotoTitle As RoundTripRichTextBox
     Friend WithEvents BtnOK As System.Windows.Forms.Button
     Friend WithEvents BtnCxl As System.Windows.Forms.Button
 End Class

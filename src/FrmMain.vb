@@ -24,7 +24,6 @@ Partial Public Class FrmMain
 #End Region
 
     Public Sub New()
-        MonoRtf()
         InitializeComponent()
         ' The help file ships beside the program; Mnu_Help_Click hands it to Help.ShowHelp.
         HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "/help.html"

@@ -23,10 +23,10 @@ Partial Class FrmTextEdit
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
-        Me.RTxtPhotoTitle = New System.Windows.Forms.RichTextBox
+        Me.RTxtPhotoTitle = New RoundTripRichTextBox
         Me.Label2 = New System.Windows.Forms.Label
-        Me.RTxtWord = New System.Windows.Forms.RichTextBox
-        Me.RTxtTemp = New System.Windows.Forms.RichTextBox
+        Me.RTxtWord = New RoundTripRichTextBox
+        Me.RTxtTemp = New RoundTripRichTextBox
         Me.Label8 = New System.Windows.Forms.Label
         Me.cmbFont = New System.Windows.Forms.ComboBox
         Me.cmbSize = New System.Windows.Forms.ComboBox
@@ -194,10 +194,10 @@ Partial Class FrmTextEdit
 
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents RTxtPhotoTitle As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtPhotoTitle As RoundTripRichTextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents RTxtWord As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtTemp As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtWord As RoundTripRichTextBox
+    Friend WithEvents RTxtTemp As RoundTripRichTextBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents cmbFont As System.Windows.Forms.ComboBox
     Friend WithEvents cmbSize As System.Windows.Forms.ComboBox

@@ -9,7 +9,7 @@ Public Class FrmTextEdit
     ''' <summary>
     ''' The editor that the font, size, style and colour apply to; Nothing while OK splits them.
     ''' </summary>
-    Private Edit As RichTextBox
+    Private Edit As RoundTripRichTextBox
     Private ReadOnly Styles As FontStyle() = {FontStyle.Regular, FontStyle.Italic, FontStyle.Bold, FontStyle.Bold Or FontStyle.Italic}
 
     Private Sub FrmTextEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -45,7 +45,7 @@ Public Class FrmTextEdit
     ''' keeps the other two.
     ''' </summary>
     Private Sub Format_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFont.SelectionChangeCommitted, cmbSize.SelectionChangeCommitted, cmbStyle.SelectionChangeCommitted
-        Dim Rtb As RichTextBox = Edit
+        Dim Rtb As RoundTripRichTextBox = Edit
         Dim s As Integer = Rtb.SelectionStart
         Dim n As Integer = Rtb.SelectionLength
         Dim b As Integer = s
@@ -79,7 +79,7 @@ Public Class FrmTextEdit
         Edit = Nothing
         TextData(Btn_No, Page) = RTxtWord.Rtf
         ' A line break at the end gives the last row a line end for FirstRow to find.
-        For Each Rtb As RichTextBox In New RichTextBox() {RTxtPhotoTitle, RTxtWord}
+        For Each Rtb As RoundTripRichTextBox In New RoundTripRichTextBox() {RTxtPhotoTitle, RTxtWord}
             Rtb.Select(Rtb.TextLength, 0)
             Rtb.SelectedText = vbCrLf
         Next
@@ -96,7 +96,7 @@ Public Class FrmTextEdit
     ''' Takes the first row of Rtb, as Rtb wraps it, off Rtb and returns its RTF; MaxF gets the
     ''' largest point size on the row, at least 8. When Rtb is used up, the row is "" and 8.
     ''' </summary>
-    Private Function FirstRow(ByVal Rtb As RichTextBox, ByRef MaxF As Short) As String
+    Private Function FirstRow(ByVal Rtb As RoundTripRichTextBox, ByRef MaxF As Short) As String
         Dim i, c As Integer
         MaxF = 8
         For i = 1 To Rtb.Text.Length
