@@ -825,7 +825,6 @@ Partial Public Class FrmMain
         ' LayoutChange runs after the flag is flipped so it lays out using the new value. Screen
         ' is hidden only after the layout is rebuilt.
         LayoutChange()
-        ' The layout puts the caption rows back at eight; PageReflesh spaces them for TextLine.
         PageReflesh()
         Screen.Visible = False
         ChangeTag = "変更"

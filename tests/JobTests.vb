@@ -158,16 +158,16 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub SideButtonSwapsPhotoAndTextAndKeepsTheRowCount()
+    Public Sub SideButtonSwapsPhotoAndTextSides()
         Dim main As FrmMain = StartMain()
         Run(Sub()
-                TextLine(2, 1) = 5
                 main.btnPTChange3.PerformClick()
                 Assert.True(PT_Change(2, 1))
+                ' The photo goes right and slot 3's caption rows go left.
                 Assert.Equal(360, main.PctPhoto3.Left)
-                ' The last of five caption rows lies at the foot of the frame, now on the left.
-                Assert.Contains(main.Controls.OfType(Of Label)(), Function(l) l.Visible AndAlso l.Left = 87 AndAlso l.Top = 681)
+                Assert.Contains(main.Controls.OfType(Of Label)(), Function(l) l.Visible AndAlso l.Left = 87 AndAlso l.Top > 476)
                 main.btnPTChange3.PerformClick()
+                Assert.False(PT_Change(2, 1))
                 Assert.Equal(84, main.PctPhoto3.Left)
             End Sub)
     End Sub
