@@ -19,6 +19,10 @@ Partial Public Class FrmMain
         lblStatus.Text = "【データ入れ替えボタン】　現在のページのイメージ３と次ページのイメージ１のデータを入れ替えます。"
     End Sub
 
+    Private Sub btnDown1_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown1.MouseEnter, btnUP2.MouseEnter
+        lblStatus.Text = "【データ入れ替えボタン】　イメージ１とイメージ２のデータを入れ替えます。"
+    End Sub
+
     Private Sub TrackBar_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar.MouseEnter
         lblStatus.Text = "【ページ移動バー】　バーをマウスで操作すると任意のページへ移動することができます。"
     End Sub
@@ -94,6 +98,8 @@ Partial Public Class FrmMain
                 RTxtBoxR3.SelectionColor = ColorBox.ForeColor
             End If
         End If
+        ' Mono does not give the focus back to the editor when the dialog closes, as Windows does.
+        If ActiveControl IsNot Nothing Then ActiveControl.Focus()
         TxtFont = False
     End Sub
 
@@ -290,7 +296,6 @@ Partial Public Class FrmMain
                 RTxtBoxR3.Focus()   'フォーカス
             End If
         Else
-            lblStatus.Text = "SelLength <> 0 :  " & SelLength
             For i = SelPosition To SelPosition + SelLength - 1
                 RTxtWord.SelectionStart = i ' 選択された開始位置
                 RTxtWord.SelectionLength = 1 ' 選択された長さ

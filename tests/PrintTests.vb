@@ -29,7 +29,7 @@ Public Class PrintTests
     End Function
 
     Private Function Rtf(ByVal text As String) As String
-        Using box As New RichTextBox
+        Using box As New RoundTripRichTextBox
             box.Text = text
             Return box.Rtf
         End Using
@@ -75,7 +75,7 @@ Public Class PrintTests
             End Sub)
         ' The padded caption rows read back, as the page's caption boxes read them, as the caption
         ' and blanks.
-        Using box As New RichTextBox
+        Using box As New RoundTripRichTextBox
             box.Rtf = TextTmp(0, 0, 1)
             Assert.StartsWith("Caption10　", box.Text)
         End Using
