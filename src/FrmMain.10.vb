@@ -119,12 +119,38 @@ Partial Public Class FrmMain
             End If
         End If
 
+        FileWrite(tmpPathName, "ファイルチェック：wpf5")
+        ' The file holds the original photo in the photo list and the cut image in the cut list.
+        ' The swap above is undone, so a trimmed slot shows its cut image again.
+        For td = 0 To MdlMain.MaxPage
+            For Fncnt = 0 To 2
+                If MdlMain.PhotoCutSave(Fncnt, td) <> "" Then
+                    tmpltxt = MdlMain.FilePath(Fncnt, td)
+                    MdlMain.FilePath(Fncnt, td) = MdlMain.PhotoCutSave(Fncnt, td)
+                    MdlMain.PhotoCutSave(Fncnt, td) = tmpltxt
+                End If
+                If MdlMain.MameCutSave(Fncnt, td) <> "" Then
+                    tmpltxt = MdlMain.MamePath(Fncnt, td)
+                    MdlMain.MamePath(Fncnt, td) = MdlMain.MameCutSave(Fncnt, td)
+                    MdlMain.MameCutSave(Fncnt, td) = tmpltxt
+                End If
+            Next Fncnt
+        Next
+    End Sub
+
+    '写真帳ファイル書込（FileSave と FileSaveB が共用、FileCheck は1行目の形式）
+    Private Sub FileWrite(ByVal tmpPathName As String, ByVal FileCheck As String)
+        Dim GosubNo As Short
+        Dim objFnum As Short
+        Dim relativeUri As Uri
+        Dim Fncnt, Lemp As Short
+
         '写真帳ファイルオープン
         objFnum = FreeFile()    '書込用にオープン
         ' Output mode truncates an existing file at this path.
         FileOpen(objFnum, tmpPathName, OpenMode.Output)
         '書込データ
-        PrintLine(objFnum, "ファイルチェック：wpf5")    'あたり1行目、これがないとおなじようなProFでも写真帳と間違える。また5しか作成できない。
+        PrintLine(objFnum, FileCheck)    'あたり1行目、これがないとおなじようなProFでも写真帳と間違える。また5しか作成できない。
         '2
         PrintLine(objFnum, MaxPage)
         '3
@@ -341,6 +367,62 @@ Partial Public Class FrmMain
         ChangeTag = ""
         ' The title uses PathName, not tmpPathName, so it shows PathName's file name.
         Me.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
+    End Sub
+
+    '画像込み写真帳ファイル（.wpb）保存処理
+    ' The archive holds b_file.wpf at its root, in FileSave's layout with the tag wpf5b, the .wpb
+    ' path on line 15 and every path as a bare entry name. The files are stored under the
+    ' prefixes that the loader copies from: image (photos and sketches), drawP (drawings) and
+    ' CutIma (cut images).
+    Private Sub FileSaveB(ByVal tmpPathName As String)
+        Dim Keep() As Object = {FilePath.Clone(), MamePath.Clone(), DrawPath.Clone(), PhotoCutSave.Clone(), MameCutSave.Clone()}
+        Dim Entries As New Dictionary(Of String, String)
+        Dim EntryName = Function(Src As String, Name As String) As String
+                            If Src = "" Then Return ""
+                            Name = Name & Path.GetExtension(Src)
+                            Entries(Name) = Src
+                            Return Name
+                        End Function
+        Dim WpfTmp As String = Path.GetTempFileName()
+        Dim n, i As Short
+        Dim No, Cut As String
+        Try
+            For n = 1 To MaxPage
+                For i = 0 To 2
+                    No = n & "-" & (i + 1)
+                    ' A trimmed slot shows the cut image (FilePath) and keeps the original in
+                    ' PhotoCutSave; the file lists the original first, as FileSave does.
+                    If PhotoCutSave(i, n) <> "" Then
+                        Cut = PhotoCutSave(i, n)
+                        PhotoCutSave(i, n) = EntryName(FilePath(i, n), "CutImageP" & No)
+                        FilePath(i, n) = Cut
+                    End If
+                    FilePath(i, n) = EntryName(FilePath(i, n), "imageP" & No)
+                    If MameCutSave(i, n) <> "" Then
+                        Cut = MameCutSave(i, n)
+                        MameCutSave(i, n) = EntryName(MamePath(i, n), "CutImageM" & No)
+                        MamePath(i, n) = Cut
+                    End If
+                    MamePath(i, n) = EntryName(MamePath(i, n), "imageM" & No)
+                    DrawPath(i, n) = EntryName(DrawPath(i, n), "drawP" & No)
+                Next
+            Next
+            ' Bare names stay bare when made relative to PathName, which is the .wpb here.
+            FileWrite(WpfTmp, "ファイルチェック：wpf5b")
+        Finally
+            FilePath = Keep(0)
+            MamePath = Keep(1)
+            DrawPath = Keep(2)
+            PhotoCutSave = Keep(3)
+            MameCutSave = Keep(4)
+        End Try
+        Using Zip As New System.IO.Compression.ZipArchive(New FileStream(tmpPathName, FileMode.Create), System.IO.Compression.ZipArchiveMode.Create)
+            System.IO.Compression.ZipFileExtensions.CreateEntryFromFile(Zip, WpfTmp, "b_file.wpf")
+            For Each Entry As KeyValuePair(Of String, String) In Entries
+                System.IO.Compression.ZipFileExtensions.CreateEntryFromFile(Zip, Entry.Value, Entry.Key)
+            Next
+        End Using
+        File.Delete(WpfTmp)
     End Sub
 
 End Class

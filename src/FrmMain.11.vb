@@ -6,6 +6,43 @@ Partial Public Class FrmMain
 
 #Region "データロード"
     ''' <summary>
+    ''' Loads the album at PathName (a .wpf, or the b_file.wpf of an unpacked .wpb) and shows its
+    ''' first page. A file without one of the tags that Load_wpf4_5 reads leaves an untitled album.
+    ''' </summary>
+    Private Sub FileLoad()
+        Dim fn As Short = FreeFile()
+        Dim FileCheck As String = ""
+        Try
+            FileOpen(fn, PathName, OpenMode.Input)
+            If Not EOF(fn) Then FileCheck = LineInput(fn)
+        Catch ex As Exception
+        End Try
+        FileClose(fn)
+        Select Case FileCheck
+            Case "ファイルチェック：wpf4", "ファイルチェック：wpf4b", "ファイルチェック：wpf5", "ファイルチェック：wpf5b"
+                Load_wpf4_5()
+            Case Else
+                MsgBox("ファイル形式が異なるため読み込みできません", MsgBoxStyle.OkOnly, "読み込みエラー")
+                PathName = "（無題）"
+        End Select
+        ' The field handlers marked the album changed while it was read.
+        ChangeTag = ""
+        Me.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & " - " & Path.GetFileNameWithoutExtension(PathName)
+        If PathName = "（無題）" Then
+            PathNameB = ""
+            Exit Sub
+        End If
+        ' ImgExist checks the photos and sketches of the current Page.
+        For Page = 1 To MaxPage
+            ImgExist()
+        Next
+        Page = 1
+        ImgCash()
+        LayoutChange()
+        PageReflesh()
+    End Sub
+
+    ''' <summary>
     ''' Reads the project file at PathName strictly in order, field by field. Writer and reader must
     ''' keep the same sequence, since one extra or missing line shifts every later field.
     ''' </summary>
@@ -495,8 +532,8 @@ Partial Public Class FrmMain
             End If
 
             ' Every non-empty entry in the four path lists is rebased onto ImgTemp by file name
-            ' alone. This includes entries moved to DrawTemp above. Only files starting with
-            ' "image" are copied there.
+            ' alone, except the cut images that a trimmed slot shows from DrawTemp. Only files
+            ' starting with "image" are copied there.
             If System.IO.Path.GetExtension(wPathBase) = ".wpb" Then
                 'Tempから画像をコピー（PDF化の為）
                 FileNameBase = EnvPath & "/Temp"
@@ -511,13 +548,14 @@ Partial Public Class FrmMain
                 '格納ファイル名変更
                 For n = 0 To MaxPage
                     For i = 0 To 2
-                        If FilePath(i, n) <> "" Then
+                        ' A trimmed slot's FilePath is its cut image in DrawTemp, and stays there.
+                        If FilePath(i, n) <> "" And PhotoCutSave(i, n) = "" Then
                             FilePath(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(FilePath(i, n))
                         End If
                         If PhotoCutSave(i, n) <> "" Then
                             PhotoCutSave(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(PhotoCutSave(i, n))
                         End If
-                        If MamePath(i, n) <> "" Then
+                        If MamePath(i, n) <> "" And MameCutSave(i, n) = "" Then
                             MamePath(i, n) = EnvPath & "/ImgTemp/" & Path.GetFileName(MamePath(i, n))
                         End If
                         If MameCutSave(i, n) <> "" Then

@@ -192,6 +192,31 @@ Partial Public Class FrmMain
         End If
     End Sub
 
+    'ファイルを開く（Mnu_Open、TolOpen）
+    Private Sub FileOpen_Sub()
+        If ChangeTag = "変更" Then
+            Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+                Case MsgBoxResult.Yes
+                    Cxl = False
+                    FileUpdate()
+                    ' Nothing was saved, so the album stays open.
+                    If Cxl = True Then Cxl = False : Exit Sub
+                Case MsgBoxResult.Cancel
+                    Exit Sub
+            End Select
+        End If
+        Dim OpenFileDialog1 As New OpenFileDialog
+        OpenFileDialog1.Filter = FileFilter
+        OpenFileDialog1.FilterIndex = 1
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        ' The open album is cleared as File > New does, without asking again.
+        ChangeTag = ""
+        Mnu_NewFile_Click(Mnu_NewFile, EventArgs.Empty)
+        FindPath = ""
+        PathName = OpenFileDialog1.FileName
+        FileOpen_Path()
+    End Sub
+
 #End Region
 
 #Region "t@C"

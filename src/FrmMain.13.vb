@@ -32,6 +32,8 @@ Partial Public Class FrmMain
             End Select
 
         End If
+        ' A cancelled close leaves the album open with its settings and working folders.
+        If e.Cancel = True Then Exit Sub
 
         DelFile = EnvPath & "/setup.ini"
 

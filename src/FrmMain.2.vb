@@ -10,12 +10,6 @@ Partial Public Class FrmMain
 #Region " Windows フォーム デザイナ で生成されたコード "
 
     Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim ZipBufferBytes() As SByte
-        Dim ZipBytesRead As Integer
-        Dim ReadPath As String
-        Dim OutPath As String
-        Dim OutFilePath As String
-        Dim OutFileName As String
         '-------------------
         ' フォームサイズ設定
         '-------------------
@@ -413,78 +407,7 @@ Partial Public Class FrmMain
         MenuTanReload()
 
         If (PathName <> "") Then
-            ' The extension test is case-sensitive, so only lowercase ".wpf" and ".wpb" are
-            ' accepted. Any other spelling falls through to the format error.
-            If (Path.GetExtension(PathName) = ".wpf") Then '読み込み時拡張子が.wpfであれば
-                FileLoad()
-            Else
-                If (Path.GetExtension(PathName) = ".wpb") Then '読み込み時拡張子が.wpbであれば
-                    Try
-                        lblStatus.Text = "ファイル展開中．．．"
-
-                        Dim fis As New java.io.FileInputStream(PathName)
-                        Dim zis As New java.util.zip.ZipInputStream(fis)
-                        OutPath = EnvPath & "/Temp"
-
-                        While True
-                            Dim ze As java.util.zip.ZipEntry = zis.getNextEntry()
-                            If ze Is Nothing Then
-                                Exit While
-                            End If
-                            ' Directory entries are not created here; each file entry creates its
-                            ' own folder chain at 430 instead.
-                            If ze.isDirectory() Then
-                            Else
-                                OutFileName = System.IO.Path.GetFileName(ze.getName())
-                                OutFilePath = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
-                                ReadPath = System.IO.Path.Combine(OutFilePath, OutFileName)
-                                ' Entries whose names would land outside the Temp folder are
-                                ' skipped without any message, so extraction goes on with the next
-                                ' entry.
-                                If IsInsideFolder(OutPath, ReadPath) Then
-                                    System.IO.Directory.CreateDirectory(OutFilePath)
-
-                                    Dim fos As New java.io.FileOutputStream(ReadPath)
-                                    ' The J# stream API reads into SByte arrays. Each copy uses an
-                                    ' 8192-byte buffer.
-                                    ReDim ZipBufferBytes(8191)
-                                    Do While True
-                                        ZipBytesRead = zis.read(ZipBufferBytes, 0, ZipBufferBytes.Length())
-                                        ' read returns -1 at the end of the current entry, and
-                                        ' getNextEntry then moves to the next one.
-                                        If ZipBytesRead <= 0 Then
-                                            Exit Do
-                                        End If
-                                        fos.write(ZipBufferBytes, 0, ZipBytesRead)
-                                    Loop
-                                    fos.close()
-                                End If
-                            End If
-                        End While
-                        zis.close()
-                        fis.close()
-                        ' The archive must contain b_file.wpf at its root, because that extracted
-                        ' file is what gets loaded. The archive path is kept in PathNameB so the
-                        ' loaded document still knows where it came from.
-                        PathNameB = PathName
-                        PathName = EnvPath & "/Temp/b_file.wpf"
-                        lblStatus.Text = ""
-                        FileLoad()
-                    Catch ex As Exception
-                        MsgBox("【Visual J#2.0パッケージ】が正しくインストールされていない可能性があります。" & vbCr & "ヘルプファイルを参照の上、パッケージをインストールしてください。", MsgBoxStyle.Exclamation, "この機能を使用するには【Visual J#2.0パッケージ】が必要です。")
-                        PathName = "（無題）"
-                        ChangeTag = ""
-                        Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & _
-                            " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
-                    End Try
-                Else
-                    MsgBox("ファイル形式が異なるため読み込みできません", MsgBoxStyle.OkOnly, "読み込みエラー")
-                    PathName = "（無題）"
-                    ChangeTag = ""
-                    Me.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & _
-                        " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
-                End If
-            End If
+            FileOpen_Path()
 
         Else
             ' With no file argument the window title reads the assembly name followed by " -
@@ -495,6 +418,92 @@ Partial Public Class FrmMain
                 " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
         End If
 
+    End Sub
+
+
+    ''' <summary>
+    ''' Opens the album named by PathName, for the command line (FrmMain_Load) and for File > Open
+    ''' (FileOpen_Sub): a .wpf is loaded, a .wpb is first unpacked into EnvPath/Temp.
+    ''' </summary>
+    Private Sub FileOpen_Path()
+        Dim ZipBufferBytes() As SByte
+        Dim ZipBytesRead As Integer
+        Dim ReadPath As String
+        Dim OutPath As String
+        Dim OutFilePath As String
+        Dim OutFileName As String
+        ' The extension test is case-sensitive, so only lowercase ".wpf" and ".wpb" are
+        ' accepted. Any other spelling falls through to the format error.
+        If (Path.GetExtension(PathName) = ".wpf") Then '読み込み時拡張子が.wpfであれば
+            FileLoad()
+        Else
+            If (Path.GetExtension(PathName) = ".wpb") Then '読み込み時拡張子が.wpbであれば
+                Try
+                    lblStatus.Text = "ファイル展開中．．．"
+
+                    Dim fis As New java.io.FileInputStream(PathName)
+                    Dim zis As New java.util.zip.ZipInputStream(fis)
+                    OutPath = EnvPath & "/Temp"
+
+                    While True
+                        Dim ze As java.util.zip.ZipEntry = zis.getNextEntry()
+                        If ze Is Nothing Then
+                            Exit While
+                        End If
+                        ' Directory entries are not created here; each file entry creates its
+                        ' own folder chain at 430 instead.
+                        If ze.isDirectory() Then
+                        Else
+                            OutFileName = System.IO.Path.GetFileName(ze.getName())
+                            OutFilePath = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
+                            ReadPath = System.IO.Path.Combine(OutFilePath, OutFileName)
+                            ' Entries whose names would land outside the Temp folder are
+                            ' skipped without any message, so extraction goes on with the next
+                            ' entry.
+                            If IsInsideFolder(OutPath, ReadPath) Then
+                                System.IO.Directory.CreateDirectory(OutFilePath)
+
+                                Dim fos As New java.io.FileOutputStream(ReadPath)
+                                ' The J# stream API reads into SByte arrays. Each copy uses an
+                                ' 8192-byte buffer.
+                                ReDim ZipBufferBytes(8191)
+                                Do While True
+                                    ZipBytesRead = zis.read(ZipBufferBytes, 0, ZipBufferBytes.Length())
+                                    ' read returns -1 at the end of the current entry, and
+                                    ' getNextEntry then moves to the next one.
+                                    If ZipBytesRead <= 0 Then
+                                        Exit Do
+                                    End If
+                                    fos.write(ZipBufferBytes, 0, ZipBytesRead)
+                                Loop
+                                fos.close()
+                            End If
+                        End If
+                    End While
+                    zis.close()
+                    fis.close()
+                    ' The archive must contain b_file.wpf at its root, because that extracted
+                    ' file is what gets loaded. The archive path is kept in PathNameB so the
+                    ' loaded document still knows where it came from.
+                    PathNameB = PathName
+                    PathName = EnvPath & "/Temp/b_file.wpf"
+                    lblStatus.Text = ""
+                    FileLoad()
+                Catch ex As Exception
+                    MsgBox("【Visual J#2.0パッケージ】が正しくインストールされていない可能性があります。" & vbCr & "ヘルプファイルを参照の上、パッケージをインストールしてください。", MsgBoxStyle.Exclamation, "この機能を使用するには【Visual J#2.0パッケージ】が必要です。")
+                    PathName = "（無題）"
+                    ChangeTag = ""
+                    Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & _
+                        " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
+                End Try
+            Else
+                MsgBox("ファイル形式が異なるため読み込みできません", MsgBoxStyle.OkOnly, "読み込みエラー")
+                PathName = "（無題）"
+                ChangeTag = ""
+                Me.Text = System.Reflection.Assembly.GetExecutingAssembly().GetName.Name & _
+                    " - " & System.IO.Path.GetFileNameWithoutExtension(PathName)
+            End If
+        End If
     End Sub
 
 #End Region

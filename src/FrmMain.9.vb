@@ -240,7 +240,7 @@ Partial Public Class FrmMain
 
     Private Sub TolNewFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolNewFile.Click
         '新規作成ボタンを押すと・・・
-        NewFile()
+        If Not NewFile() Then Exit Sub
 
         ' Reset after NewFile. "（無題）" marks an untitled album, and clearing ChangeTag removes the
         ' asterisk from the title.
@@ -332,6 +332,7 @@ Partial Public Class FrmMain
     Private Sub FileNewSave()
 
         ' 名前を付けて保存のダイアログボックスを表示
+        Dim BackPathName As String = PathName
         With SaveFileDialog1
             .Filter = "専用ﾌｧｲﾙ(*.wpf)|*.wpf"
             .Title = "名前を付けて保存（画像データは含めず保存）"
@@ -345,6 +346,7 @@ Partial Public Class FrmMain
             Dim Ans As DialogResult = .ShowDialog()
             If DialogResult.Cancel = Ans Then
                 Cxl = True
+                PathName = BackPathName
                 Exit Sub
             Else
                 ' [保存] ボタンをクリックしたとき
@@ -375,6 +377,7 @@ Partial Public Class FrmMain
     Private Sub FileNewSaveB()
 
         ' 名前を付けて保存のダイアログボックスを表示
+        Dim BackPathName As String = PathName
         With SaveFileDialog1
             .Filter = "専用ﾌｧｲﾙ(*.wpb)|*.wpb"
             .Title = "名前を付けて保存（画像データを含めて保存）"
@@ -395,6 +398,7 @@ Partial Public Class FrmMain
             Dim Ans As DialogResult = .ShowDialog()
             If DialogResult.Cancel = Ans Then
                 Cxl = True
+                PathName = BackPathName
                 Exit Sub
             Else
                 ' [保存] ボタンをクリックしたとき
