@@ -14,10 +14,6 @@ Public Class ExchangeTests
         Run(Sub()
                 MaxPage = 2
                 For s As Short = 0 To 2
-                    For k As Short = 0 To 8
-                        TextTmp(k, s, 1) = ""
-                        TextTmp(k, s, 2) = ""
-                    Next
                     PhotoTitle(s, 2) = Rtf("")
                     TextData(s, 2) = Rtf("")
                     FilePath(s, 1) = MakePhoto(Path.Combine(EnvPath, "photos", "abc"(s) & ".jpg"), 64, 48, Color.Red)

@@ -5,7 +5,6 @@ Public Class PreviewTests
     Private Shared Function PhotoInSlot1(ByVal photo As String) As FrmMain
         Dim main As FrmMain = StartMain()
         Run(Sub()
-                main.TolNewFile.PerformClick()
                 main.TxtFilePath.Text = Path.GetDirectoryName(photo)
                 Dim item = main.LstFile.Items.Add(Path.GetFileName(photo))
                 item.Focused = True
