@@ -1143,7 +1143,6 @@ Partial Class FrmMain
         Me.BtnDel1.Text = "消去"
         Me.BtnDel1.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel1.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel1.Enabled = False
         '
         'btnDown1
         '
@@ -1210,7 +1209,6 @@ Partial Class FrmMain
         Me.BtnDel2.Text = "消去"
         Me.BtnDel2.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel2.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel2.Enabled = False
         '
         'btnDown2
         '
@@ -1277,7 +1275,6 @@ Partial Class FrmMain
         Me.BtnDel3.Text = "消去"
         Me.BtnDel3.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel3.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel3.Enabled = False
         '
         'btnDown3
         '
