@@ -139,15 +139,24 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' The caption rows and the titles drawn over the frames are disabled, so Windows hands a click
     ''' on them to the frame below. Mono hands it to the form instead; this passes it on to the
-    ''' frame under the pointer.
+    ''' frame under the pointer. Mono also hands the form the release of a click that closed a
+    ''' dialog above it, so only a click pressed on the form counts.
     ''' </summary>
     Private Sub FrmMain_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
+        If Not FramePress Then Exit Sub
+        FramePress = False
         If TxtBox(0).Visible AndAlso TxtBox(0).Bounds.Contains(e.Location) Then Text1_Click(sender, e)
         If TxtBox(1).Visible AndAlso TxtBox(1).Bounds.Contains(e.Location) Then Text2_Click(sender, e)
         If TxtBox(2).Visible AndAlso TxtBox(2).Bounds.Contains(e.Location) Then Text3_Click(sender, e)
         If TTxtBox(0).Visible AndAlso TTxtBox(0).Bounds.Contains(e.Location) Then RTxtPhotoTitle1_Click(sender, e)
         If TTxtBox(1).Visible AndAlso TTxtBox(1).Bounds.Contains(e.Location) Then RTxtPhotoTitle2_Click(sender, e)
         If TTxtBox(2).Visible AndAlso TTxtBox(2).Bounds.Contains(e.Location) Then RTxtPhotoTitle3_Click(sender, e)
+    End Sub
+
+    Private FramePress As Boolean
+
+    Private Sub FrmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+        FramePress = True
     End Sub
 
     Private Sub Text1_Click(ByVal sender As Object, ByVal e As System.EventArgs)

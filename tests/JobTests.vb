@@ -140,6 +140,7 @@ Public Class JobTests
         Dim main As FrmMain = StartMain()
         Run(Sub()
                 ' A click on slot 1's caption frame opens its editor, whose menu holds 豆図.
+                Raise(main, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 78, 0, 0))
                 Raise(main, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 450, 150, 0))
                 Assert.True(main.RTxtBoxR1.Visible)
                 main.MenuMameYes.PerformClick()
