@@ -1129,7 +1129,6 @@ Partial Class FrmMain
         Me.BtnText1.Text = "文字"
         Me.BtnText1.Location = New System.Drawing.Point(2, 89)
         Me.BtnText1.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText1.Enabled = False
         '
         'btnPTChange1
         '
@@ -1144,7 +1143,6 @@ Partial Class FrmMain
         Me.BtnDel1.Text = "消去"
         Me.BtnDel1.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel1.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel1.Enabled = False
         '
         'btnDown1
         '
@@ -1197,7 +1195,6 @@ Partial Class FrmMain
         Me.BtnText2.Text = "文字"
         Me.BtnText2.Location = New System.Drawing.Point(2, 89)
         Me.BtnText2.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText2.Enabled = False
         '
         'btnPTChange2
         '
@@ -1212,7 +1209,6 @@ Partial Class FrmMain
         Me.BtnDel2.Text = "消去"
         Me.BtnDel2.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel2.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel2.Enabled = False
         '
         'btnDown2
         '
@@ -1265,7 +1261,6 @@ Partial Class FrmMain
         Me.BtnText3.Text = "文字"
         Me.BtnText3.Location = New System.Drawing.Point(2, 89)
         Me.BtnText3.Size = New System.Drawing.Size(76, 26)
-        Me.BtnText3.Enabled = False
         '
         'btnPTChange3
         '
@@ -1280,7 +1275,6 @@ Partial Class FrmMain
         Me.BtnDel3.Text = "消去"
         Me.BtnDel3.Location = New System.Drawing.Point(2, 147)
         Me.BtnDel3.Size = New System.Drawing.Size(76, 26)
-        Me.BtnDel3.Enabled = False
         '
         'btnDown3
         '
