@@ -3,7 +3,8 @@
 ''' after the padding has wrapped it onto a second line. Mono's RichTextBox loses a selection that
 ''' is shortened back across such a wrap: it comes out empty, and so does the padded text. Without
 ''' wrapping the selection holds, so a selection that fails is made again unwrapped; setting Rtf
-''' wraps the text again.
+''' wraps the text again. A title or caption row read with a line break at its end would never
+''' be padded, so the break that Mono reads from the last \par is dropped.
 ''' </summary>
 Public Class WrapSelectRichTextBox
     Inherits RoundTripRichTextBox
@@ -13,8 +14,14 @@ Public Class WrapSelectRichTextBox
             Return MyBase.Rtf
         End Get
         Set(ByVal value As String)
-            WordWrap = True
+            WordWrap = False
             MyBase.Rtf = value
+            ' Windows reads the last \par as the end of the text, Mono as a line break of its own.
+            If Text.EndsWith(vbLf) Then
+                Me.Select(TextLength - 1, 1)
+                SelectedText = ""
+            End If
+            WordWrap = True
         End Set
     End Property
 

@@ -1,4 +1,5 @@
 Imports System.Drawing.Printing
+Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' Printing through the program's own menu to the cups-pdf printer (queue PDF, which writes each
@@ -28,8 +29,9 @@ Public Class PrintTests
         Return main
     End Function
 
+    ''' <summary>RTF as a RichTextBox writes it, on Windows too: the text and a last \par.</summary>
     Private Function Rtf(ByVal text As String) As String
-        Using box As New RoundTripRichTextBox
+        Using box As New RichTextBox
             box.Text = text
             Return box.Rtf
         End Using
@@ -80,15 +82,15 @@ Public Class PrintTests
             Assert.StartsWith("Caption10　", box.Text)
         End Using
         Dim made As String() = PdfFiles().Except(before).ToArray()
-        ' Cover, index and pages are three jobs: one sheet each for the cover and the index, and
+        ' Cover, index and pages are three jobs: one sheet each for the cover and the index, then
         ' the two album pages.
-        Dim words As String = String.Join("", made.Select(Function(f) ShellOutput("pdftotext -bbox '" & f & "' -")))
-        Assert.Equal(3, made.Length)
-        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(words, "<page ").Count)
-        Assert.Contains(">Bridge<", words)
-        Assert.Contains(">Title20<", words)
-        ' Captions stand in the right-hand column, 138 to 198 mm from the left (391 to 561 pt).
-        Dim x As Double = Text.RegularExpressions.Regex.Match(words, "xMin=""([0-9.]+)""[^>]*>Caption21<").Groups(1).Value
+        Dim jobs As String() = made.Select(Function(f) ShellOutput("pdftotext -bbox '" & f & "' -")).OrderBy(Function(w) Regex.Matches(w, "<page ").Count).ToArray()
+        Assert.Equal({1, 1, 2}, jobs.Select(Function(w) Regex.Matches(w, "<page ").Count))
+        Assert.Contains(">Bridge<", jobs(0) & jobs(1))
+        ' On the pages a title keeps its letters together, and captions stand in the right-hand
+        ' column, 138 to 198 mm from the left (391 to 561 pt).
+        Assert.Contains(">Title20<", jobs(2))
+        Dim x As Double = Regex.Match(jobs(2), "xMin=""([0-9.]+)""[^>]*>Caption21<").Groups(1).Value
         Assert.InRange(x, 390, 561)
         Run(Sub()
                 AnswerMsgBox(DialogResult.No)
