@@ -1,11 +1,10 @@
 ''' <summary>
-''' A RichTextBox whose Rtf and SelectedRtf read back as they were written, for the captions and
+''' A RichTextBox whose Rtf and SelectedRtf read back as Windows reads them, for the captions and
 ''' titles that the program keeps as RTF. Mono's RichTextBox writes a character above U+007F as \'
-''' and its code in hex, which RTF readers, Mono's own among them, take as one byte and text, and
-''' it ends every piece with a paragraph mark, which reading adds as an empty line. Here such a
-''' character is written as \uN? and the last paragraph mark is dropped, as Windows writes them.
-''' Rtf = Nothing empties the box, and a one-line box with AutoSize takes its font's height, as on
-''' Windows, where Mono throws and keeps the height.
+''' and its code in hex, which RTF readers, Mono's own among them, take as one byte and text; here
+''' such a character is written as \uN?. Windows reads the paragraph mark that ends every RTF as the
+''' end of the text, Mono as one more line, and Rtf = Nothing empties the box where Mono throws; a
+''' one-line box with AutoSize takes its font's height; these are done here as Windows does them.
 ''' </summary>
 Public Class RoundTripRichTextBox
     Inherits System.Windows.Forms.RichTextBox
@@ -15,7 +14,7 @@ Public Class RoundTripRichTextBox
             Return Mend(MyBase.Rtf, MyBase.Text)
         End Get
         Set(ByVal value As String)
-            If value Is Nothing Then MyBase.Clear() Else MyBase.Rtf = value
+            If value Is Nothing Then MyBase.Clear() Else MyBase.Rtf = LastParagraphOff(value)
         End Set
     End Property
 
@@ -27,7 +26,7 @@ Public Class RoundTripRichTextBox
         End Get
         Set(ByVal value As String)
             Dim rest As Integer = TextLength - SelectionStart - SelectionLength
-            MyBase.SelectedRtf = value
+            MyBase.SelectedRtf = LastParagraphOff(value)
             [Select](TextLength - rest, 0)
         End Set
     End Property
@@ -36,6 +35,12 @@ Public Class RoundTripRichTextBox
         MyBase.OnFontChanged(e)
         If AutoSize AndAlso Not Multiline Then Height = PreferredHeight
     End Sub
+
+    Private Shared Function LastParagraphOff(ByVal rtf As String) As String
+        Dim last As Integer = rtf.LastIndexOf("\par")
+        If last >= 0 AndAlso rtf.Substring(last + 4).Trim() = "}" Then Return rtf.Remove(last, 4)
+        Return rtf
+    End Function
 
     ''' <summary>text holds the characters that rtf writes, in order, so each \' met in rtf is the
     ''' next character of text above U+007F, in as many hex digits as its code has.</summary>
@@ -62,9 +67,6 @@ Public Class RoundTripRichTextBox
             sb.Append(rtf(i))
             i += 1
         Loop
-        Dim s As String = sb.ToString()
-        Dim last As Integer = s.LastIndexOf("\par")
-        If last >= 0 AndAlso s.Substring(last + 4).Trim() = "}" Then s = s.Remove(last, 4)
-        Return s
+        Return sb.ToString()
     End Function
 End Class

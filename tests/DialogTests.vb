@@ -99,7 +99,7 @@ Public Class DialogTests
                 Dim last As Integer = Array.IndexOf(shown, "二段目")
                 Assert.True(last >= 2, String.Join("|", shown))
                 Assert.Equal(StrDup(30, "写"), String.Concat(shown.Take(last)))
-                Assert.Equal(caption, New RichTextBox With {.Rtf = TextData(1, 1)}.Text)
+                Assert.Equal(caption, New RoundTripRichTextBox With {.Rtf = TextData(1, 1)}.Text)
             End Sub)
     End Sub
 
