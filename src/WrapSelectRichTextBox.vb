@@ -3,8 +3,7 @@
 ''' after the padding has wrapped it onto a second line. Mono's RichTextBox loses a selection that
 ''' is shortened back across such a wrap: it comes out empty, and so does the padded text. Without
 ''' wrapping the selection holds, so a selection that fails is made again unwrapped; setting Rtf
-''' wraps the text again. A title or caption row read with a line break at its end would never
-''' be padded, so the break that Mono reads from the last \par is dropped.
+''' wraps the text again.
 ''' </summary>
 Public Class WrapSelectRichTextBox
     Inherits RoundTripRichTextBox
@@ -14,14 +13,8 @@ Public Class WrapSelectRichTextBox
             Return MyBase.Rtf
         End Get
         Set(ByVal value As String)
-            WordWrap = False
-            MyBase.Rtf = value
-            ' Windows reads the last \par as the end of the text, Mono as a line break of its own.
-            If Text.EndsWith(vbLf) Then
-                Me.Select(TextLength - 1, 1)
-                SelectedText = ""
-            End If
             WordWrap = True
+            MyBase.Rtf = value
         End Set
     End Property
 
