@@ -18,7 +18,8 @@ Public Class PrintTests
                 For p As Short = 1 To 2
                     For s As Short = 0 To 1
                         FilePath(s, p) = MakePhoto(Path.Combine(EnvPath, "photos", "p" & p & s & ".jpg"), 640, 480, If(s = 0, Color.Red, Color.Blue))
-                        PhotoTitle(s, p) = Rtf("Title" & p & s)
+                        ' A title closed with Enter keeps the line break under Mono.
+                        PhotoTitle(s, p) = Rtf("Title" & p & s & vbLf)
                         TextData(s, p) = Rtf("Caption" & p & s)
                         TextTmp(0, s, p) = TextData(s, p)
                     Next
