@@ -258,7 +258,9 @@ Partial Public Class FrmMain
         FileUpdate()
     End Sub
     Private Sub Mnu_PDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_PDFSave.Click
+        Dim ImgQ As Short = PrintImgQ
         PDF_Save()
+        PrintImgQ = ImgQ
     End Sub
     Private Sub Mnu_CoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_CoverP.Click
         Coverpreview()

@@ -57,6 +57,7 @@ Partial Public Class FrmMain
         Else
             D_PagePrint = True
         End If
+        D_CountStart = txtStartPage.Text
         ' PDF text uses only the Mincho or Gothic face chosen by the D_PDF settings. The
         ' per-character font names in the RTF are not carried over.
         MsgBox("テキスト出力において任意のフォント名、字飾りは反映されません。" & vbCrLf & vbCrLf & "※初期設定でフォント名を選択することが可能です。", MsgBoxStyle.Information, "PDF形式で出力")

@@ -222,7 +222,10 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub TolPDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TolPDFSave.Click
+        ' FrmPDFready leaves a pixel width in PrintImgQ; the print multiplier comes back after.
+        Dim ImgQ As Short = PrintImgQ
         PDF_Save()
+        PrintImgQ = ImgQ
     End Sub
 
 #End Region

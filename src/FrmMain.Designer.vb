@@ -134,7 +134,7 @@ Partial Class FrmMain
         Me.RTxtBoxR1 = New System.Windows.Forms.RichTextBox
         Me.RTxtBoxR2 = New System.Windows.Forms.RichTextBox
         Me.RTxtBoxR3 = New System.Windows.Forms.RichTextBox
-        Me.RTxtWord = New System.Windows.Forms.RichTextBox
+        Me.RTxtWord = New MonoRichTextBox
         Me.RTxtTemp = New System.Windows.Forms.RichTextBox
         Me.RTxtPhotoTitle = New System.Windows.Forms.RichTextBox
         Me.TxtTmp2 = New System.Windows.Forms.TextBox
@@ -2206,7 +2206,7 @@ Partial Class FrmMain
     Friend WithEvents RTxtPhotoTitleR2 As System.Windows.Forms.RichTextBox
     Friend WithEvents RTxtPhotoTitleR3 As System.Windows.Forms.RichTextBox
     Friend WithEvents RTxtTemp As System.Windows.Forms.RichTextBox
-    Friend WithEvents RTxtWord As System.Windows.Forms.RichTextBox
+    Friend WithEvents RTxtWord As MonoRichTextBox
     Friend WithEvents RTxtPhotoTitle As System.Windows.Forms.RichTextBox
     Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmbFont As System.Windows.Forms.ToolStripComboBox
