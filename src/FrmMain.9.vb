@@ -286,7 +286,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(0, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False
@@ -303,7 +303,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(1, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False
@@ -321,7 +321,7 @@ Partial Public Class FrmMain
         Frmprv1.ShowDialog()
 
         '画面の再表示
-        ImgRead()
+        If FilePath(2, Page) <> "" Then ImgRead()
         PageReflesh()
 
         MamePreview = False

@@ -3,10 +3,10 @@ Public Class PdfTests
     ''' <summary>Mono's save dialog is a form: the file name is typed into its name box and Save
     ''' is pressed, as a user does.</summary>
     Private Sub AnswerSaveDialog(ByVal file As String)
-        Answer(Of Form)(Sub(f)
-                            AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                            DirectCast(f.AcceptButton, Button).PerformClick()
-                        End Sub)
+        AnswerCommonDialog(Sub(f)
+                               AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               DirectCast(f.AcceptButton, Button).PerformClick()
+                           End Sub)
     End Sub
 
     ''' <summary>The RTF that the program's own scratch box writes for text.</summary>

@@ -25,6 +25,9 @@ Public Module Ui
                                 marshal.CreateControl()
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
                                 AddHandler timer.Tick, AddressOf AnswerOpenDialogs
+                                ' An exception that escapes an event handler fails the test; without
+                                ' a handler Mono would end every message loop instead.
+                                AddHandler Application.ThreadException, Sub(s, e) unexpected = "unhandled exception: " & e.Exception.ToString()
                                 timer.Start()
                                 ready.Set()
                                 Application.Run()
@@ -92,6 +95,16 @@ Public Module Ui
         If err IsNot Nothing Then Throw New Exception("on the UI thread: " & err.ToString(), err)
         If unexpected IsNot Nothing Then Throw New Exception(unexpected)
         If left > 0 Then Throw New Exception(left & " expected dialog(s) never opened")
+    End Sub
+
+    ''' <summary>Answers the next file or folder dialog, which Mono shows as a CommonDialog form,
+    ''' with handler (e.g. press its OK button).</summary>
+    Public Sub AnswerCommonDialog(ByVal handler As Action(Of Form))
+        answers.Add(Function(f As Form)
+                        If f.GetType().Name <> "DialogForm" Then Return False
+                        handler(f)
+                        Return True
+                    End Function)
     End Sub
 
     ''' <summary>Answers the next modal form of type T with handler (on the UI thread).</summary>
