@@ -322,9 +322,12 @@ Partial Public Class FrmMain
                 Loop While RTxtWord.GetLineFromCharIndex(RTxtWord.SelectionLength) = 0
                 ' Drops the last space added, which is the one that wrapped, keeping the text one
                 ' line long.
+                ' Mono empties a selection that ends where the line wraps: it is made unwrapped.
+                RTxtWord.WordWrap = False
                 RTxtWord.SelectionLength = RTxtWord.TextLength - 1
                 ' The padded title goes into slot 8 of TextTmp; PhotoTitle itself stays unpadded.
                 TextTmp(8, I, K) = RTxtWord.SelectedRtf
+                RTxtWord.WordWrap = True
 
                 For J = 0 To 7
                     ' Slots 0 to 7 are padded in place. Padded text gets one more space, which
@@ -336,8 +339,10 @@ Partial Public Class FrmMain
                         RTxtWord.SelectionStart = 0
                         RTxtWord.SelectionLength = RTxtWord.TextLength
                     Loop While RTxtWord.GetLineFromCharIndex(RTxtWord.SelectionLength) = 0
+                    RTxtWord.WordWrap = False
                     RTxtWord.SelectionLength = RTxtWord.TextLength - 1
                     TextTmp(J, I, K) = RTxtWord.SelectedRtf
+                    RTxtWord.WordWrap = True
 
                 Next
 

@@ -5,8 +5,7 @@
 ''' it ends every piece with a paragraph mark, which reading adds as an empty line. Here such a
 ''' character is written as \uN? and the last paragraph mark is dropped, as Windows writes them.
 ''' Rtf = Nothing empties the box, and a one-line box with AutoSize takes its font's height, as on
-''' Windows, where Mono throws and keeps the height. A selection that ends where a line wraps comes
-''' out empty under Mono; here it is made with wrapping off.
+''' Windows, where Mono throws and keeps the height.
 ''' </summary>
 Public Class RoundTripRichTextBox
     Inherits System.Windows.Forms.RichTextBox
@@ -26,18 +25,6 @@ Public Class RoundTripRichTextBox
         End Get
         Set(ByVal value As String)
             MyBase.SelectedRtf = value
-        End Set
-    End Property
-
-    Public Shadows Property SelectionLength() As Integer
-        Get
-            Return MyBase.SelectionLength
-        End Get
-        Set(ByVal value As Integer)
-            Dim wrap As Boolean = WordWrap
-            WordWrap = False
-            MyBase.SelectionLength = value
-            WordWrap = wrap
         End Set
     End Property
 
