@@ -5,7 +5,8 @@
 ''' it ends every piece with a paragraph mark, which reading adds as an empty line. Here such a
 ''' character is written as \uN? and the last paragraph mark is dropped, as Windows writes them.
 ''' Rtf = Nothing empties the box, and a one-line box with AutoSize takes its font's height, as on
-''' Windows, where Mono throws and keeps the height.
+''' Windows, where Mono throws and keeps the height. A text whose RTF ends with a paragraph mark,
+''' as a selected row with its line end does, reads without the empty line that Mono adds.
 ''' </summary>
 Public Class RoundTripRichTextBox
     Inherits System.Windows.Forms.RichTextBox
@@ -16,6 +17,10 @@ Public Class RoundTripRichTextBox
         End Get
         Set(ByVal value As String)
             If value Is Nothing Then MyBase.Clear() Else MyBase.Rtf = value
+            If MyBase.Text.EndsWith(vbLf) Then
+                MyBase.Select(MyBase.TextLength - 1, 1)
+                MyBase.SelectedText = ""
+            End If
         End Set
     End Property
 

@@ -9,11 +9,13 @@ Public Class PdfTests
                            End Sub)
     End Sub
 
-    ''' <summary>The RTF that the program's own scratch box writes for text.</summary>
-    Private Function Rtf(ByVal main As FrmMain, ByVal text As String) As String
-        main.RTxtWord.Text = text
-        Return main.RTxtWord.Rtf
-    End Function
+    ''' <summary>Types text into slot 1's title (y 60) or caption (y 130) as a user does: a click on
+    ''' the page opens the editor, and leaving it stores the text.</summary>
+    Private Sub TypeOnPage(ByVal main As FrmMain, ByVal y As Integer, ByVal editor As RichTextBox, ByVal text As String)
+        GetType(Form).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 420, y, 0)})
+        editor.SelectedText = text
+        main.TabCon.Focus()
+    End Sub
 
     ''' <summary>A cover and two photo pages, one with a Japanese caption, go out through the PDF
     ''' toolbar button; the page numbers start at the album's start page.</summary>
@@ -23,11 +25,10 @@ Public Class PdfTests
         Dim pdf As String = Path.Combine(EnvPath, "album.pdf")
         Run(Sub()
                 main.TolNewFile.PerformClick()
+                TypeOnPage(main, 60, main.RTxtPhotoTitleR1, "基礎工事")
+                TypeOnPage(main, 130, main.RTxtBoxR1, "鉄筋の配置状況")
                 FilePath(0, 1) = MakePhoto(Path.Combine(EnvPath, "p1.jpg"), 400, 300, Color.Red)
                 FilePath(1, 2) = MakePhoto(Path.Combine(EnvPath, "p2.jpg"), 300, 400, Color.Blue)
-                PhotoTitle(0, 1) = Rtf(main, "基礎工事")
-                TextData(0, 1) = Rtf(main, "鉄筋の配置状況")
-                TextTmp(0, 0, 1) = TextData(0, 1)
                 MaxPage = 2
                 main.TxtTitle.Text = "市道改良工事"
                 main.txtStartPage.Text = "5"
@@ -42,7 +43,7 @@ Public Class PdfTests
             End Sub)
         Dim text As String = PdfText(pdf)
         Assert.Equal(3, text.Count(Function(c) c = vbFormFeed))
-        Assert.Contains("鉄筋の配置状況", text)
+        Assert.Contains("基礎工事" & vbLf & "鉄筋の配置状況", text)
         Assert.Contains("-6-", text)
     End Sub
 
