@@ -10,9 +10,12 @@ Public Class PdfTests
     End Sub
 
     ''' <summary>Types text into slot 1's title (y 60) or caption (y 130) as a user does: a click on
-    ''' the page opens the editor, and leaving it stores the text.</summary>
+    ''' the page (pressed on a disabled row, which Mono hands to the form) opens the editor, and
+    ''' leaving it stores the text.</summary>
     Private Sub TypeOnPage(ByVal main As FrmMain, ByVal y As Integer, ByVal editor As RichTextBox, ByVal text As String)
-        GetType(Form).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 420, y, 0)})
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(Form).GetMethod("OnMouseDown", flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 48, 0, 0)})
+        GetType(Form).GetMethod("OnMouseClick", flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 420, y, 0)})
         editor.SelectedText = text
         main.TabCon.Focus()
     End Sub
