@@ -22,6 +22,9 @@ Public Class RoundTripRichTextBox
     ''' one short when it inserts at the end.</summary>
     Public Shadows Property SelectedRtf() As String
         Get
+            ' A selection that ends with a line end ends with that paragraph mark alone on Windows;
+            ' Mono adds one more where the selection reaches the end of the text.
+            If MyBase.SelectedText.EndsWith(vbLf) Then Return LastParagraphOff(Mend(MyBase.SelectedRtf, MyBase.SelectedText))
             Return Mend(MyBase.SelectedRtf, MyBase.SelectedText)
         End Get
         Set(ByVal value As String)
@@ -67,8 +70,6 @@ Public Class RoundTripRichTextBox
             sb.Append(rtf(i))
             i += 1
         Loop
-        ' Text that ends with a line end ends with that paragraph mark alone on Windows; Mono adds one.
-        If text.EndsWith(vbLf) Then Return LastParagraphOff(sb.ToString())
         Return sb.ToString()
     End Function
 End Class
