@@ -134,7 +134,7 @@ Partial Class FrmMain
         Me.RTxtBoxR1 = New RoundTripRichTextBox
         Me.RTxtBoxR2 = New RoundTripRichTextBox
         Me.RTxtBoxR3 = New RoundTripRichTextBox
-        Me.RTxtWord = New WrapSelectRichTextBox
+        Me.RTxtWord = New OneLineRichTextBox
         Me.RTxtTemp = New RoundTripRichTextBox
         Me.RTxtPhotoTitle = New RoundTripRichTextBox
         Me.TxtTmp2 = New System.Windows.Forms.TextBox
@@ -2203,7 +2203,7 @@ Partial Class FrmMain
     Friend WithEvents RTxtPhotoTitleR2 As RoundTripRichTextBox
     Friend WithEvents RTxtPhotoTitleR3 As RoundTripRichTextBox
     Friend WithEvents RTxtTemp As RoundTripRichTextBox
-    Friend WithEvents RTxtWord As WrapSelectRichTextBox
+    Friend WithEvents RTxtWord As OneLineRichTextBox
     Friend WithEvents RTxtPhotoTitle As RoundTripRichTextBox
     Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents cmbFont As System.Windows.Forms.ToolStripComboBox
