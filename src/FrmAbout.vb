@@ -3,5 +3,5 @@
 ''' name, version and OK button.
 ''' </summary>
 Public Class FrmAbout
-
+    Inherits FrmAboutStart
 End Class

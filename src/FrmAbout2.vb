@@ -3,5 +3,5 @@
 ''' button as FrmAbout.
 ''' </summary>
 Public Class FrmAbout2
-
+    Inherits FrmAbout
 End Class

@@ -78,7 +78,6 @@ Partial Class FrmMain
         Me.Label9 = New System.Windows.Forms.Label
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator
-        Me.ToolStripSeparator12 = New System.Windows.Forms.ToolStripSeparator
         Me.MenuText = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.CtxFilelist = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ImgView = New System.Windows.Forms.ImageList(Me.components)
@@ -946,7 +945,7 @@ Partial Class FrmMain
         '
         'CtxFilelist
         '
-        Me.CtxFilelist.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.拡大表示ToolStripMenuItem, Me.ToolStripSeparator7, Me.イメージ１へToolStripMenuItem, Me.イメージ２へToolStripMenuItem, Me.イメージ３へToolStripMenuItem, Me.ToolStripSeparator12})
+        Me.CtxFilelist.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.拡大表示ToolStripMenuItem, Me.ToolStripSeparator7, Me.イメージ１へToolStripMenuItem, Me.イメージ２へToolStripMenuItem, Me.イメージ３へToolStripMenuItem})
         Me.CtxFilelist.Name = "CtxFilelist"
         '
         '拡大表示ToolStripMenuItem
@@ -958,11 +957,6 @@ Partial Class FrmMain
         'ToolStripSeparator7
         '
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
-        '
-        'ToolStripSeparator12
-        '
-        Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
-        Me.ToolStripSeparator12.Visible = False
         '
         'イメージ１へToolStripMenuItem
         '
@@ -2305,5 +2299,4 @@ Partial Class FrmMain
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
 End Class
