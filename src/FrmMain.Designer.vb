@@ -1367,7 +1367,7 @@ Partial Class FrmMain
         Me.RTxtPhotoTitle.Text = ""
         Me.RTxtPhotoTitle.Location = New System.Drawing.Point(652, 460)
         Me.RTxtPhotoTitle.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.None
-        Me.RTxtPhotoTitle.Size = New System.Drawing.Size(274, 27)
+        Me.RTxtPhotoTitle.Size = New System.Drawing.Size(267, 27)
         Me.RTxtPhotoTitle.TabStop = False
         '
         'TxtTmp2
