@@ -5,15 +5,6 @@ Public Class AlbumTests
 
     Private ReadOnly Dir As String = Path.Combine(ConfigHome, "albums-" & Guid.NewGuid().ToString("N"))
 
-    ''' <summary>Answers the next file dialog as a user does: types the file name and presses
-    ''' its Save or Open button.</summary>
-    Private Sub AnswerFileDialog(ByVal file As String)
-        AnswerCommonDialog(Sub(f)
-                               AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                               f.AcceptButton.PerformClick()
-                           End Sub)
-    End Sub
-
     Private Shared Function Rtf(ByVal text As String) As String
         Using r As New RichTextBox With {.Text = text}
             Return r.Rtf
@@ -185,7 +176,7 @@ Public Class AlbumTests
                 Answer(Of PhotoOpenEr)(Sub(f)
                                            Assert.Equal(Path.Combine(Dir, "photos", "p1.jpg"), f.LblFileName.Text)
                                            AnswerFileDialog(Path.Combine(moved, "p1.jpg"))
-                                           f.BeginInvoke(New Action(AddressOf f.BtnFind.PerformClick))
+                                           f.BtnFind.PerformClick()
                                        End Sub)
                 Open(main, album)
                 ' The other photo and the sketch are found in the folder of the chosen one.

@@ -33,8 +33,7 @@ Public Class EditTests
     Private Shared Sub Choose(Of T As Form)(ByVal button As Button, ByVal choice As Func(Of T, RadioButton), Optional ByVal asks As Boolean = True)
         Answer(Of T)(Sub(f)
                          choice(f).Checked = True
-                         ' OK asks its question from outside the answering timer.
-                         f.BeginInvoke(New Action(AddressOf DirectCast(f.GetType().GetProperty("BtnOK", Flags).GetValue(f), Button).PerformClick))
+                         DirectCast(f.GetType().GetProperty("BtnOK", Flags).GetValue(f), Button).PerformClick()
                      End Sub)
         If asks Then AnswerMsgBox(DialogResult.Yes)
         button.PerformClick()
@@ -142,10 +141,7 @@ Public Class EditTests
                 Assert.False(main.IsDisposed)
                 D_SaveType = 1
                 AnswerMsgBox(DialogResult.Yes)
-                AnswerCommonDialog(Sub(f)
-                                       AllControls(f).OfType(Of ComboBox)().First(Function(b) b.Text = "site").Text = album
-                                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                                   End Sub)
+                AnswerFileDialog(album)
                 main.Close()
                 Assert.True(main.IsDisposed)
             End Sub)

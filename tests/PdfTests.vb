@@ -1,14 +1,5 @@
 Public Class PdfTests
 
-    ''' <summary>Mono's save dialog is a form: the file name is typed into its name box and Save
-    ''' is pressed, as a user does.</summary>
-    Private Sub AnswerSaveDialog(ByVal file As String)
-        AnswerCommonDialog(Sub(f)
-                               AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                               DirectCast(f.AcceptButton, Button).PerformClick()
-                           End Sub)
-    End Sub
-
     ''' <summary>Types text into slot 1's title (y 60) or caption (y 130) as a user does: a click on
     ''' the page (pressed on a disabled row, which Mono hands to the form) opens the editor, and
     ''' leaving it stores the text.</summary>
@@ -37,7 +28,7 @@ Public Class PdfTests
                 main.txtStartPage.Text = "5"
                 AnswerMsgBox(DialogResult.OK)
                 Answer(Of FrmPDFready)(Sub(f) f.BtnOK.PerformClick())
-                AnswerSaveDialog(pdf)
+                AnswerFileDialog(pdf)
                 AnswerMsgBox(DialogResult.OK)
                 main.TolPDFSave.PerformClick()
                 Assert.Equal(2, PrintImgQ)

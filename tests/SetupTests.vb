@@ -38,7 +38,7 @@ Public Class SetupTests
         Run(Sub()
                 Answer(Of FrmPass)(Sub(f)
                                        f.TxtKey.Text = "1234-5678-90"
-                                       f.BeginInvoke(New Action(AddressOf f.BtnOK.PerformClick))
+                                       f.BtnOK.PerformClick()
                                    End Sub)
                 AnswerMsgBox(DialogResult.OK)
                 Answer(Of FrmPass)(Sub(f) f.BtnCxl.PerformClick())

@@ -18,6 +18,8 @@ Public Module Ui
     Private Sub EnsureStarted()
         If marshal IsNot Nothing Then Return
         Directory.CreateDirectory(ConfigHome)
+        ' Mono's file dialogs start in the user's desktop folder, which a new machine may lack.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", ConfigHome)
         Dim ready As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
@@ -27,7 +29,7 @@ Public Module Ui
                                 AddHandler timer.Tick, AddressOf AnswerOpenDialogs
                                 ' An exception that escapes an event handler fails the test; without
                                 ' a handler Mono would end every message loop instead.
-                                AddHandler Application.ThreadException, Sub(s, e) unexpected = "unhandled exception: " & e.Exception.ToString()
+                                AddHandler Application.ThreadException, Sub(s, e) unexpected &= "unhandled exception: " & e.Exception.ToString()
                                 timer.Start()
                                 ready.Set()
                                 Application.Run()
@@ -55,13 +57,13 @@ Public Module Ui
                 End If
             Catch ex As Exception
                 answers.Remove(a)
-                unexpected = "answering " & top.GetType().Name & ": " & ex.ToString()
+                unexpected &= "answering " & top.GetType().Name & ": " & ex.ToString()
             End Try
         Next
         If waitedSince = Date.MaxValue Then waitedSince = Date.Now
         If (Date.Now - waitedSince).TotalSeconds > 5 Then
             ' Nobody expected this dialog: close it so that the test fails instead of hanging.
-            unexpected = "unexpected dialog " & top.GetType().Name & ": " & top.Text & " " & MessageText(top)
+            unexpected &= "unexpected dialog " & top.GetType().Name & ": " & top.Text & " " & MessageText(top) & vbLf
             top.DialogResult = DialogResult.Cancel
             top.Close()
             waitedSince = Date.MaxValue
@@ -93,8 +95,20 @@ Public Module Ui
                            answers.Clear()
                        End Sub)
         If err IsNot Nothing Then Throw New Exception("on the UI thread: " & err.ToString(), err)
-        If unexpected IsNot Nothing Then Throw New Exception(unexpected)
+        If unexpected IsNot Nothing Then Throw New Exception(unexpected & String.Join("|", Messages))
         If left > 0 Then Throw New Exception(left & " expected dialog(s) never opened")
+    End Sub
+
+    ''' <summary>Runs an answer after the timer's tick has returned: Mono fires no tick while one
+    ''' runs, so a dialog that the answer opens could otherwise be neither answered nor closed.</summary>
+    Private Sub Later(ByVal f As Form, ByVal answer As Action)
+        f.BeginInvoke(New Action(Sub()
+                                     Try
+                                         answer()
+                                     Catch ex As Exception
+                                         unexpected &= "answering " & f.GetType().Name & ": " & ex.ToString()
+                                     End Try
+                                 End Sub))
     End Sub
 
     ''' <summary>Answers the next file or folder dialog, which Mono shows as a CommonDialog form,
@@ -102,16 +116,25 @@ Public Module Ui
     Public Sub AnswerCommonDialog(ByVal handler As Action(Of Form))
         answers.Add(Function(f As Form)
                         If f.GetType().Name <> "DialogForm" Then Return False
-                        handler(f)
+                        Later(f, Sub() handler(f))
                         Return True
                     End Function)
+    End Sub
+
+    ''' <summary>Answers the next open or save dialog as a user does: the file name is typed into
+    ''' its name box and the dialog's OK (Open or Save) is pressed.</summary>
+    Public Sub AnswerFileDialog(ByVal file As String)
+        AnswerCommonDialog(Sub(f)
+                               AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                               DirectCast(f.AcceptButton, Button).PerformClick()
+                           End Sub)
     End Sub
 
     ''' <summary>Answers the next modal form of type T with handler (on the UI thread).</summary>
     Public Sub Answer(Of T As Form)(ByVal handler As Action(Of T))
         answers.Add(Function(f As Form)
                         If TypeOf f IsNot T Then Return False
-                        handler(DirectCast(f, T))
+                        Later(f, Sub() handler(DirectCast(f, T)))
                         Return True
                     End Function)
     End Sub
