@@ -76,26 +76,32 @@ Public Module Ui
         Return If(fi Is Nothing, "", CStr(fi.GetValue(f)))
     End Function
 
+    Private stuck As Boolean
+
     ''' <summary>Runs action on the UI thread and waits for it; the expected dialogs must all have
     ''' been answered by its end.</summary>
     Public Sub Run(ByVal action As Action)
         EnsureStarted()
+        If stuck Then Throw New TimeoutException("the UI thread is still in an earlier test")
         Dim err As Exception = Nothing
-        marshal.Invoke(Sub()
-                           unexpected = Nothing
-                           Try
-                               action()
-                           Catch ex As Exception
-                               err = ex
-                           End Try
-                       End Sub)
+        Dim done As IAsyncResult = marshal.BeginInvoke(Sub()
+                                                           unexpected = Nothing
+                                                           Try
+                                                               action()
+                                                           Catch ex As Exception
+                                                               err = ex
+                                                           End Try
+                                                       End Sub)
+        ' A test that never returns fails, and the later ones at once, instead of holding up the run.
+        stuck = Not done.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(3))
+        If stuck Then Throw New TimeoutException("the UI thread did not return")
         Dim left As Integer = 0
         marshal.Invoke(Sub()
                            left = answers.Count
                            answers.Clear()
                        End Sub)
         If err IsNot Nothing Then Throw New Exception("on the UI thread: " & err.ToString(), err)
-        If unexpected IsNot Nothing Then Throw New Exception(unexpected & String.Join("|", Messages))
+        If unexpected IsNot Nothing Then Throw New Exception(unexpected)
         If left > 0 Then Throw New Exception(left & " expected dialog(s) never opened")
     End Sub
 
