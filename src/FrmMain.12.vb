@@ -283,9 +283,7 @@ Partial Public Class FrmMain
         FileUpdate()
     End Sub
     Private Sub Mnu_PDFSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_PDFSave.Click
-        Dim ImgQ As Short = PrintImgQ
-        PDF_Save()
-        PrintImgQ = ImgQ
+        TolPDFSave_Click(sender, e)
     End Sub
     Private Sub Mnu_CoverP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_CoverP.Click
         Coverpreview()

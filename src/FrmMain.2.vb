@@ -451,7 +451,7 @@ Partial Public Class FrmMain
                             Exit While
                         End If
                         ' Directory entries are not created here; each file entry creates its
-                        ' own folder chain at 430 instead.
+                        ' own folder chain below instead.
                         If ze.isDirectory() Then
                         Else
                             OutFileName = System.IO.Path.GetFileName(ze.getName())
