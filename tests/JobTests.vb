@@ -2,11 +2,6 @@ Public Class JobTests
 
     Private Shared ReadOnly Photos As String = Path.Combine(ConfigHome, "jobs")
 
-    ''' <summary>Calls a control's protected On... event raiser, as a mouse, key or drop does.</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
     Private Shared Function Drop(ByVal file As String) As DragEventArgs
         Return New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
     End Function
@@ -140,8 +135,7 @@ Public Class JobTests
         Dim main As FrmMain = StartMain()
         Run(Sub()
                 ' A click on slot 1's caption frame opens its editor, whose menu holds 豆図.
-                Raise(main, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 78, 0, 0))
-                Raise(main, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 450, 150, 0))
+                ClickPage(main, 450, 150)
                 Assert.True(main.RTxtBoxR1.Visible)
                 main.MenuMameYes.PerformClick()
                 Assert.True(main.PctMame1.Visible)

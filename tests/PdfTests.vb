@@ -4,9 +4,7 @@ Public Class PdfTests
     ''' the page (pressed on a disabled row, which Mono hands to the form) opens the editor, and
     ''' leaving it stores the text.</summary>
     Private Sub TypeOnPage(ByVal main As FrmMain, ByVal y As Integer, ByVal editor As RichTextBox, ByVal text As String)
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        GetType(Form).GetMethod("OnMouseDown", flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 48, 0, 0)})
-        GetType(Form).GetMethod("OnMouseClick", flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, 420, y, 0)})
+        ClickPage(main, 420, y)
         editor.SelectedText = text
         main.TabCon.Focus()
     End Sub

@@ -18,7 +18,7 @@ Public Class PreviewTests
     Private Shared Sub Drag(ByVal c As Control, ByVal a As Point, ByVal b As Point)
         For Each s In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
             Dim p = If(s = "OnMouseDown", a, b)
-            GetType(Control).GetMethod(s, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+            Raise(c, s, New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
         Next
     End Sub
 

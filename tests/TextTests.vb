@@ -3,17 +3,10 @@ Public Class TextTests
 
     Private Shared ReadOnly Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
-    ''' <summary>Clicks the page where a user would, as Mono hands a click on a disabled row to the
-    ''' form: the press in the row's coordinates, then the click in the form's.</summary>
-    Private Shared Sub ClickPage(ByVal main As FrmMain, ByVal x As Integer, ByVal y As Integer)
-        GetType(Form).GetMethod("OnMouseDown", Flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, x - 372, 0, 0)})
-        GetType(Form).GetMethod("OnMouseClick", Flags).Invoke(main, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
-    End Sub
-
     ''' <summary>A key typed into the focused control: its KeyDown, then its KeyPress.</summary>
     Private Shared Sub Press(ByVal c As Control, ByVal key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", Flags).Invoke(c, {New KeyEventArgs(key)})
-        GetType(Control).GetMethod("OnKeyPress", Flags).Invoke(c, {New KeyPressEventArgs(ChrW(key))})
+        Raise(c, "OnKeyDown", New KeyEventArgs(key))
+        Raise(c, "OnKeyPress", New KeyPressEventArgs(ChrW(key)))
     End Sub
 
     ''' <summary>The plain text of an RTF value.</summary>

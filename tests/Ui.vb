@@ -155,6 +155,18 @@ Public Module Ui
                     End Function)
     End Sub
 
+    ''' <summary>Calls a control's protected On... event raiser, as a mouse, key or drop does.</summary>
+    Public Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Clicks the page where a user would, as Mono hands a click on a disabled row to the
+    ''' form: the press in the row's coordinates, then the click in the form's.</summary>
+    Public Sub ClickPage(ByVal main As FrmMain, ByVal x As Integer, ByVal y As Integer)
+        Raise(main, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x - 372, 0, 0))
+        Raise(main, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
     Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
