@@ -315,8 +315,12 @@ Partial Public Class FrmMain
 #Region "w"
     Private Sub Mnu_Help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Help.Click
         ' The help file is taken from HelpProvider1.HelpNamespace, so it must be set before this
-        ' menu is used.
-        System.Windows.Forms.Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.Topic)
+        ' menu is used. Mono's Help.ShowHelp shows nothing, so there xdg-open hands it to the browser.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Process.Start("xdg-open", """" & HelpProvider1.HelpNamespace & """")
+        Else
+            System.Windows.Forms.Help.ShowHelp(Me, HelpProvider1.HelpNamespace, HelpNavigator.Topic)
+        End If
     End Sub
 
     Private Sub Mnu_Regist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Regist.Click

@@ -25,8 +25,10 @@ Partial Public Class FrmMain
 
     Public Sub New()
         InitializeComponent()
-        ' The help file ships beside the program; Mnu_Help_Click hands it to Help.ShowHelp.
+        ' The help file ships beside the program; Mnu_Help_Click shows it.
         HelpProvider1.HelpNamespace = My.Application.Info.DirectoryPath & "/help.html"
+        ' The page toolbar sizes itself to its buttons' text; the main toolbar starts where it ends.
+        ToolStrip2.Left = ToolStrip1.Right
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
