@@ -699,6 +699,9 @@ Partial Public Class FrmMain
         ' again on failure.
         FilePath(Btn_No, Page) = TxtFilePath.Text & "/" & LstFile.FocusedItem.Text
 
+        ' A new image starts with no crop, no drawing and no rotation.
+        PhotoCutSave(Btn_No, Page) = ""
+        DrawPath(Btn_No, Page) = ""
         PhotoTurn(Btn_No, Page) = 0
         Call ImgRead()
 

@@ -26,7 +26,14 @@ Public Class FrmPreview
     Private Sub FrmPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CmbColor.SelectedIndex = 0
         Me.Text = "プレビュー - " & IO.Path.GetFileName(PreviewPath)
-        Src = LoadImage(PreviewPath)
+        Try
+            Src = LoadImage(PreviewPath)
+        Catch ex As Exception
+            ' As the program's own loaders answer a file that is no image (ImgRead).
+            MsgBox("未対応の形式です。", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "読み込みエラー")
+            Me.Close()
+            Exit Sub
+        End Try
         If PreviewBool2 = True Then
             ' A file that is not in the album yet is only looked at.
             For Each c As Control In New Control() {RdoDraw, RdoTrim, Label1, CmbColor, BtnClear, BtnCut, BtnUndo, BtnOK}

@@ -83,4 +83,30 @@ Public Class PreviewTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub APhotoThatReplacesADrawnAndTrimmedOneHasNeither()
+        Dim other = MakePhoto(Path.Combine(ConfigHome, "photos", "d.jpg"), 400, 300, Color.Green)
+        Dim main = PhotoInSlot1(MakePhoto(Path.Combine(ConfigHome, "photos", "c.jpg"), 400, 300, Color.Blue))
+        Run(Sub()
+                Answer(Of FrmPreview)(Sub(f)
+                                          Drag(f.PicView, New Point(100, 100), New Point(300, 200))
+                                          f.RdoTrim.Checked = True
+                                          Drag(f.PicView, New Point(110, 10), New Point(390, 200))
+                                          f.BtnCut.PerformClick()
+                                          f.BtnOK.PerformClick()
+                                      End Sub)
+                main.BtnView1.PerformClick()
+                Dim item = main.LstFile.Items.Add(Path.GetFileName(other))
+                item.Focused = True
+                item.Selected = True
+                AnswerMsgBox(DialogResult.Yes)
+                main.BtnImage1.PerformClick()
+                Assert.Equal(other, FilePath(0, 1))
+                Assert.Equal("", DrawPath(0, 1))
+                Assert.Equal("", PhotoCutSave(0, 1))
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+    End Sub
+
 End Class
