@@ -702,6 +702,7 @@ Partial Public Class FrmMain
         ' A new image starts with no crop, no drawing and no rotation.
         PhotoCutSave(Btn_No, Page) = ""
         DrawPath(Btn_No, Page) = ""
+        DrawSize(Btn_No, Page) = ""
         PhotoTurn(Btn_No, Page) = 0
         Call ImgRead()
 
