@@ -145,6 +145,9 @@ Partial Public Class FrmMain
     Private Sub FrmMain_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
         If Not FramePress Then Exit Sub
         FramePress = False
+        ' An open editor closes first, as its LostFocus closes it on Windows before the next one
+        ' opens; under Mono it would still be open, and be formatted, while the next one loads.
+        Focus()
         If TxtBox(0).Visible AndAlso TxtBox(0).Bounds.Contains(e.Location) Then Text1_Click(sender, e)
         If TxtBox(1).Visible AndAlso TxtBox(1).Bounds.Contains(e.Location) Then Text2_Click(sender, e)
         If TxtBox(2).Visible AndAlso TxtBox(2).Bounds.Contains(e.Location) Then Text3_Click(sender, e)

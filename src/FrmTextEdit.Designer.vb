@@ -85,7 +85,6 @@ Partial Class FrmTextEdit
         Me.RTxtTemp.TabIndex = 12
         Me.RTxtTemp.TabStop = False
         Me.RTxtTemp.Text = ""
-        Me.RTxtTemp.Visible = False
         '
         'Label8
         '

@@ -3,7 +3,8 @@
 ''' that PageReflesh and printing draw, split as TtxtReflesh and TxtReflesh of FrmMain split them,
 ''' and sets ChangeTag; Cancel changes nothing. The editors wrap at the widths of FrmMain's
 ''' RTxtPhotoTitle and RTxtWord, and are split while they are shown, since a hidden RichTextBox
-''' does not wrap under Mono.
+''' does not wrap under Mono. RTxtTemp, which takes each row, is shown too, just below the dialog's
+''' edge: hidden, it gives a row's last character the colour of the empty line after it.
 ''' </summary>
 Public Class FrmTextEdit
     ''' <summary>

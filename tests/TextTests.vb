@@ -46,6 +46,20 @@ Public Class TextTests
     End Sub
 
     <Fact>
+    Public Sub NewAlbumAfterACaptionWasTypedStartsEmpty()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                main.RTxtBoxR1.SelectedText = "capy"
+                main.TabCon.Focus()
+                AnswerMsgBox(DialogResult.No)
+                main.Mnu_NewFile.PerformClick()
+                Assert.Equal("galdatia - （無題）", main.Text)
+                Assert.Equal("", Plain(TextData(0, 1)))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ToolbarStyleSizeAndColourChangeTheSelectedText()
         Dim main As FrmMain = StartMain()
         Run(Sub()
@@ -69,6 +83,67 @@ Public Class TextTests
                 Assert.Equal(16.0F, main.RTxtBoxR1.SelectionFont.Size)
                 main.TabCon.Focus()
                 Assert.Equal(16S, TextTmpF(0, 0, 1))
+            End Sub)
+    End Sub
+
+    ''' <summary>Face, size and style of each character of an RTF value, as the page's boxes read it.</summary>
+    Private Shared Function Formats(ByVal rtf As String) As String()
+        Using b As New RoundTripRichTextBox
+            b.Rtf = rtf
+            Return Enumerable.Range(0, b.TextLength).Select(Function(i)
+                                                               b.Select(i, 1)
+                                                               Return b.SelectionFont.Name & " " & b.SelectionFont.Size & " " & b.SelectionFont.Style.ToString()
+                                                           End Function).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>A face other than the one the page's boxes start in.</summary>
+    Private Shared Function OtherFace(ByVal main As FrmMain) As String
+        Return main.cmbFont.Items.Cast(Of String)().First(Function(f) f <> main.RTxtBoxR1.Font.Name)
+    End Function
+
+    <Fact>
+    Public Sub FaceSizeAndStyleGoToTheSelectedWordOnly()
+        Dim main As FrmMain = StartMain()
+        Dim face As String = OtherFace(main)
+        Dim title As String = main.RTxtPhotoTitleR1.Font.Name
+        Dim plain As String = title & " 12 Regular"
+        Run(Sub()
+                ClickPage(main, 420, 60)
+                Dim box As RichTextBox = main.RTxtPhotoTitleR1
+                box.SelectedText = "Bold Title Two"
+                box.Select(11, 3)
+                main.cmbSize.ComboBox.Focus()
+                main.cmbSize.SelectedItem = "16"
+                box.Select(5, 5)
+                main.cmbFont.ComboBox.Focus()
+                main.cmbFont.SelectedItem = face
+                main.cmbSize.ComboBox.Focus()
+                main.cmbSize.SelectedItem = "18"
+                main.cmbStyle.ComboBox.Focus()
+                main.cmbStyle.SelectedIndex = 3
+                main.TabCon.Focus()
+            End Sub)
+        Assert.Equal(Enumerable.Repeat(plain, 5).Concat(Enumerable.Repeat(face & " 18 Bold, Italic", 5)).Concat({plain}).Concat(Enumerable.Repeat(title & " 16 Regular", 3)),
+                     Formats(PhotoTitle(0, 1)))
+    End Sub
+
+    <Fact>
+    Public Sub GoingFromOneOpenCaptionToAnotherChangesNeither()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 552)
+                main.RTxtBoxR3.SelectedText = "formwork"
+                main.RTxtBoxR3.SelectAll()
+                main.cmbFont.ComboBox.Focus()
+                main.cmbFont.SelectedItem = OtherFace(main)
+                main.TabCon.Focus()
+                ClickPage(main, 420, 340)
+                main.RTxtBoxR2.SelectedText = "concrete and rebar"
+                main.RTxtBoxR2.Select(13, 5)
+                ClickPage(main, 420, 552)
+                Assert.True(main.RTxtBoxR3.Visible)
+                Assert.Equal(1, Formats(TextData(1, 1)).Distinct().Count())
             End Sub)
     End Sub
 
