@@ -1,14 +1,5 @@
 Public Class PdfTests
 
-    ''' <summary>Types text into slot 1's title (y 60) or caption (y 130) as a user does: a click on
-    ''' the page (pressed on a disabled row, which Mono hands to the form) opens the editor, and
-    ''' leaving it stores the text.</summary>
-    Private Sub TypeOnPage(ByVal main As FrmMain, ByVal y As Integer, ByVal editor As RichTextBox, ByVal text As String)
-        ClickPage(main, 420, y)
-        editor.SelectedText = text
-        main.TabCon.Focus()
-    End Sub
-
     ''' <summary>A cover and two photo pages, one with a Japanese caption, go out through the PDF
     ''' toolbar button; the page numbers start at the album's start page.</summary>
     <Fact>

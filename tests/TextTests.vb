@@ -49,9 +49,7 @@ Public Class TextTests
     Public Sub NewAlbumAfterACaptionWasTypedStartsEmpty()
         Dim main As FrmMain = StartMain()
         Run(Sub()
-                ClickPage(main, 420, 130)
-                main.RTxtBoxR1.SelectedText = "capy"
-                main.TabCon.Focus()
+                TypeOnPage(main, 130, main.RTxtBoxR1, "capy")
                 AnswerMsgBox(DialogResult.No)
                 main.Mnu_NewFile.PerformClick()
                 Assert.Equal("galdatia - （無題）", main.Text)
@@ -212,9 +210,7 @@ Public Class TextTests
         Dim main As FrmMain = StartMain()
         Run(Sub()
                 main.BtnNext.PerformClick()
-                ClickPage(main, 420, 130)
-                main.RTxtBoxR1.SelectedText = "二頁目の説明"
-                main.TabCon.Focus()
+                TypeOnPage(main, 130, main.RTxtBoxR1, "二頁目の説明")
                 main.BtnBack.PerformClick()
                 ClickPage(main, 420, 130)
                 main.cmbStyle.ComboBox.Focus()

@@ -167,6 +167,15 @@ Public Module Ui
         Raise(main, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
     End Sub
 
+    ''' <summary>Types text into slot 1's title (y 60) or caption (y 130) as a user does: a click on
+    ''' the page (pressed on a disabled row, which Mono hands to the form) opens the editor, and
+    ''' leaving it stores the text.</summary>
+    Public Sub TypeOnPage(ByVal main As FrmMain, ByVal y As Integer, ByVal editor As RichTextBox, ByVal text As String)
+        ClickPage(main, 420, y)
+        editor.SelectedText = text
+        main.TabCon.Focus()
+    End Sub
+
     Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
