@@ -54,6 +54,17 @@ Public Class RoundTripRichTextBox
         End Set
     End Property
 
+    ''' <summary>With nothing selected, the colour at the caret, read as SelectionFont reads the font.</summary>
+    Public Shadows Property SelectionColor() As Color
+        Get
+            If SelectionLength = 0 Then SelectionLength = 0
+            Return MyBase.SelectionColor
+        End Get
+        Set(ByVal value As Color)
+            MyBase.SelectionColor = value
+        End Set
+    End Property
+
     Protected Overrides Sub OnFontChanged(ByVal e As System.EventArgs)
         MyBase.OnFontChanged(e)
         If AutoSize AndAlso Not Multiline Then Height = PreferredHeight

@@ -126,6 +126,30 @@ Public Class TextTests
                      Formats(PhotoTitle(0, 1)))
     End Sub
 
+    ''' <summary>A key as the window system hands it to a box, which moves its caret or breaks
+    ''' its line itself: msg &amp;H100 for a key pressed, &amp;H102 for a character typed.</summary>
+    Private Shared Sub KeyIn(ByVal box As Control, ByVal key As Keys, Optional ByVal msg As Integer = &H100)
+        Dim m As Message = Message.Create(box.Handle, msg, New IntPtr(key), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", Flags).Invoke(box, {m})
+    End Sub
+
+    <Fact>
+    Public Sub EnterAfterASizeChangeOnTheLastWordMakesANewRow()
+        Dim main As FrmMain = StartMain()
+        Run(Sub()
+                ClickPage(main, 420, 130)
+                Dim box As RichTextBox = main.RTxtBoxR1
+                box.SelectedText = "abcdefghij"
+                box.Select(7, 3)
+                main.cmbSize.ComboBox.Focus()
+                main.cmbSize.SelectedItem = "16"
+                box.Focus()
+                KeyIn(box, Keys.End)
+                KeyIn(box, Keys.Enter, &H102)
+                Assert.Equal({"abcdefghij", ""}, box.Lines.Take(2))
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub GoingFromOneOpenCaptionToAnotherChangesNeither()
         Dim main As FrmMain = StartMain()
