@@ -527,7 +527,12 @@ Partial Public Class FrmMain
             f2.P_Bar.Value = Int(i / LstFile.SelectedItems.Count * 100)
             f2.Refresh()
             tmpPath = TxtFilePath.Text & "/" & LstFile.SelectedItems(i).Text
-            bImg = New Bitmap(tmpPath)
+            Try
+                bImg = New Bitmap(tmpPath)
+            Catch ex As Exception
+                ' A file that is no image is left out of the drop.
+                Continue For
+            End Try
             Shooting_flg = 0
             nFmt = "99" & IO.Path.GetFileName(tmpPath)
 
@@ -543,15 +548,14 @@ Partial Public Class FrmMain
                     imageDate = System.Text.Encoding.ASCII.GetString(prpItem.Value)
 
                     f = imageDate
-                    ' The EXIF string ends with a NUL byte, which ParseExact would reject.
+                    ' The EXIF string ends with a NUL byte, which the parse would reject.
                     imageDate = f.Trim(Microsoft.VisualBasic.ChrW(0))
 
-                    ' A year of 0000 marks an unset date, and the default text is kept.
+                    ' A year of 0000 marks an unset date, and the default text is kept; so does a
+                    ' value not in this exact pattern, such as a blank date. The invariant culture
+                    ' reads ":" as a colon whatever the current culture's time separator.
                     If Strings.Left(imageDate.ToString, 4) = "0000" Then
-                    Else
-                        ' A value that does not match this exact pattern throws FormatException,
-                        ' which is not caught in this loop.
-                        imageDateTime = DateTime.ParseExact(imageDate, "yyyy:MM:dd HH:mm:ss", Nothing)
+                    ElseIf DateTime.TryParseExact(imageDate, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, imageDateTime) Then
                         ' The date part follows the current culture; the time is zero-padded to
                         ' HH:mm:ss.
                         nFmt = imageDateTime.Date & " " & imageDateTime.Hour.ToString("00") & ":" & _

@@ -74,7 +74,13 @@ Partial Public Class FrmMain
                     Extent = Microsoft.VisualBasic.Right(FileNames(I), 4).ToLower
 
                     If Extent = ".jpg" Or Extent = "jpeg" Or Extent = ".bmp" Or Extent = ".gif" Or Extent = ".tif" Or Extent = "tiff" Or Extent = ".png" Then
-                        Dim bmp As New Bitmap(FileNames(I))
+                        Dim bmp As Bitmap
+                        Try
+                            bmp = New Bitmap(FileNames(I))
+                        Catch ex As Exception
+                            ' A file that is no image is skipped as well.
+                            Continue For
+                        End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
                         Dim SoconBolTitle As Short = 0
@@ -93,13 +99,17 @@ Partial Public Class FrmMain
                                 ' A date starting with "0000" is treated as unset, so the "99"
                                 ' plus file name value from above is kept.
                                 If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
-                                    ' ParseExact with a null provider uses the current culture,
-                                    ' and a value not in exactly this pattern throws.
-                                    Dim dateForm As DateTime = DateTime.ParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Nothing)
-                                    ' Date has a zero time part, so its string form is the date
-                                    ' alone; the time is appended as zero-padded HH:mm:ss, e.g.
-                                    ' 7:05:09 gives "07:05:09".
-                                    ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    ' The invariant culture reads ":" as a colon whatever the
+                                    ' current culture's time separator; a value not in exactly
+                                    ' this pattern, such as a blank date, also keeps the value
+                                    ' from above.
+                                    Dim dateForm As DateTime
+                                    If DateTime.TryParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dateForm) Then
+                                        ' Date has a zero time part, so its string form is the date
+                                        ' alone; the time is appended as zero-padded HH:mm:ss, e.g.
+                                        ' 7:05:09 gives "07:05:09".
+                                        ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    End If
                                 End If
                             End If
                         Next
@@ -128,8 +138,10 @@ Partial Public Class FrmMain
     Private Sub PctPhoto1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto1.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
 
@@ -178,7 +190,12 @@ Partial Public Class FrmMain
                     Extent = Microsoft.VisualBasic.Right(FileNames(I), 4).ToLower
                     If Extent = ".jpg" Or Extent = "jpeg" Or Extent = ".bmp" Or Extent = ".gif" Or Extent = ".tif" Or Extent = "tiff" Or Extent = ".png" Then
 
-                        Dim bmp As New Bitmap(FileNames(I))
+                        Dim bmp As Bitmap
+                        Try
+                            bmp = New Bitmap(FileNames(I))
+                        Catch ex As Exception
+                            Continue For
+                        End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
                         Dim SoconBolTitle As Short = 0
@@ -191,8 +208,10 @@ Partial Public Class FrmMain
                                 ExifData = System.Text.Encoding.ASCII.GetString(prupItem.Value)
                                 ExifData = ExifData.Trim(vbNullChar)
                                 If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
-                                    Dim dateForm As DateTime = DateTime.ParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Nothing)
-                                    ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    Dim dateForm As DateTime
+                                    If DateTime.TryParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dateForm) Then
+                                        ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    End If
                                 End If
                             End If
                         Next
@@ -220,8 +239,10 @@ Partial Public Class FrmMain
     Private Sub PctPhoto2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto2.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
 
@@ -269,7 +290,12 @@ Partial Public Class FrmMain
                     Extent = Microsoft.VisualBasic.Right(FileNames(I), 4).ToLower
 
                     If Extent = ".jpg" Or Extent = "jpeg" Or Extent = ".bmp" Or Extent = ".gif" Or Extent = ".tif" Or Extent = "tiff" Or Extent = ".png" Then
-                        Dim bmp As New Bitmap(FileNames(I))
+                        Dim bmp As Bitmap
+                        Try
+                            bmp = New Bitmap(FileNames(I))
+                        Catch ex As Exception
+                            Continue For
+                        End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
                         Dim SoconBolTitle As Short = 0
@@ -282,8 +308,10 @@ Partial Public Class FrmMain
                                 ExifData = System.Text.Encoding.ASCII.GetString(prupItem.Value)
                                 ExifData = ExifData.Trim(vbNullChar)
                                 If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
-                                    Dim dateForm As DateTime = DateTime.ParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Nothing)
-                                    ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    Dim dateForm As DateTime
+                                    If DateTime.TryParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dateForm) Then
+                                        ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
+                                    End If
                                 End If
                             End If
                         Next
@@ -310,8 +338,10 @@ Partial Public Class FrmMain
     Private Sub PctPhoto3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctPhoto3.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
     Private Sub LstFile_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LstFile.ItemDrag

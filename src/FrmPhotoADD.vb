@@ -76,13 +76,15 @@ Public Class FrmPhotoADD
                 Application.DoEvents()
                 Call ListPhotoADD(Ri)
                 ' ListPhotoADD has just advanced Btn_No, so 3 means all three slots of this page
-                ' are full.
-                If Btn_No = 3 Then
+                ' are full, and 2 both slots of a two-photo layout.
+                If Btn_No = 3 Or (Btn_No = 2 And PageLayout(Page) <> 0) Then
                     If rbIns.Checked Then
-                        If MaxPage = 100 Then
+                        ' A page is still needed only for photos left; the ones already in are a
+                        ' change either way.
+                        If MaxPage = 100 And Ri <> FrmMain.DragList.Items.Count - 1 Then
                             MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             Me.Close()
-                            Exit Sub
+                            Exit For
                         End If
                         Btn_No = 0
                         Page = Page + 1
@@ -94,8 +96,12 @@ Public Class FrmPhotoADD
                     Else
                         Btn_No = 0
                         Page = Page + 1
-                        PageLayout(Page) = 0
-                        If Page > MaxPage Then MaxPage = Page
+                        ' The next page is laid out for photos, or made by raising MaxPage, only
+                        ' when photos are left for it.
+                        If Ri <> FrmMain.DragList.Items.Count - 1 Then
+                            PageLayout(Page) = 0
+                            If Page > MaxPage Then MaxPage = Page
+                        End If
                         ' In overwrite mode the new page is created by raising MaxPage. 101 means
                         ' the limit was passed, so it is clamped back to 100 and the remaining
                         ' photos are skipped.
@@ -113,13 +119,13 @@ Public Class FrmPhotoADD
             For Ri = FrmMain.DragList.Items.Count - 1 To 0 Step -1
                 Application.DoEvents()
                 Call ListPhotoADD(Ri)
-                If Btn_No = 3 Then
+                If Btn_No = 3 Or (Btn_No = 2 And PageLayout(Page) <> 0) Then
 
                     If rbIns.Checked Then
-                        If MaxPage = 100 Then
+                        If MaxPage = 100 And Ri <> 0 Then
                             MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             Me.Close()
-                            Exit Sub
+                            Exit For
                         End If
                         Btn_No = 0
                         Page = Page + 1
@@ -129,8 +135,10 @@ Public Class FrmPhotoADD
                     Else
                         Btn_No = 0
                         Page = Page + 1
-                        PageLayout(Page) = 0
-                        If Page > MaxPage Then MaxPage = Page
+                        If Ri <> 0 Then
+                            PageLayout(Page) = 0
+                            If Page > MaxPage Then MaxPage = Page
+                        End If
                         If MaxPage = 101 Then
                             MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             MaxPage = 100
@@ -479,6 +487,9 @@ Public Class FrmPhotoADD
             If RTxtWord.SelectionLength <> 0 Then
             Else
                 Dim ItemCnt As Short
+                ' The boxes only follow the caret here: their change handlers must not restyle
+                ' the text, e.g. 10.5pt to the listed 10.
+                TxtCtrl = "WSync"
                 'フォント
                 Dim NowFont As New Font( _
                      RTxtWord.SelectionFont.FontFamily, _
@@ -511,6 +522,7 @@ Public Class FrmPhotoADD
                 End Select
                 'カラー
                 ColorBox.BackColor = RTxtWord.SelectionColor
+                TxtCtrl = "W"
             End If
         End If
     End Sub

@@ -128,15 +128,72 @@ Public Class DialogTests
         ' a to e are taken on the 9th down to the 5th, so their date order is the reverse of their
         ' name order.
         Dim files As String() = Enumerable.Range(0, 5).Select(Function(i) ExifPhoto(Path.Combine(ConfigHome, "bulk", ChrW(97 + i) & ".jpg"), "2021:05:0" & (9 - i) & " 10:00:00")).ToArray()
+        ' f's camera left its date blank, as EXIF allows, so f sorts after the dated photos;
+        ' g.jpg is no image and is left out.
+        Dim blank As String = ExifPhoto(Path.Combine(ConfigHome, "bulk", "f.jpg"), "    :  :     :  :  ")
+        Dim broken As String = Path.Combine(ConfigHome, "bulk", "g.jpg")
+        IO.File.WriteAllText(broken, "no image")
         Run(Sub()
                 Answer(Of FrmPhotoADD)(Sub(f)
                                            f.rbDate.Checked = True
                                            f.BtnOK.PerformClick()
                                        End Sub)
-                Drop(main.PctPhoto1, files)
-                Assert.Equal({files(4), files(3), files(2), files(1), files(0)}, {FilePath(0, 1), FilePath(1, 1), FilePath(2, 1), FilePath(0, 2), FilePath(1, 2)})
+                Drop(main.PctPhoto1, files.Concat({blank, broken}).ToArray())
+                Assert.Equal({files(4), files(3), files(2), files(1), files(0), blank}, {FilePath(0, 1), FilePath(1, 1), FilePath(2, 1), FilePath(0, 2), FilePath(1, 2), FilePath(2, 2)})
                 Assert.True(main.Enabled)
                 Assert.False(main.TopMost)
+                ' g, f and c dragged together from the folder list (which sets Dragpath) go over
+                ' page 2 in name order, g left out.
+                main.TxtFilePath.Text = Path.GetDirectoryName(blank)
+                For Each file As String In {broken, blank, files(2)}
+                    main.LstFile.Items.Add(Path.GetFileName(file)).Selected = True
+                Next
+                Dragpath = blank
+                Answer(Of FrmPhotoADD)(Sub(f)
+                                           f.rbOver.Checked = True
+                                           f.BtnOK.PerformClick()
+                                       End Sub)
+                Drop(main.PctPhoto1)
+                Assert.Equal({files(2), blank}, {FilePath(0, 2), FilePath(1, 2)})
+                Assert.True(main.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BulkImportFillsEachPageByItsLayoutAndStopsOnlyPastTheLimit()
+        Dim main As FrmMain = StartMain()
+        Dim files As String() = Enumerable.Range(1, 5).Select(Function(i) MakePhoto(Path.Combine(ConfigHome, "limit", i & ".jpg"), 40, 30, Color.Red)).ToArray()
+        Run(Sub()
+                ' Overwriting fills the two slots of page 1's layout, then page 2 up to its third
+                ' slot, and leaves page 3 as it was.
+                MaxPage = 3
+                PageLayout(1) = 1
+                PageLayout(2) = 1
+                PageLayout(3) = 1
+                Answer(Of FrmPhotoADD)(Sub(f)
+                                           f.rbOver.Checked = True
+                                           f.BtnOK.PerformClick()
+                                       End Sub)
+                Drop(main.PctPhoto1, files)
+                Assert.Equal({"", files(2), files(4)}, {FilePath(2, 1) & "", FilePath(0, 2), FilePath(2, 2)})
+                Assert.Equal({2S, 3S, 0S, 1S}, {Page, MaxPage, PageLayout(2), PageLayout(3)})
+                ' Inserted at page 99, three photos fill page 99 and reach page 100 with no message.
+                MaxPage = 99
+                main.BtnLast.PerformClick()
+                ChangeTag = ""
+                Answer(Of FrmPhotoADD)(Sub(f) f.BtnOK.PerformClick())
+                Drop(main.PctPhoto1, files.Take(3).ToArray())
+                Assert.Equal({99S, 100S}, {Page, MaxPage})
+                Assert.Equal("変更", ChangeTag)
+                Assert.EndsWith("  *", main.Text)
+                ' A fourth photo would need page 101: what was imported is kept as a change.
+                MaxPage = 99
+                ChangeTag = ""
+                Answer(Of FrmPhotoADD)(Sub(f) f.BtnOK.PerformClick())
+                AnswerMsgBox(DialogResult.OK)
+                Drop(main.PctPhoto1, files.Take(4).ToArray())
+                Assert.Contains("最後までデータを取り込むことができませんでした", Messages.Last())
+                Assert.Equal("変更", ChangeTag)
             End Sub)
     End Sub
 
