@@ -482,7 +482,7 @@ Partial Public Class FrmMain
         Dim thumbnail As New Bitmap(w, h)
         Dim g As Graphics = Graphics.FromImage(thumbnail)
 
-        g.FillRectangle(New SolidBrush(Color.White), 0, 0, w, h)
+        g.FillRectangle(Brushes.White, 0, 0, w, h)
         rw = w / image.Width
         rh = h / image.Height
 
@@ -555,6 +555,7 @@ Partial Public Class FrmMain
                             Using fs As FileStream = File.OpenRead(TxtFilePath.Text & "/" & fi.Name)
                                 Dim openedImage As Image = Image.FromStream(fs, (False), (False))
                                 Dim thumb As Image = createThumbnail(openedImage, W, H)
+                                openedImage.Dispose()
                                 ImgView.Images.Add(thumb)
                             End Using
                             ' For example, 3 of 8 files shows 37% (Int truncates). f is above zero
@@ -585,6 +586,15 @@ Partial Public Class FrmMain
 
     Private Sub RdbImage(ByVal sender As Object, ByVal e As System.EventArgs) Handles RdoImageN.Click, RdoImageS.Click, RdoImageM.Click, RdoImageL.Click
         imgListReflesh()
+        ' The list is made anew with nothing selected, so, as after a folder is chosen, the
+        ' buttons and menu items that need a selected file wait for one.
+        BtnImage1.Enabled = False
+        BtnImage2.Enabled = False
+        BtnImage3.Enabled = False
+        BtnPreview.Enabled = False
+        For i As Short = 0 To 4
+            CtxFilelist.Items(i).Enabled = False
+        Next
     End Sub
 
 #End Region

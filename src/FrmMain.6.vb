@@ -107,6 +107,7 @@ Partial Public Class FrmMain
                     Case 2
                         PctPhoto3.Image = New Bitmap(bImg)
                 End Select
+                bImg.Dispose()
             Else
                 Select Case j
                     Case 0

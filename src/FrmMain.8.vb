@@ -97,6 +97,7 @@ Partial Public Class FrmMain
                     Else
                         MametmpImg(Btn_No) = New System.Drawing.Bitmap(tmpImgFrom, 80 * Rasio, 80)
                     End If
+                    tmpImgFrom.Dispose()
                 End Using
             Else
                 Dim PreImg As New Bitmap(MamePath(Btn_No, Page))
@@ -106,6 +107,7 @@ Partial Public Class FrmMain
                 Else
                     MametmpImg(Btn_No) = New System.Drawing.Bitmap(PreImg, 80 * Rasio2, 80)
                 End If
+                PreImg.Dispose()
             End If
 
             ' MameTurn holds quarter turns clockwise, 0 to 3. Any other value leaves the image
@@ -122,11 +124,12 @@ Partial Public Class FrmMain
                     MametmpImg(Btn_No).RotateFlip(RotateFlipType.Rotate270FlipNone)
             End Select
         Catch ex As Exception
-            ' On any load failure the path is cleared, so the slot is treated as empty from then
-            ' on.
+            ' On any load failure the path and the thumbnail are cleared, so the slot is treated
+            ' as empty from then on.
             Me.Activate()
             MsgBox("未対応の形式です。", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxSetForeground, "読み込みエラー")
             MamePath(Btn_No, Page) = ""
+            MametmpImg(Btn_No) = Nothing
         End Try
     End Sub
 
@@ -162,7 +165,7 @@ Partial Public Class FrmMain
             MameImgred()
             PctMame1.Image = MametmpImg(0)
             ' Stored with thousands separators, for example 1234567 becomes "1,234,567".
-            MameSize(0, Page) = Format(FileLen(MamePath(0, Page)), "0,0")
+            If MamePath(0, Page) <> "" Then MameSize(0, Page) = Format(FileLen(MamePath(0, Page)), "0,0")
         Else
             PctMame1.Image = Nothing
         End If
@@ -170,7 +173,7 @@ Partial Public Class FrmMain
             Btn_No = 1
             MameImgred()
             PctMame2.Image = MametmpImg(1)
-            MameSize(1, Page) = Format(FileLen(MamePath(1, Page)), "0,0")
+            If MamePath(1, Page) <> "" Then MameSize(1, Page) = Format(FileLen(MamePath(1, Page)), "0,0")
         Else
             PctMame2.Image = Nothing
         End If
@@ -178,7 +181,7 @@ Partial Public Class FrmMain
             Btn_No = 2
             MameImgred()
             PctMame3.Image = MametmpImg(2)
-            MameSize(2, Page) = Format(FileLen(MamePath(2, Page)), "0,0")
+            If MamePath(2, Page) <> "" Then MameSize(2, Page) = Format(FileLen(MamePath(2, Page)), "0,0")
         Else
             PctMame3.Image = Nothing
         End If
@@ -200,8 +203,10 @@ Partial Public Class FrmMain
     Private Sub PctMame1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctMame1.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
     Private Sub PctMame2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctMame2.DragDrop
@@ -218,8 +223,10 @@ Partial Public Class FrmMain
     Private Sub PctMame2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctMame2.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
     Private Sub PctMame3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctMame3.DragDrop
@@ -237,8 +244,10 @@ Partial Public Class FrmMain
     Private Sub PctMame3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PctMame3.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.Copy
-        Else
+        ElseIf Dragpath <> "" Then
             e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
 
@@ -454,9 +463,11 @@ Partial Public Class FrmMain
             End If
             ImgCash()
             PageReflesh()
+        Else
+            Cxl = True
         End If
-        ' Cxl is set when the dialog is cancelled and is reset here so the next operation starts
-        ' clear.
+        ' Cxl is set when the dialog is cancelled, or above when an empty last page opens none,
+        ' and is reset here so the next operation starts clear.
         If Cxl = False Then
             ChangeTag = "変更"
             Me.Text = System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & " - " & System.IO.Path.GetFileNameWithoutExtension(PathName) & "  *"

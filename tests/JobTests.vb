@@ -28,7 +28,11 @@ Public Class JobTests
                 main.RdoImageS.PerformClick()
                 Assert.Equal({30, 30}, {main.LstFile.Items.Count, main.ImgView.Images.Count})
                 Assert.Equal(New Size(37, 28), main.ImgView.ImageSize)
+                ' Another view lists anew with nothing selected, so no button or menu item puts a
+                ' photo until one is chosen.
+                main.LstFile.Items(0).Selected = True
                 main.RdoImageN.PerformClick()
+                Assert.False(main.BtnImage1.Enabled Or main.CtxFilelist.Items(0).Enabled)
                 Assert.Equal({30, 0}, {main.LstFile.Items.Count, main.ImgView.Images.Count})
                 Assert.Equal(View.List, main.LstFile.View)
                 main.RdoImageL.PerformClick()
@@ -149,6 +153,13 @@ Public Class JobTests
                 main.MenuMameNo.PerformClick()
                 Assert.Equal(0S, Mamezu(0, 1))
                 Assert.False(main.PctMame1.Visible)
+                ' A sketch gone from its folder is reported when the page is redrawn as the editor
+                ' closes, and the inset is emptied.
+                File.Delete(sketch)
+                AnswerMsgBox(DialogResult.OK)
+                main.TabCon.Focus()
+                Assert.Equal("", MamePath(0, 1))
+                Assert.Null(main.PctMame1.Image)
             End Sub)
     End Sub
 
