@@ -243,11 +243,11 @@ Public Class FrmImgDel
 
             ' The last slot of page 100 is slot 2 in layout 0 and slot 1 otherwise. Inserting
             ' would push its data out, so it is checked and cleared first.
-            Imgtext1ch1 = FilePath(2, 100) & TextData(2, 100) & PhotoTitle(2, 100)
-            Imgtext2ch1 = FilePath(1, 100) & TextData(1, 100) & PhotoTitle(1, 100)
+            Imgtext1ch1 = FilePath(2, 100) & TextData(2, 100) & PhotoTitle(2, 100) & MamePath(2, 100) & DrawPath(2, 100)
+            Imgtext2ch1 = FilePath(1, 100) & TextData(1, 100) & PhotoTitle(1, 100) & MamePath(1, 100) & DrawPath(1, 100)
 
             ' And binds tighter than Or, so this reads as (layout 0 and slot 2 has data) or (other
-            ' layout and slot 1 has data). Sketch data is not part of the check.
+            ' layout and slot 1 has data).
             If PageLayout(100) = 0 And Imgtext1ch1 <> "" Or PageLayout(100) <> 0 And Imgtext2ch1 <> "" Then
                 If MsgBox(100 & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & 100 & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & _
                           100 & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") = vbOK Then
@@ -412,7 +412,7 @@ Public Class FrmImgDel
             End Select
 
             'データが残っているかをチェックしＭａｘＰａｇｅを増やす
-            If FilePath(0, MaxPage + 1) <> "" Or TextData(0, MaxPage + 1) <> "" Or PhotoTitle(0, MaxPage + 1) <> "" Then
+            If FilePath(0, MaxPage + 1) <> "" Or TextData(0, MaxPage + 1) <> "" Or PhotoTitle(0, MaxPage + 1) <> "" Or MamePath(0, MaxPage + 1) <> "" Or DrawPath(0, MaxPage + 1) <> "" Then
                 MaxPage = MaxPage + 1
             End If
 
@@ -524,6 +524,7 @@ Public Class FrmImgDel
 
         FilePath(A_BtnNo, A_Page) = ""
         DrawPath(A_BtnNo, A_Page) = ""
+        FileSize(A_BtnNo, A_Page) = ""
         TextData(A_BtnNo, A_Page) = ""
         PhotoTitle(A_BtnNo, A_Page) = ""
         PhotoTurn(A_BtnNo, A_Page) = 0

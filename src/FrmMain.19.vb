@@ -628,8 +628,7 @@ Partial Public Class FrmMain
             RTxtBoxR1.Cut()   '切り取り
         ElseIf RTxtBoxR2.Visible = True Then
             RTxtBoxR2.Cut()   '切り取り
-        Else
-            ' Reached when neither R1 nor R2 is visible, so R3 is cut whatever its visibility.
+        ElseIf RTxtBoxR3.Visible = True Then
             RTxtBoxR3.Cut()   '切り取り
 
         End If
@@ -651,7 +650,7 @@ Partial Public Class FrmMain
             RTxtBoxR1.Copy()   'コピー
         ElseIf RTxtBoxR2.Visible = True Then
             RTxtBoxR2.Copy()   'コピー
-        Else
+        ElseIf RTxtBoxR3.Visible = True Then
             RTxtBoxR3.Copy()   'コピー
         End If
     End Sub
@@ -684,7 +683,7 @@ Partial Public Class FrmMain
             RTxtBoxR1.SelectedText = ""   '削除
         ElseIf RTxtBoxR2.Visible = True Then
             RTxtBoxR2.SelectedText = ""   '削除
-        Else
+        ElseIf RTxtBoxR3.Visible = True Then
             RTxtBoxR3.SelectedText = ""   '削除
         End If
     End Sub
@@ -705,7 +704,7 @@ Partial Public Class FrmMain
             RTxtBoxR1.Undo()   'アンドウ
         ElseIf RTxtBoxR2.Visible = True Then
             RTxtBoxR2.Undo()   'アンドウ
-        Else
+        ElseIf RTxtBoxR3.Visible = True Then
             RTxtBoxR3.Undo()   'アンドウ
         End If
 

@@ -31,9 +31,7 @@ Partial Public Class FrmMain
             RTxtBoxR1.SelectAll()
         ElseIf RTxtBoxR2.Visible = True Then
             RTxtBoxR2.SelectAll()
-        Else
-            ' The caption branch has no visibility test here, so R3 is selected whenever R1 and R2
-            ' are hidden, whether or not R3 is shown.
+        ElseIf RTxtBoxR3.Visible = True Then
             RTxtBoxR3.SelectAll()
         End If
 
@@ -223,40 +221,40 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Replaces the current selection in a visible title box and in a caption box with whatever is
-    ''' selected in RTxtTemp. Callers must load RTxtTemp and select all of it first, because only
-    ''' SelectedRtf is copied.
+    ''' Replaces the current selection in a visible title box and in a visible caption box with
+    ''' whatever is selected in RTxtTemp. Callers must load RTxtTemp and select all of it first,
+    ''' because only SelectedRtf is copied. It takes the selection's font, or the box's own font
+    ''' where the selection spans several fonts and so has no SelectionFont.
     ''' </summary>
     Private Sub MenuTextIn()
 
         ' Both groups run on every call, so one phrase goes into the visible title and also into a
-        ' caption box.
+        ' visible caption box.
         If RTxtPhotoTitleR1.Visible = True Then
             'タイトル文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtPhotoTitleR1.SelectionFont.FontFamily, RTxtPhotoTitleR1.SelectionFont.Size, RTxtPhotoTitleR1.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtPhotoTitleR1.SelectionFont, RTxtPhotoTitleR1.Font)
             RTxtPhotoTitleR1.SelectedRtf = RTxtTemp.SelectedRtf
         ElseIf RTxtPhotoTitleR2.Visible = True Then
             'タイトル文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtPhotoTitleR2.SelectionFont.FontFamily, RTxtPhotoTitleR2.SelectionFont.Size, RTxtPhotoTitleR2.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtPhotoTitleR2.SelectionFont, RTxtPhotoTitleR2.Font)
             RTxtPhotoTitleR2.SelectedRtf = RTxtTemp.SelectedRtf
         ElseIf RTxtPhotoTitleR3.Visible = True Then
             'タイトル文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtPhotoTitleR3.SelectionFont.FontFamily, RTxtPhotoTitleR3.SelectionFont.Size, RTxtPhotoTitleR3.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtPhotoTitleR3.SelectionFont, RTxtPhotoTitleR3.Font)
             RTxtPhotoTitleR3.SelectedRtf = RTxtTemp.SelectedRtf
         End If
-        ' As with the titles, the first visible caption box in R1, R2 order receives the phrase,
-        ' and R3 receives it when both are hidden.
+        ' As with the titles, the first visible caption box in R1, R2, R3 order receives the phrase.
         If RTxtBoxR1.Visible = True Then
             'キャプション文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtBoxR1.SelectionFont.FontFamily, RTxtBoxR1.SelectionFont.Size, RTxtBoxR1.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtBoxR1.SelectionFont, RTxtBoxR1.Font)
             RTxtBoxR1.SelectedRtf = RTxtTemp.SelectedRtf
         ElseIf RTxtBoxR2.Visible = True Then
             'キャプション文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtBoxR2.SelectionFont.FontFamily, RTxtBoxR2.SelectionFont.Size, RTxtBoxR2.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtBoxR2.SelectionFont, RTxtBoxR2.Font)
             RTxtBoxR2.SelectedRtf = RTxtTemp.SelectedRtf
-        Else
+        ElseIf RTxtBoxR3.Visible = True Then
             'キャプション文字列の選択している部分の書式の変更
-            RTxtTemp.Font = New Font(RTxtBoxR3.SelectionFont.FontFamily, RTxtBoxR3.SelectionFont.Size, RTxtBoxR3.SelectionFont.Style)
+            RTxtTemp.Font = If(RTxtBoxR3.SelectionFont, RTxtBoxR3.Font)
             RTxtBoxR3.SelectedRtf = RTxtTemp.SelectedRtf
         End If
         ' Clearing leaves RTxtTemp empty for the next insertion. Text already inserted into the

@@ -37,7 +37,11 @@ Partial Public Class FrmMain
         ' Layout 0 is the only layout with a third slot, because only Layout1 shows Panel3, so
         ' leaving it drops slot 3. On page 100 the user can only erase slot 3 or keep the old
         ' layout.
-        If NowLayout = 0 And PageLayout(Page) <> 0 And FilePath(2, Page) <> "" And Page = 100 Then
+        RTxtWord.Rtf = TextData(2, Page)
+        PathTmp = RTxtWord.Text
+        RTxtWord.Rtf = PhotoTitle(2, Page)
+        DataTmp1 = RTxtWord.Text
+        If NowLayout = 0 And PageLayout(Page) <> 0 And (FilePath(2, Page) & PathTmp & DataTmp1) <> "" And Page = 100 Then
 
             msg = MsgBox("イメージ３に読み込み済みの写真データもしくはテキストデータがあります。" & vbCr & vbCr & "イメージ３の消去してもよろしいですか？", vbOKCancel + vbCritical + vbQuestion, "レイアウト変更確認")
 
@@ -94,9 +98,12 @@ Partial Public Class FrmMain
                 ' Joining the path, text and title gives a non-empty string if any of them is set,
                 ' so one comparison tests the whole slot.
                 PathTmp = FilePath(2, 100) & DataTmpText & DataTmpPath
-                DataTmp1 = FilePath(1, 100) & DataTmpText & DataTmpPath
+                RTxtWord.Rtf = TextData(1, 100)
+                DataTmp1 = FilePath(1, 100) & RTxtWord.Text
+                RTxtWord.Rtf = PhotoTitle(1, 100)
+                DataTmp1 = DataTmp1 & RTxtWord.Text
 
-                If PathTmp <> "" Or (PageLayout(100) <> 0 And DataTmp1 <> "") Then
+                If (PageLayout(100) = 0 And PathTmp <> "") Or (PageLayout(100) <> 0 And DataTmp1 <> "") Then
 
                     If MsgBox(100 & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & 100 & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & 100 & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") <> vbOK Then
                         PageLayout(Page) = NowLayout
@@ -231,10 +238,10 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR1.Top = 52
         TTxtBox(0).Top = 52
-        RTxtPhotoTitle1.Top = TxtBox(0).Top - 3 - RTxtPhotoTitle1.Height
-
         TxtBox(0).Top = 83
         RTxtBoxR1.Top = 83
+
+        RTxtPhotoTitle1.Top = TxtBox(0).Top - 3 - RTxtPhotoTitle1.Height
 
         If PT_Change(0, Page) = False Then
             PctPhoto1.Left = 84
@@ -270,10 +277,10 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR2.Top = 264
         TTxtBox(1).Top = 264
-        RTxtPhotoTitle2.Top = TxtBox(1).Top - 3 - RTxtPhotoTitle2.Height
-
         TxtBox(1).Top = 295
         RTxtBoxR2.Top = 295
+
+        RTxtPhotoTitle2.Top = TxtBox(1).Top - 3 - RTxtPhotoTitle2.Height
 
         If PT_Change(1, Page) = False Then
             PctPhoto2.Left = 84
@@ -356,6 +363,8 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR1.Top = 90
         TTxtBox(0).Top = 90
+        TxtBox(0).Top = 121
+        RTxtBoxR1.Top = 121
         RTxtPhotoTitle1.Top = TxtBox(0).Top - 4 - RTxtPhotoTitle1.Height
 
         If PT_Change(0, Page) = False Then
@@ -390,6 +399,8 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR2.Top = 402
         TTxtBox(1).Top = 402
+        TxtBox(1).Top = 433
+        RTxtBoxR2.Top = 433
 
         RTxtPhotoTitle2.Top = TxtBox(1).Top - 4 - RTxtPhotoTitle2.Height
 
@@ -413,12 +424,6 @@ Partial Public Class FrmMain
             RTxtLabel2(i).Top = 442 + (21 * i)
             RTxtLabel2(i).Left = PhotoLeft + 1
         Next
-
-        TxtBox(0).Top = 121
-        RTxtBoxR1.Top = 121
-
-        TxtBox(1).Top = 433
-        RTxtBoxR2.Top = 433
 
     End Sub
 
@@ -456,6 +461,8 @@ Partial Public Class FrmMain
         
         RTxtPhotoTitleR1.Top = 93
         TTxtBox(0).Top = 93
+        TxtBox(0).Top = 124
+        RTxtBoxR1.Top = 124
         RTxtPhotoTitle1.Top = TxtBox(0).Top - 4 - RTxtPhotoTitle1.Height
 
         If PT_Change(0, Page) = False Then
@@ -490,6 +497,8 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR2.Top = 402
         TTxtBox(1).Top = 402
+        TxtBox(1).Top = 433
+        RTxtBoxR2.Top = 433
 
         RTxtPhotoTitle2.Top = TxtBox(1).Top - 4 - RTxtPhotoTitle2.Height
 
@@ -514,12 +523,6 @@ Partial Public Class FrmMain
             RTxtLabel2(i).Top = 442 + (21 * i)
             RTxtLabel2(i).Left = PhotoLeft + 1
         Next
-
-        TxtBox(0).Top = 124
-        RTxtBoxR1.Top = 124
-
-        TxtBox(1).Top = 433
-        RTxtBoxR2.Top = 433
 
     End Sub
 
@@ -557,6 +560,8 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR1.Top = 90
         TTxtBox(0).Top = 90
+        TxtBox(0).Top = 121
+        RTxtBoxR1.Top = 121
         RTxtPhotoTitle1.Top = TxtBox(0).Top - 4 - RTxtPhotoTitle1.Height
 
         If PT_Change(0, Page) = False Then
@@ -592,6 +597,8 @@ Partial Public Class FrmMain
 
         RTxtPhotoTitleR2.Top = 425
         TTxtBox(1).Top = 425
+        TxtBox(1).Top = 456
+        RTxtBoxR2.Top = 456
         RTxtPhotoTitle2.Top = TxtBox(1).Top - 4 - RTxtPhotoTitle2.Height
 
         If PT_Change(1, Page) = False Then
@@ -617,12 +624,6 @@ Partial Public Class FrmMain
             RTxtLabel2(i).Top = 465 + (21 * i)
             RTxtLabel2(i).Left = PhotoLeft + 1
         Next
-
-        TxtBox(0).Top = 121
-        RTxtBoxR1.Top = 121
-
-        TxtBox(1).Top = 456
-        RTxtBoxR2.Top = 456
 
     End Sub
 
@@ -746,6 +747,7 @@ Partial Public Class FrmMain
                         tmpImg(Btn_No) = New Bitmap(taFile, CInt(208 * newXY), 208)
 
                         End If
+                    taFile.Dispose()
 
                 End Using
 
@@ -765,6 +767,7 @@ Partial Public Class FrmMain
                     tmpImg(Btn_No) = New Bitmap(shb, CInt(208 * newXY), 208)
 
                 End If
+                shb.Dispose()
 
             End If
 

@@ -68,6 +68,27 @@ Public Class DialogTests
                 Assert.Equal("", FilePath(2, 1))
                 Assert.Equal(photo, FilePath(0, 2))
                 Assert.Equal(2S, MaxPage)
+                ' Moving slot 3 on asks first when page 100 is two-slot and its second slot has a title.
+                MaxPage = 100
+                PageLayout(100) = 1
+                Using r As New RichTextBox With {.Text = "last"}
+                    PhotoTitle(1, 100) = r.Rtf
+                End Using
+                Answer(Of FrmLayout)(Sub(f)
+                                         f.RdbLayout0.Checked = True
+                                         f.BtnOK.PerformClick()
+                                     End Sub)
+                main.BtnLayout.PerformClick()
+                Drop(main.PctPhoto3, photo)
+                Answer(Of FrmLayout)(Sub(f)
+                                         f.RdbLayout1.Checked = True
+                                         f.BtnOK.PerformClick()
+                                     End Sub)
+                AnswerMsgBox(DialogResult.Yes)
+                AnswerMsgBox(DialogResult.OK)
+                main.BtnLayout.PerformClick()
+                Assert.Contains("100ページ目最後のイメージにデータが存在する", Messages.Last())
+                Assert.Equal(100S, MaxPage)
             End Sub)
     End Sub
 

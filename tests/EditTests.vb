@@ -49,9 +49,12 @@ Public Class EditTests
                 Assert.Equal({"e.jpg", "f.jpg", ""}, Names(2))
                 Assert.Equal("c.jpg", main.lblPhotoName2.Text)
                 Assert.EndsWith("  *", main.Text)
+                ' The last slot holds a sketch alone, which the insert pushes onto a new page.
+                MamePath(2, 2) = MamePath(0, 1)
                 Choose(Of FrmImgDel)(main.BtnDel1, Function(f) f.RdbIns, asks:=False)
                 Assert.Equal({"", "a.jpg", "c.jpg"}, Names(1))
                 Assert.Equal({"d.jpg", "e.jpg", "f.jpg"}, Names(2))
+                Assert.Equal("Page 1/ 3", main.LblPage.Text)
                 Assert.Equal(1S, Mamezu(1, 1))
                 Choose(Of FrmImgDel)(main.BtnDel2, Function(f) f.RdbMameClear)
                 Assert.Equal({"", 0S}, {MamePath(1, 1), Mamezu(1, 1)})

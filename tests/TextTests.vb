@@ -193,6 +193,16 @@ Public Class TextTests
                 Assert.Equal("掘削工事", box.Text.TrimEnd(vbLf(0)))
                 main.MenuAll.PerformClick()
                 Assert.Equal(box.TextLength, box.SelectionLength)
+                ' In a title, with the caption boxes closed, the clipboard keeps what was copied or cut.
+                main.TabCon.Focus()
+                ClickPage(main, 420, 60)
+                main.RTxtPhotoTitleR1.SelectedText = "基礎配筋"
+                main.RTxtPhotoTitleR1.Select(0, 2)
+                main.MenuCopy.PerformClick()
+                Assert.Equal("基礎", Clipboard.GetText())
+                main.RTxtPhotoTitleR1.Select(2, 2)
+                main.MenuCut.PerformClick()
+                Assert.Equal("配筋", Clipboard.GetText())
             End Sub)
     End Sub
 
