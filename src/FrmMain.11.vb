@@ -111,9 +111,8 @@ Partial Public Class FrmMain
                 If MojiWk = "コメント終了サイン" Then Exit Do
                 MojiWk2 = MojiWk2 & MojiWk & vbCrLf
             Loop While MojiWk <> "コメント終了サイン"
-            ' Drops the last vbCrLf. At least one line must come before the sentinel. Otherwise
-            ' Left gets a length of -2 and the load ends in the Catch.
-            MojiWk2 = Strings.Left(MojiWk2, Len(MojiWk2) - 2)
+            ' Drops the last vbCrLf. A sentinel right after the header leaves the comment empty.
+            If MojiWk2 <> "" Then MojiWk2 = Strings.Left(MojiWk2, Len(MojiWk2) - 2)
             TxtCom.Text = MojiWk2
 
             'ファイル名
@@ -132,7 +131,7 @@ Partial Public Class FrmMain
                             ' LocalPath gives C:\A\img\1.jpg.
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             FilePath(i, n) = RelUri.LocalPath
-                            FilePath(i, n) = System.Web.HttpUtility.UrlDecode(FilePath(i, n))
+                            FilePath(i, n) = System.Uri.UnescapeDataString(FilePath(i, n))
                         End If
                     Else
                         FilePath(i, n) = ""
@@ -316,7 +315,7 @@ Partial Public Class FrmMain
                         Else
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             MamePath(i, n) = RelUri.LocalPath
-                            MamePath(i, n) = System.Web.HttpUtility.UrlDecode(MamePath(i, n))
+                            MamePath(i, n) = System.Uri.UnescapeDataString(MamePath(i, n))
                         End If
                     Else
                         MamePath(i, n) = ""
@@ -362,7 +361,7 @@ Partial Public Class FrmMain
                         Else
                             RelUri = New System.Uri(BaseUri, MojiWk)
                             DrawPath(i, n) = RelUri.LocalPath
-                            DrawPath(i, n) = System.Web.HttpUtility.UrlDecode(DrawPath(i, n))
+                            DrawPath(i, n) = System.Uri.UnescapeDataString(DrawPath(i, n))
                         End If
                     Else
                         DrawPath(i, n) = ""
@@ -402,7 +401,7 @@ Partial Public Class FrmMain
                             Else
                                 RelUri = New System.Uri(BaseUri, MojiWk)
                                 PhotoCutSave(i, n) = RelUri.LocalPath
-                                PhotoCutSave(i, n) = System.Web.HttpUtility.UrlDecode(PhotoCutSave(i, n))
+                                PhotoCutSave(i, n) = System.Uri.UnescapeDataString(PhotoCutSave(i, n))
                             End If
                         Else
                             PhotoCutSave(i, n) = ""
@@ -422,7 +421,7 @@ Partial Public Class FrmMain
                             Else
                                 RelUri = New System.Uri(BaseUri, MojiWk)
                                 MameCutSave(i, n) = RelUri.LocalPath
-                                MameCutSave(i, n) = System.Web.HttpUtility.UrlDecode(MameCutSave(i, n))
+                                MameCutSave(i, n) = System.Uri.UnescapeDataString(MameCutSave(i, n))
                             End If
                         Else
                             MameCutSave(i, n) = ""

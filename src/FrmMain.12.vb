@@ -46,7 +46,7 @@ Partial Public Class FrmMain
             fr = fr + sLine + vbNewLine
         Loop Until sLine = "コメント終了サイン"
         ' This drops the last vbNewLine (CR LF, 2 characters) added after the final comment line.
-        fr = Strings.Left(fr, Len(fr) - 2)
+        If fr <> "" Then fr = Strings.Left(fr, Len(fr) - 2)
 
         Dim uriSave As New Uri(PathName)
         Dim u As Uri
@@ -58,7 +58,7 @@ Partial Public Class FrmMain
         If sLine <> "" Then
             u = New Uri(uriSave, sLine)
             abspath = u.LocalPath
-            FindPath = HttpUtility.UrlDecode(abspath)
+            FindPath = Uri.UnescapeDataString(abspath)
             FindPath = Path.GetDirectoryName(FindPath) & "/"
         End If
         FileClose(FF)
@@ -478,7 +478,8 @@ Partial Public Class FrmMain
         Dim FF As FontFamily() = mR.Families
         Dim F As FontFamily
         ' Only families with a Regular style are listed, because a name without it cannot be used
-        ' to build a plain Font.
+        ' to build a plain Font. The list from the start or the last new album goes first.
+        cmbFont.Items.Clear()
         For Each F In FF
             '\t^CvfʂȂ̂  F.IsStyleAvailable(FontStyle.Regular)Ŕ
             If F.IsStyleAvailable(FontStyle.Regular) = True Then

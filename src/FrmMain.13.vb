@@ -330,6 +330,7 @@ Partial Public Class FrmMain
 
         dig_setup = New FrmSetup
         dig_setup.ShowDialog()
+        dig_setup.Dispose()
 
         ' Fills only empty fields, so text the user already typed is kept.
         If TxtCoName.Text = "" Then

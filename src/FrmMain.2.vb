@@ -432,6 +432,8 @@ Partial Public Class FrmMain
         Dim OutPath As String
         Dim OutFilePath As String
         Dim OutFileName As String
+        Dim fis As java.io.FileInputStream = Nothing
+        Dim fos As java.io.FileOutputStream = Nothing
         ' The extension test is case-sensitive, so only lowercase ".wpf" and ".wpb" are
         ' accepted. Any other spelling falls through to the format error.
         If (Path.GetExtension(PathName) = ".wpf") Then '読み込み時拡張子が.wpfであれば
@@ -441,7 +443,7 @@ Partial Public Class FrmMain
                 Try
                     lblStatus.Text = "ファイル展開中．．．"
 
-                    Dim fis As New java.io.FileInputStream(PathName)
+                    fis = New java.io.FileInputStream(PathName)
                     Dim zis As New java.util.zip.ZipInputStream(fis)
                     OutPath = EnvPath & "/Temp"
 
@@ -463,7 +465,7 @@ Partial Public Class FrmMain
                             If IsInsideFolder(OutPath, ReadPath) Then
                                 System.IO.Directory.CreateDirectory(OutFilePath)
 
-                                Dim fos As New java.io.FileOutputStream(ReadPath)
+                                fos = New java.io.FileOutputStream(ReadPath)
                                 ' The J# stream API reads into SByte arrays. Each copy uses an
                                 ' 8192-byte buffer.
                                 ReDim ZipBufferBytes(8191)
@@ -490,7 +492,10 @@ Partial Public Class FrmMain
                     lblStatus.Text = ""
                     FileLoad()
                 Catch ex As Exception
-                    MsgBox("【Visual J#2.0パッケージ】が正しくインストールされていない可能性があります。" & vbCr & "ヘルプファイルを参照の上、パッケージをインストールしてください。", MsgBoxStyle.Exclamation, "この機能を使用するには【Visual J#2.0パッケージ】が必要です。")
+                    ' A damaged archive or a failed write leaves its streams open until closed here.
+                    If fos IsNot Nothing Then fos.close()
+                    If fis IsNot Nothing Then fis.close()
+                    MsgBox("ファイルが壊れているか互換性がない為、読み込みできません。" & vbCr & ex.Message, MsgBoxStyle.Exclamation, "ファイルロードエラー")
                     PathName = "（無題）"
                     ChangeTag = ""
                     Text = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & _

@@ -28,10 +28,10 @@ Partial Public Class FrmMain
         RecNum = FreeFile()
 
         ' Only the version line is read here, and the file is closed again so Setupini can reopen
-        ' it for output.
+        ' it for output. An empty file reads as no version.
         FileOpen(RecNum, EnvPath & "/setup.ini", OpenMode.Input)
-        Dim buf As String
-        buf = LineInput(RecNum)
+        Dim buf As String = ""
+        If Not EOF(RecNum) Then buf = LineInput(RecNum)
         FileClose(RecNum)
 
         ' Any first line other than "5.0.0" overwrites the whole file with defaults, so every
@@ -298,6 +298,7 @@ Partial Public Class FrmMain
             ' Fields already set from the bad file are overwritten. This second read has no
             ' handler, so an exception here leaves SetupLoad.
             Call Setupini()
+            RtnText = ""
 
             ' The order of reads here must match the Try block and the order written by Setupini.
             ' A field added in one place shifts every later value.

@@ -189,6 +189,25 @@ Public Class AlbumTests
     End Sub
 
     <Fact>
+    Public Sub AlbumWithAnEmptyCommentOpens()
+        Dim main As FrmMain = StartMain()
+        Dim before As List(Of String) = FillAlbum(main)
+        Dim album As String = SaveWpf(main, "album4")
+        ' Without the comment's one line the end marker follows the header at once.
+        Dim lines As List(Of String) = IO.File.ReadAllLines(album).ToList()
+        lines.RemoveAt(15)
+        Assert.Equal("コメント終了サイン", lines(15))
+        IO.File.WriteAllLines(album, lines)
+        main = StartMain()
+        Run(Sub()
+                Open(main, album)
+                Assert.Equal("galdatia - album4", main.Text)
+                Assert.Equal(before, Snapshot(main))
+                main.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnknownTagIsRefused()
         Dim main As FrmMain = StartMain()
         Dim file As String = Path.Combine(Dir, "old.wpf")

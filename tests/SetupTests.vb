@@ -32,6 +32,18 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptySettingsFileIsWrittenAgainWithTheDefaults()
+        Directory.CreateDirectory(EnvPath)
+        File.WriteAllText(Path.Combine(EnvPath, "setup.ini"), "")
+        Dim main As FrmMain = StartMain(keepFiles:=True)
+        Run(Sub()
+                Assert.Equal("galdatia - （無題）", main.Text)
+                Assert.Equal("5.0.0", File.ReadLines(Path.Combine(EnvPath, "setup.ini")).First())
+                main.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WrongLicenceKeyIsRefused()
         Dim main As FrmMain = StartMain()
         Messages.Clear()
