@@ -351,10 +351,10 @@ Partial Public Class FrmMain
                 If LblText.Width < 330 Then
                     MojiSize = 16
                 Else
-                    ' The font shrinks by one point for every 33 label-width units beyond 330.
-                    ' Example: a width of 396 gives 16 - 66/33 = 14 points. MojiSize is a Short,
-                    ' so fractional sizes are rounded.
-                    MojiSize = 16 - (LblText.Width - 330) / 33
+                    ' The font shrinks by one point for every 33 label-width units beyond 330,
+                    ' down to 1 point. Example: a width of 396 gives 16 - 66/33 = 14 points.
+                    ' MojiSize is a Short, so fractional sizes are rounded.
+                    MojiSize = Math.Max(1, 16 - (LblText.Width - 330) / 33)
                 End If
                 .setFontAndSize(bf, MojiSize)
                 .setTextMatrix(182 + CovSpaceAdd, 160)
@@ -363,7 +363,7 @@ Partial Public Class FrmMain
                 If LblText.Width < 330 Then
                     MojiSize = 16
                 Else
-                    MojiSize = 16 - (LblText.Width - 330) / 33
+                    MojiSize = Math.Max(1, 16 - (LblText.Width - 330) / 33)
                 End If
                 .setFontAndSize(bf, MojiSize)
                 .setTextMatrix(182 + CovSpaceAdd, 497)
@@ -372,7 +372,7 @@ Partial Public Class FrmMain
                 If LblText.Width < 330 Then
                     MojiSize = 16
                 Else
-                    MojiSize = 16 - (LblText.Width - 330) / 33
+                    MojiSize = Math.Max(1, 16 - (LblText.Width - 330) / 33)
                 End If
                 .setFontAndSize(bf, MojiSize)
                 .setTextMatrix(182 + CovSpaceAdd, 435)
@@ -381,7 +381,7 @@ Partial Public Class FrmMain
                 If LblText.Width < 330 Then
                     MojiSize = 16
                 Else
-                    MojiSize = 16 - (LblText.Width - 330) / 33
+                    MojiSize = Math.Max(1, 16 - (LblText.Width - 330) / 33)
                 End If
                 .setFontAndSize(bf, MojiSize)
                 .setTextMatrix(182 + CovSpaceAdd, 373)
@@ -390,9 +390,9 @@ Partial Public Class FrmMain
                 If LblText.Width < 200 Then
                     MojiSize = 16
                 Else
-                    ' TxtKou has a threshold of 200 and shrinks one point per 20 units. Example: a
-                    ' width of 260 gives 13 points.
-                    MojiSize = 16 - (LblText.Width - 200) / 20
+                    ' TxtKou has a threshold of 200 and shrinks one point per 20 units, down to 1
+                    ' point. Example: a width of 260 gives 13 points.
+                    MojiSize = Math.Max(1, 16 - (LblText.Width - 200) / 20)
                 End If
                 .setFontAndSize(bf, MojiSize)
                 .setTextMatrix(310 + CovSpaceAdd, 559)
@@ -1750,6 +1750,9 @@ Partial Public Class FrmMain
         worddoc.close()
         ' The shared temporary JPEG is removed only after all pages have been written.
         System.IO.File.Delete(EnvPath & "/temp.jpg")
+        ' The pages above scaled their photos into tmpImg, which holds the photos shown on screen:
+        ' the page on screen reads its own again, as after printing.
+        ImgCash()
         LblText.Text = ""
         lblStatus.Text = ""
         ProBar.Value = 0
@@ -1758,7 +1761,13 @@ Partial Public Class FrmMain
         Exit Sub
 Erl:
         ' Resume Next continues with the statement after the one that failed. The page is still
-        ' finished, without the image or call that raised the error.
+        ' finished, without the image or call that raised the error. The scaled photos, the
+        ' temporary JPEG and the last image are dropped first, so the statements after an image
+        ' that could not be read find none of an earlier slot or page to add, and its slot stays
+        ' empty.
+        Array.Clear(tmpImg, 0, tmpImg.Length)
+        System.IO.File.Delete(EnvPath & "/temp.jpg")
+        sImg = Nothing
         Resume Next
 jump:
         lblStatus.Text = ""

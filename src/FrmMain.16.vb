@@ -325,9 +325,9 @@ Partial Public Class FrmMain
         If LblText.Width < 330 Then
             D = 16
         Else
-            ' The size drops 1 pt for every 33 px over 330, rounded into the Short D. For example,
-            ' 396 px gives 16 - 2 = 14 pt, and 450 px gives 12 pt.
-            D = 16 - (LblText.Width - 330) / 33
+            ' The size drops 1 pt for every 33 px over 330, rounded into the Short D, down to 1 pt.
+            ' For example, 396 px gives 16 - 2 = 14 pt, and 450 px gives 12 pt.
+            D = Math.Max(1, 16 - (LblText.Width - 330) / 33)
             If LblText.Width > 450 Then
                 ' V_D is reused here to move very wide text 1 mm lower.
                 V_D = 1
@@ -340,7 +340,7 @@ Partial Public Class FrmMain
         If LblText.Width < 330 Then
             D = 16
         Else
-            D = 16 - (LblText.Width - 330) / 33
+            D = Math.Max(1, 16 - (LblText.Width - 330) / 33)
             If LblText.Width > 450 Then
                 V_D = 1
             End If
@@ -351,7 +351,7 @@ Partial Public Class FrmMain
         If LblText.Width < 330 Then
             D = 16
         Else
-            D = 16 - (LblText.Width - 330) / 33
+            D = Math.Max(1, 16 - (LblText.Width - 330) / 33)
             If LblText.Width > 450 Then
                 V_D = 1
             End If
@@ -362,7 +362,7 @@ Partial Public Class FrmMain
         If LblText.Width < 330 Then
             D = 16
         Else
-            D = 16 - (LblText.Width - 330) / 33
+            D = Math.Max(1, 16 - (LblText.Width - 330) / 33)
             If LblText.Width > 450 Then
                 V_D = 1
             End If
@@ -370,11 +370,12 @@ Partial Public Class FrmMain
         PrtString(e.Graphics, TxtAddress.Text, New System.Drawing.Font(D_FF, D), Brushes.Black, 63 + D_Left, 161 + V_D)
         LblText.Text = TxtKou.Text
         V_D = 0
-        ' This field has less room, so the limits are tighter. At 260 px, 16 - 60 / 20 = 13 pt.
+        ' This field has less room, so the limits are tighter. At 260 px, 16 - 60 / 20 = 13 pt;
+        ' the size stays at least 1 pt.
         If LblText.Width < 200 Then
             D = 16
         Else
-            D = 16 - (LblText.Width - 200) / 20
+            D = Math.Max(1, 16 - (LblText.Width - 200) / 20)
             If LblText.Width > 260 Then
                 V_D = 1
             End If
@@ -455,6 +456,7 @@ Partial Public Class FrmMain
             e.Graphics.DrawLine(myPen, 7 + D_Left, 224, 7 + D_Left, 225)
 
         End If
+        myPen.Dispose()
 
     End Sub
 

@@ -107,7 +107,7 @@ Partial Public Class FrmMain
                             End If
                             ' Centres the photo in that area. A width of 36 starts 1 + 25 - 18 = 8
                             ' mm into the frame.
-                            e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
+                            e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
                             If DrawPath(Cnt, PrtPage) <> "" Then
                                 drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                                 ' Nearest-neighbour keeps the overlay's pixels hard-edged. It is
@@ -117,7 +117,8 @@ Partial Public Class FrmMain
                                 ' The overlay is stretched to the whole inner area, not fitted by
                                 ' aspect ratio, so it lines up with the frame rather than with the
                                 ' photo.
-                                e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 1, Ypos + 1, 50, 36)     '手書き
+                                e.Graphics.DrawImage(drwBmp, X_Pos + 1, Ypos + 1, 50, 36)     '手書き
+                                drwBmp.Dispose()
                                 e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                             End If
                         Else
@@ -171,11 +172,12 @@ Partial Public Class FrmMain
                             End If
                             ' The portrait frame is inset 7 mm in the 52 mm column, so its inner
                             ' area starts 8 mm in.
-                            e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
+                            e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
                             If DrawPath(Cnt, PrtPage) <> "" Then
                                 drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                                 e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor  '補間方法をドット表示に
-                                e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 8, Ypos + 1, 36, 50)      '手書き
+                                e.Graphics.DrawImage(drwBmp, X_Pos + 8, Ypos + 1, 36, 50)      '手書き
+                                drwBmp.Dispose()
                                 e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                             End If
                         Else
@@ -219,11 +221,12 @@ Partial Public Class FrmMain
                         Else
                             Ximg = 36 * ImgRate : Yimg = 36
                         End If
-                        e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
+                        e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
                         If DrawPath(Cnt, PrtPage) <> "" Then
                             drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor  '補間方法をドット表示に
-                            e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 1, Ypos + 1, 50, 36)     '手書きイメージ
+                            e.Graphics.DrawImage(drwBmp, X_Pos + 1, Ypos + 1, 50, 36)     '手書きイメージ
+                            drwBmp.Dispose()
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
@@ -258,11 +261,12 @@ Partial Public Class FrmMain
                         Else
                             Ximg = (50 * ImgRate) * 0.96 : Yimg = 50
                         End If
-                        e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
+                        e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
                         If DrawPath(Cnt, PrtPage) <> "" Then
                             drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor  '補間方法をドット表示に
-                            e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 8, Ypos + 1, 36, 50)           '手書き
+                            e.Graphics.DrawImage(drwBmp, X_Pos + 8, Ypos + 1, 36, 50)           '手書き
+                            drwBmp.Dispose()
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
@@ -305,11 +309,12 @@ Partial Public Class FrmMain
                         Else
                             Ximg = (50 * ImgRate) * 0.96 : Yimg = 50
                         End If
-                        e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
+                        e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 8 + (18 - (Ximg / 2)), Ypos + 1 + (25 - (Yimg / 2)), Ximg, Yimg)      '写真
                         If DrawPath(Cnt, PrtPage) <> "" Then
                             drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor  '補間方法をドット表示に
-                            e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 8, Ypos + 1, 36, 50)           '手書き
+                            e.Graphics.DrawImage(drwBmp, X_Pos + 8, Ypos + 1, 36, 50)           '手書き
+                            drwBmp.Dispose()
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
@@ -344,11 +349,12 @@ Partial Public Class FrmMain
                         Else
                             Ximg = 36 * ImgRate : Yimg = 36
                         End If
-                        e.Graphics.DrawImage(New Bitmap(tmpImg(Cnt)), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
+                        e.Graphics.DrawImage(tmpImg(Cnt), X_Pos + 1 + (25 - (Ximg / 2)), Ypos + 1 + (18 - (Yimg / 2)), Ximg, Yimg)      '写真
                         If DrawPath(Cnt, PrtPage) <> "" Then
                             drwBmp = New Bitmap(DrawPath(Cnt, PrtPage))     '手書きイメージを読み込む
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor  '補間方法をドット表示に
-                            e.Graphics.DrawImage(New Bitmap(drwBmp), X_Pos + 1, Ypos + 1, 50, 36)      '手書き
+                            e.Graphics.DrawImage(drwBmp, X_Pos + 1, Ypos + 1, 50, 36)      '手書き
+                            drwBmp.Dispose()
                             e.Graphics.InterpolationMode = Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
@@ -390,8 +396,11 @@ Partial Public Class FrmMain
 		e.HasMorePages = True
         Exit Sub
 ' Any runtime error after the first On Error line lands here and resumes at the statement after
-' the one that failed, so one unreadable photo or overlay file does not stop the sheet.
+' the one that failed, so one unreadable photo or overlay file does not stop the sheet. The scaled
+' photos are dropped first, so the statements after a photo that could not be read find no photo
+' of an earlier slot or page to draw, and its slot stays empty.
 FlmError:
+        Array.Clear(tmpImg, 0, tmpImg.Length)
         Resume Next
     End Sub
 End Class

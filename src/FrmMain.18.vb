@@ -32,10 +32,10 @@ Partial Public Class FrmMain
         For hoseiX = 0 To 200 Step 200
             If RyoumenH Mod 2 = 1 Then
                 If Ryomen = True Then
-                    ' Setting hoseiX shifts everything positioned with it 10 mm to the left.
-                    ' Because hoseiX is also the loop variable, Next continues from this value
-                    ' plus 200.
-                    hoseiX = -10
+                    ' A back side moves everything positioned with hoseiX 10 mm to the left,
+                    ' within its own half of an A3 sheet. Because hoseiX is also the loop
+                    ' variable, Next continues from this value plus 200, past the right half.
+                    hoseiX = hoseiX - 10
                 End If
             End If
             ' The RichTextBox turns each stored RTF string into plain text. When all photo paths,
@@ -170,8 +170,9 @@ Partial Public Class FrmMain
 
                     ' From here on a runtime error, such as an image file that cannot be opened,
                     ' jumps to Err2. Its Resume Next carries on with the statement after the
-                    ' failing one, so the rest of the page is still drawn. The setting stays in
-                    ' force for the rest of this call.
+                    ' failing one, so the rest of the page is still drawn and the slot of an image
+                    ' that cannot be read stays empty. The setting stays in force for the rest of
+                    ' this call.
                     On Error GoTo Err2
                     For j = 0 To 2
                         WX = 0
@@ -238,6 +239,9 @@ Partial Public Class FrmMain
                             Dim Img2 As Bitmap
                             Img2 = New Bitmap(tmpImg(j))
                             e.Graphics.DrawImage(Img2, 15 + hoseiX + (60 - (MiX / 2)) + WX, j * 91 + 6 + (43 - (MiY / 2)), MiX, MiY)
+                            ' The copy is released once drawn, so a slot whose photo could not be read
+                            ' finds only a released copy of the slot before, which draws nothing.
+                            Img2.Dispose()
                             If DrawPath(j, PrtPage) <> "" Then
                                 Dim Img3 As Bitmap
                                 Img3 = New Bitmap(DrawPath(j, PrtPage))
@@ -245,7 +249,8 @@ Partial Public Class FrmMain
                                 ' when it is stretched to 120 x 86 mm. The mode goes back to
                                 ' Default so later images are smoothed again.
                                 e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-                                e.Graphics.DrawImage(New Bitmap(Img3), 15 + hoseiX + WX, j * 91 + 6, 120, 86)
+                                e.Graphics.DrawImage(Img3, 15 + hoseiX + WX, j * 91 + 6, 120, 86)
+                                Img3.Dispose()
                                 e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                             End If
 
@@ -302,6 +307,7 @@ Partial Public Class FrmMain
                             Dim Img2 As Bitmap
                             Img2 = New Bitmap(tmpImg(j))
                             e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, j * 91 + 61 + (16 - (MiY / 2)), MiX, MiY)
+                            Img2.Dispose()
                         End If
                     Next
                 ' Two portrait slots, 88 x 122 mm at x 30, repeated every 128 mm.
@@ -364,6 +370,7 @@ Partial Public Class FrmMain
                             Dim Img2 As Bitmap
                             Img2 = New Bitmap(tmpImg(j))
                             e.Graphics.DrawImage(Img2, 31 + hoseiX + (43 - (MiX / 2)) + WX, j * 128 + 17 + (60 - (MiY / 2)), MiX, MiY)
+                            Img2.Dispose()
                             If DrawPath(j, PrtPage) <> "" Then
                                 Dim Img3 As Bitmap
                                 Dim rect As Rectangle
@@ -374,6 +381,7 @@ Partial Public Class FrmMain
                                 ' cover -3..31 and 117..157, leaving only the 31..117 strip over
                                 ' the photo visible.
                                 e.Graphics.DrawImage(Img3, -3 + hoseiX + WX, j * 128 + 17, 154, 120)
+                                Img3.Dispose()
                                 e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                                 e.Graphics.FillRectangle(Brushes.White, New Rectangle(-3 + hoseiX + WX, 128 * j + 16, 34, 122))
                                 e.Graphics.FillRectangle(Brushes.White, New Rectangle(117 + hoseiX + WX, 128 * j + 16, 40, 122))
@@ -427,6 +435,7 @@ Partial Public Class FrmMain
                             Dim Img2 As Bitmap
                             Img2 = New Bitmap(tmpImg(j))
                             e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, j * 128 + 88 + (16 - (MiY / 2)), MiX, MiY)
+                            Img2.Dispose()
                         End If
                     Next
 
@@ -569,14 +578,20 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(0))
                         e.Graphics.DrawImage(Img2, 15 + hoseiX + (60 - (MiX / 2)) + WX, 16 + (43 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                         If DrawPath(0, PrtPage) <> "" Then
                             Dim Img3 As Bitmap
                             Img3 = New Bitmap(DrawPath(0, PrtPage))
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-                            e.Graphics.DrawImage(New Bitmap(Img3), 15 + hoseiX + WX, 16, 120, 86)
+                            e.Graphics.DrawImage(Img3, 15 + hoseiX + WX, 16, 120, 86)
+                            Img3.Dispose()
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
+                        WX = 0
+                        If PT_Change(0, PrtPage) = True Then
+                            WX = 62
+                        End If
                         If D_Blank = True Then
                             PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 56)
                         End If
@@ -615,6 +630,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(1))
                         e.Graphics.DrawImage(Img2, 31 + hoseiX + (43 - (MiX / 2)) + WX, 145 + (60 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                         If DrawPath(1, PrtPage) <> "" Then
                             Dim Img3 As Bitmap
                             Dim rect As Rectangle
@@ -624,12 +640,17 @@ Partial Public Class FrmMain
                             ' Same band cropping as the portrait slot of layout 1, placed at y
                             ' 145.
                             e.Graphics.DrawImage(Img3, -3 + hoseiX + WX, 145, 154, 120)
+                            Img3.Dispose()
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                             e.Graphics.FillRectangle(Brushes.White, New Rectangle(-3 + hoseiX + WX, 145, 34, 122))
                             e.Graphics.FillRectangle(Brushes.White, New Rectangle(117 + hoseiX + WX, 145, 40, 122))
                         End If
                     Else
 
+                        WX = 0
+                        If PT_Change(1, PrtPage) = True Then
+                            WX = 62
+                        End If
                         If D_Blank = True Then
                             PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 201)
                         End If
@@ -685,6 +706,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(0))
                         e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, 71 + (16 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                     End If
 
                     WX = 0
@@ -722,6 +744,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(1))
                         e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, 216 + (16 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                     End If
 
                     ' Captions sit on baselines 26 and 171.
@@ -866,6 +889,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(0))
                         e.Graphics.DrawImage(Img2, 31 + hoseiX + (43 - (MiX / 2)) + WX, 17 + (60 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                         If DrawPath(0, PrtPage) <> "" Then
                             Dim Img3 As Bitmap
                             Dim rect As Rectangle
@@ -873,11 +897,16 @@ Partial Public Class FrmMain
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
                             ' Same band cropping as layout 1, at y 17.
                             e.Graphics.DrawImage(Img3, -3 + hoseiX + WX, 17, 154, 120)
+                            Img3.Dispose()
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                             e.Graphics.FillRectangle(Brushes.White, New Rectangle(-3 + hoseiX + WX, 17, 34, 122))
                             e.Graphics.FillRectangle(Brushes.White, New Rectangle(117 + hoseiX + WX, 17, 40, 122))
                         End If
                     Else
+                        WX = 0
+                        If PT_Change(0, PrtPage) = True Then
+                            WX = 62
+                        End If
                         If D_Blank = True Then
                             PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 73)
                         End If
@@ -916,13 +945,19 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(1))
                         e.Graphics.DrawImage(Img2, 15 + hoseiX + (60 - (MiX / 2)) + WX, 178 + (43 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                         If DrawPath(1, PrtPage) <> "" Then
                             Dim Img3 As New Bitmap(DrawPath(1, PrtPage))
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-                            e.Graphics.DrawImage(New Bitmap(Img3), 15 + hoseiX + WX, 178, 120, 86)
+                            e.Graphics.DrawImage(Img3, 15 + hoseiX + WX, 178, 120, 86)
+                            Img3.Dispose()
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
                         End If
                     Else
+                        WX = 0
+                        If PT_Change(1, PrtPage) = True Then
+                            WX = 62
+                        End If
                         If D_Blank = True Then
                             PrtString(e.Graphics, D_Yohaku, New Font(FontF, 12), Brushes.DimGray, 68 + hoseiX + WX, 218)
                         End If
@@ -978,6 +1013,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(0))
                         e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, 88 + (16 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                     End If
                     WX = 0
                     If PT_Change(1, PrtPage) = True Then
@@ -1014,6 +1050,7 @@ Partial Public Class FrmMain
                         Dim Img2 As Bitmap
                         Img2 = New Bitmap(tmpImg(1))
                         e.Graphics.DrawImage(Img2, 146 + hoseiX + (22 - (MiX / 2)) - WX, 233 + (16 - (MiY / 2)), MiX, MiY)
+                        Img2.Dispose()
                     End If
 
                     ' Captions sit on baselines 43 and 188.
@@ -1174,7 +1211,10 @@ Partial Public Class FrmMain
         ' Keeps normal flow out of the error handler below.
         Exit Sub
 Err2:
-        ' Continues at the statement after the one that raised the error.
+        ' Continues at the statement after the one that raised the error. The scaled bitmaps are
+        ' dropped first, so the statements after an image file that could not be read find no
+        ' bitmap of an earlier slot or page to draw, and its slot stays empty.
+        Array.Clear(tmpImg, 0, tmpImg.Length)
         Resume Next
     End Sub
 End Class

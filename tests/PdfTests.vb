@@ -30,6 +30,46 @@ Public Class PdfTests
         Assert.Contains("-6-", text)
     End Sub
 
+    ''' <summary>A photo that can't be read is left out of its slot instead of repeating an
+    ''' earlier page's photo, and after the export the page on screen still shows its own photos
+    ''' where a dialog redraws them without reading the files again.</summary>
+    <Fact>
+    Public Sub AnUnreadablePhotoIsLeftOutAndTheScreenKeepsItsPhotos()
+        Dim main As FrmMain = StartMain()
+        Dim pdf As String = Path.Combine(EnvPath, "album.pdf")
+        Run(Sub()
+                main.TolNewFile.PerformClick()
+                FilePath(0, 1) = MakePhoto(Path.Combine(EnvPath, "p1.jpg"), 400, 300, Color.Red)
+                FilePath(1, 1) = MakePhoto(Path.Combine(EnvPath, "p2.jpg"), 400, 300, Color.Green)
+                FilePath(0, 2) = Path.Combine(EnvPath, "bad.jpg")
+                IO.File.WriteAllText(FilePath(0, 2), "not a photo")
+                FilePath(1, 2) = MakePhoto(Path.Combine(EnvPath, "p3.jpg"), 400, 300, Color.Blue)
+                MaxPage = 2
+                main.TxtTitle.Text = "市道改良工事"
+                AnswerMsgBox(DialogResult.OK)
+                Answer(Of FrmPDFready)(Sub(f) f.BtnOK.PerformClick())
+                AnswerFileDialog(pdf)
+                AnswerMsgBox(DialogResult.OK)
+                main.TolPDFSave.PerformClick()
+                Answer(Of FrmAutoNum)(Sub(f) f.BtnCxl.PerformClick())
+                main.TolAutoNo.PerformClick()
+                Using b As New Bitmap(main.PctPhoto2.BackgroundImage)
+                    Dim c As Color = b.GetPixel(b.Width \ 2, b.Height \ 2)
+                    Assert.True(c.G > 100 AndAlso c.B < 60, c.ToString())
+                End Using
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+        ' Page 3 (album page 2) at 36 dpi, half a pixel per point: the top slot (39-372 by 15-265 pt
+        ' from the top) stays empty, the middle one shows its photo.
+        Dim png As String = Path.Combine(EnvPath, "page3")
+        Process.Start(New ProcessStartInfo("pdftoppm", "-r 36 -f 3 -l 3 -singlefile -png """ & pdf & """ """ & png & """") With {.UseShellExecute = False}).WaitForExit()
+        Using page As New Bitmap(png & ".png")
+            Assert.False(PrintTests.Coloured(page, 0.5, 45, 20, 365, 260))
+            Assert.True(PrintTests.Coloured(page, 0.5, 45, 280, 365, 515))
+        End Using
+    End Sub
+
     Private Function PdfText(ByVal pdf As String) As String
         Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = System.Text.Encoding.UTF8})
         Dim text As String = p.StandardOutput.ReadToEnd()

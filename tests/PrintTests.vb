@@ -137,10 +137,66 @@ Public Class PrintTests
                 main.TolIndexP.PerformClick()
                 Answer(count)
                 main.TolMainP.PerformClick()
+                ' On A3 with duplex two album pages share a sheet, so three pages take two sheets.
+                MaxPage = 3
+                FilePath(0, 3) = FilePath(0, 1)
+                D_PrintSize = "A3"
+                Ryomen = True
+                Answer(count)
+                main.TolMainP.PerformClick()
                 AnswerMsgBox(DialogResult.No)
                 main.Close()
             End Sub)
-        Assert.Equal({1, 1, 2}, pages)
+        Assert.Equal({1, 1, 2, 2}, pages)
+    End Sub
+
+    ''' <summary>Whether a pixel in the rectangle x0-x1 by y0-y1 (in units of perUnit pixels from
+    ''' the top left) has a photo's strong colour, unlike the black, grey and white of frames and
+    ''' text.</summary>
+    Friend Shared Function Coloured(ByVal sheet As Bitmap, ByVal perUnit As Double, ByVal x0 As Integer, ByVal y0 As Integer, ByVal x1 As Integer, ByVal y1 As Integer) As Boolean
+        For x As Integer = CInt(x0 * perUnit) To CInt(x1 * perUnit) Step 2
+            For y As Integer = CInt(y0 * perUnit) To CInt(y1 * perUnit) Step 2
+                Dim c As Color = sheet.GetPixel(x, y)
+                If c.GetSaturation() > 0.5 AndAlso c.GetBrightness() > 0.25 Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>A photo or sketch that can't be read leaves its slot empty on the pages and in
+    ''' the index, instead of showing another slot's or page's photo.</summary>
+    <Fact>
+    Public Sub AnUnreadablePhotoLeavesItsSlotEmptyInThePreviews()
+        Dim main As FrmMain = StartAlbum()
+        Dim sheets As New List(Of Bitmap)
+        Dim keep As Action(Of PrintPreviewDialog) = Sub(f)
+                                                         Dim c As New PreviewPrintController
+                                                         f.Document.PrintController = c
+                                                         f.Document.Print()
+                                                         sheets.AddRange(c.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)))
+                                                         f.Close()
+                                                     End Sub
+        Run(Sub()
+                ' Page 2 is not on screen, so nothing has read its files yet.
+                FilePath(1, 2) = Path.Combine(EnvPath, "photos", "bad.jpg")
+                IO.File.WriteAllText(FilePath(1, 2), "not a photo")
+                Mamezu(0, 2) = 1
+                MamePath(0, 2) = FilePath(1, 2)
+                Answer(keep)
+                main.TolMainP.PerformClick()
+                Answer(keep)
+                main.TolIndexP.PerformClick()
+                AnswerMsgBox(DialogResult.No)
+                main.Close()
+            End Sub)
+        ' The sheets are A4 at 100 dpi. On page 2 the first photo shows; the second slot (15-135
+        ' by 97-183 mm) and the sketch box (146-190 by 62-92 mm) stay empty, and so does page 2's
+        ' second slot in the index (86-136 by 52-88 mm).
+        Dim mm As Double = 100 / 25.4
+        Assert.True(Coloured(sheets(1), mm, 16, 7, 134, 91))
+        Assert.False(Coloured(sheets(1), mm, 16, 98, 134, 182))
+        Assert.False(Coloured(sheets(1), mm, 147, 63, 189, 91))
+        Assert.False(Coloured(sheets(2), mm, 86, 52, 136, 88))
     End Sub
 
 End Class
