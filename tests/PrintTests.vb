@@ -120,15 +120,11 @@ Public Class PrintTests
         Dim main As FrmMain = StartAlbum()
         Dim pages As New List(Of Integer)
         Dim count As Action(Of PrintPreviewDialog) = Sub(f)
-                                                          Dim c As New PreviewPrintController
-                                                          f.Document.PrintController = c
-                                                          f.Document.Print()
-                                                          pages.Add(c.GetPreviewPageInfo().Length)
+                                                          Dim sheets As Bitmap() = PreviewSheets(f)
+                                                          pages.Add(sheets.Length)
                                                           ' The first page is drawn on, not blank.
-                                                          Using b As New Bitmap(c.GetPreviewPageInfo()(0).Image)
-                                                              Assert.Contains(Enumerable.Range(0, b.Width * b.Height \ 97), Function(i) b.GetPixel(i * 97 Mod b.Width, i * 97 \ b.Width).GetBrightness() < 0.5)
-                                                          End Using
-                                                          f.Close()
+                                                          Dim b As Bitmap = sheets(0)
+                                                          Assert.Contains(Enumerable.Range(0, b.Width * b.Height \ 97), Function(i) b.GetPixel(i * 97 Mod b.Width, i * 97 \ b.Width).GetBrightness() < 0.5)
                                                       End Sub
         Run(Sub()
                 Answer(count)
@@ -150,6 +146,15 @@ Public Class PrintTests
         Assert.Equal({1, 1, 2, 2}, pages)
     End Sub
 
+    ''' <summary>The sheets that a preview dialog's document draws; the dialog is then closed.</summary>
+    Private Function PreviewSheets(ByVal f As PrintPreviewDialog) As Bitmap()
+        Dim c As New PreviewPrintController
+        f.Document.PrintController = c
+        f.Document.Print()
+        f.Close()
+        Return c.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)).ToArray()
+    End Function
+
     ''' <summary>Whether a pixel in the rectangle x0-x1 by y0-y1 (in units of perUnit pixels from
     ''' the top left) has a photo's strong colour, unlike the black, grey and white of frames and
     ''' text.</summary>
@@ -169,13 +174,7 @@ Public Class PrintTests
     Public Sub AnUnreadablePhotoLeavesItsSlotEmptyInThePreviews()
         Dim main As FrmMain = StartAlbum()
         Dim sheets As New List(Of Bitmap)
-        Dim keep As Action(Of PrintPreviewDialog) = Sub(f)
-                                                         Dim c As New PreviewPrintController
-                                                         f.Document.PrintController = c
-                                                         f.Document.Print()
-                                                         sheets.AddRange(c.GetPreviewPageInfo().Select(Function(i) New Bitmap(i.Image)))
-                                                         f.Close()
-                                                     End Sub
+        Dim keep As Action(Of PrintPreviewDialog) = Sub(f) sheets.AddRange(PreviewSheets(f))
         Run(Sub()
                 ' Page 2 is not on screen, so nothing has read its files yet.
                 FilePath(1, 2) = Path.Combine(EnvPath, "photos", "bad.jpg")
