@@ -15,11 +15,7 @@ Public Class PdfTests
                 MaxPage = 2
                 main.TxtTitle.Text = "市道改良工事"
                 main.txtStartPage.Text = "5"
-                AnswerMsgBox(DialogResult.OK)
-                Answer(Of FrmPDFready)(Sub(f) f.BtnOK.PerformClick())
-                AnswerFileDialog(pdf)
-                AnswerMsgBox(DialogResult.OK)
-                main.TolPDFSave.PerformClick()
+                Export(main, pdf)
                 Assert.Equal(2, PrintImgQ)
                 AnswerMsgBox(DialogResult.No)
                 main.Close()
@@ -46,11 +42,7 @@ Public Class PdfTests
                 FilePath(1, 2) = MakePhoto(Path.Combine(EnvPath, "p3.jpg"), 400, 300, Color.Blue)
                 MaxPage = 2
                 main.TxtTitle.Text = "市道改良工事"
-                AnswerMsgBox(DialogResult.OK)
-                Answer(Of FrmPDFready)(Sub(f) f.BtnOK.PerformClick())
-                AnswerFileDialog(pdf)
-                AnswerMsgBox(DialogResult.OK)
-                main.TolPDFSave.PerformClick()
+                Export(main, pdf)
                 Answer(Of FrmAutoNum)(Sub(f) f.BtnCxl.PerformClick())
                 main.TolAutoNo.PerformClick()
                 Using b As New Bitmap(main.PctPhoto2.BackgroundImage)
@@ -68,6 +60,16 @@ Public Class PdfTests
             Assert.False(PrintTests.Coloured(page, 0.5, 45, 20, 365, 260))
             Assert.True(PrintTests.Coloured(page, 0.5, 45, 280, 365, 515))
         End Using
+    End Sub
+
+    ''' <summary>Exports the album through the PDF toolbar button to pdf, answering its notice,
+    ''' FrmPDFready, the file dialog and the closing message as a user does.</summary>
+    Private Shared Sub Export(ByVal main As FrmMain, ByVal pdf As String)
+        AnswerMsgBox(DialogResult.OK)
+        Answer(Of FrmPDFready)(Sub(f) f.BtnOK.PerformClick())
+        AnswerFileDialog(pdf)
+        AnswerMsgBox(DialogResult.OK)
+        main.TolPDFSave.PerformClick()
     End Sub
 
     Private Function PdfText(ByVal pdf As String) As String
