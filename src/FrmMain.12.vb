@@ -24,44 +24,48 @@ Partial Public Class FrmMain
         fr = ""
         FF = FreeFile()
         FileOpen(FF, PathName, OpenMode.Input)
-        Do
+        ' Finally closes the file also when a short file or a bad link line ends the reading.
+        Try
+            Do
+                sLine = LineInput(FF)
+                ' After the first line, the header is 15 lines when it is the wpf2 marker and 14
+                ' otherwise. Both branches leave the loop at once, so the loop runs a single time.
+                If sLine = "ファイルチェック：wpf2" Then
+                    For I = 1 To 15
+                        sLine = LineInput(FF)
+                    Next
+                    Exit Do
+                Else
+                    For I = 1 To 14
+                        sLine = LineInput(FF)
+                    Next I
+                    Exit Do
+                End If
+            Loop
+            Do
+                sLine = LineInput(FF)
+                If sLine = "コメント終了サイン" Then Exit Do
+                fr = fr + sLine + vbNewLine
+            Loop Until sLine = "コメント終了サイン"
+            ' This drops the last vbNewLine (CR LF, 2 characters) added after the final comment line.
+            If fr <> "" Then fr = Strings.Left(fr, Len(fr) - 2)
+
+            Dim uriSave As New Uri(PathName)
+            Dim u As Uri
+            Dim abspath As String
+
+            '@mFFI
             sLine = LineInput(FF)
-            ' After the first line, the header is 15 lines when it is the wpf2 marker and 14
-            ' otherwise. Both branches leave the loop at once, so the loop runs a single time.
-            If sLine = "ファイルチェック：wpf2" Then
-                For I = 1 To 15
-                    sLine = LineInput(FF)
-                Next
-                Exit Do
-            Else
-                For I = 1 To 14
-                    sLine = LineInput(FF)
-                Next I
-                Exit Do
+            ' An empty line leaves FindPath as it was before this call.
+            If sLine <> "" Then
+                u = New Uri(uriSave, sLine)
+                abspath = u.LocalPath
+                FindPath = Uri.UnescapeDataString(abspath)
+                FindPath = Path.GetDirectoryName(FindPath) & "/"
             End If
-        Loop
-        Do
-            sLine = LineInput(FF)
-            If sLine = "コメント終了サイン" Then Exit Do
-            fr = fr + sLine + vbNewLine
-        Loop Until sLine = "コメント終了サイン"
-        ' This drops the last vbNewLine (CR LF, 2 characters) added after the final comment line.
-        If fr <> "" Then fr = Strings.Left(fr, Len(fr) - 2)
-
-        Dim uriSave As New Uri(PathName)
-        Dim u As Uri
-        Dim abspath As String
-
-        '@mFFI
-        sLine = LineInput(FF)
-        ' An empty line leaves FindPath as it was before this call.
-        If sLine <> "" Then
-            u = New Uri(uriSave, sLine)
-            abspath = u.LocalPath
-            FindPath = Uri.UnescapeDataString(abspath)
-            FindPath = Path.GetDirectoryName(FindPath) & "/"
-        End If
-        FileClose(FF)
+        Finally
+            FileClose(FF)
+        End Try
     End Sub
 
     '摜t@C݊mF(Btn_Noŗ^Btn0T~3܂\, Page1??Ŗ\)

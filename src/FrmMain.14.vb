@@ -20,6 +20,7 @@ Partial Public Class FrmMain
         Dim CovSpaceAdd As Short
         Dim worddoc As com.lowagie.text.Document                           '文書オブジェクト
         Dim wordpage As com.lowagie.text.pdf.PdfWriter
+        Dim pdfOut As java.io.FileOutputStream
         Dim cb As com.lowagie.text.pdf.PdfContentByte
         Dim bf As com.lowagie.text.pdf.BaseFont
         Dim jt As com.lowagie.text.pdf.BaseFont
@@ -124,7 +125,8 @@ Partial Public Class FrmMain
         On Error GoTo jump
         ' FileOutputStream creates or overwrites SavePath immediately. A locked file raises its
         ' error on this line, and that error is what jump reports.
-        wordpage = com.lowagie.text.pdf.PdfWriter.getInstance(worddoc, New java.io.FileOutputStream(SavePath))
+        pdfOut = New java.io.FileOutputStream(SavePath)
+        wordpage = com.lowagie.text.pdf.PdfWriter.getInstance(worddoc, pdfOut)
         worddoc.open()
 
         If CoverPrint = True Then
@@ -1780,5 +1782,7 @@ jump:
         Else
             MsgBox("ファイルが使用中です。PDFファイルを開いている場合は閉じてください。", MsgBoxStyle.Exclamation, "ファイルオープンエラー")
         End If
+        ' The document was never closed, so the unfinished PDF's file is released here.
+        If pdfOut IsNot Nothing Then pdfOut.Close()
     End Sub
 End Class

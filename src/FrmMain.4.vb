@@ -528,7 +528,7 @@ Partial Public Class FrmMain
         Cxl = False
         TxtImage.Visible = False
         ' Any exception, such as an unreadable image, ends the listing with whatever has been
-        ' added so far.
+        ' added so far. A folder or file that may not be read is reported as an access error.
         Try
             ' The first pass only counts matching files, giving the total f for the percentage.
             ' The list is then cleared and filled again.
@@ -569,6 +569,8 @@ Partial Public Class FrmMain
                         End If
                 End Select
             Next
+        Catch er As UnauthorizedAccessException
+            MsgBox("指定したフォルダへのアクセスが拒否されました。", MsgBoxStyle.Critical, "アクセスエラー")
         Catch er As Exception
         End Try
         If LstFile.Items.Count = 0 Then

@@ -17,6 +17,15 @@ Partial Public Class FrmMain
         End If
         LblPage.Text = "Page " & CStr(Page) & "/ " & CStr(MaxPage)
         Dim i, j As Short
+        ' The last refresh's photos and drawings are taken off the slots and released before new
+        ' ones are made.
+        For Each pct As PictureBox In New PictureBox() {PctPhoto1, PctPhoto2, PctPhoto3}
+            Dim oldBack As Image = pct.BackgroundImage, oldDraw As Image = pct.Image
+            pct.BackgroundImage = Nothing
+            pct.Image = Nothing
+            If oldBack IsNot Nothing Then oldBack.Dispose()
+            If oldDraw IsNot Nothing Then oldDraw.Dispose()
+        Next
         '画像表示
         If FilePath(0, Page) <> "" Then
             PctPhoto1.BackgroundImage = New Bitmap(tmpImg(0))
