@@ -243,21 +243,21 @@ Public Class FrmImgDel
 
             ' The last slot of page 100 is slot 2 in layout 0 and slot 1 otherwise. Inserting
             ' would push its data out, so it is checked and cleared first.
-            Imgtext1ch1 = FilePath(2, 100) & TextData(2, 100) & PhotoTitle(2, 100) & MamePath(2, 100) & DrawPath(2, 100)
-            Imgtext2ch1 = FilePath(1, 100) & TextData(1, 100) & PhotoTitle(1, 100) & MamePath(1, 100) & DrawPath(1, 100)
+            Imgtext1ch1 = FilePath(2, ConstMaxP) & TextData(2, ConstMaxP) & PhotoTitle(2, ConstMaxP) & MamePath(2, ConstMaxP) & DrawPath(2, ConstMaxP)
+            Imgtext2ch1 = FilePath(1, ConstMaxP) & TextData(1, ConstMaxP) & PhotoTitle(1, ConstMaxP) & MamePath(1, ConstMaxP) & DrawPath(1, ConstMaxP)
 
             ' And binds tighter than Or, so this reads as (layout 0 and slot 2 has data) or (other
             ' layout and slot 1 has data).
-            If PageLayout(100) = 0 And Imgtext1ch1 <> "" Or PageLayout(100) <> 0 And Imgtext2ch1 <> "" Then
-                If MsgBox(100 & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & 100 & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & _
-                          100 & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") = vbOK Then
-                    If PageLayout(100) = 0 Then
+            If PageLayout(ConstMaxP) = 0 And Imgtext1ch1 <> "" Or PageLayout(ConstMaxP) <> 0 And Imgtext2ch1 <> "" Then
+                If MsgBox(ConstMaxP & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & ConstMaxP & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & _
+                          ConstMaxP & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") = vbOK Then
+                    If PageLayout(ConstMaxP) = 0 Then
                         Btnnno = 2
                     Else
                         Btnnno = 1
                     End If
                     A_BtnNo = Btnnno
-                    A_Page = 100
+                    A_Page = ConstMaxP
                     'ボタンデータを初期化
                     Call DataClr()
                 Else

@@ -391,7 +391,7 @@ Partial Public Class FrmMain
         Page = 1
         MaxPage = 1
         'Å߂Array
-        For i = 1 To 100
+        For i = 1 To ConstMaxP
             For j = 0 To 2
                 DrawPath(j, i) = ""
                 DrawSize(j, i) = ""
@@ -462,7 +462,7 @@ Partial Public Class FrmMain
         End If
 
         '[:蔲ـz
-        For i = 0 To 101
+        For i = 0 To ConstMaxP + 1
             For j = 0 To 2
                 TextLine(j, i) = 8
             Next

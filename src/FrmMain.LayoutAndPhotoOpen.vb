@@ -41,7 +41,7 @@ Partial Public Class FrmMain
         PathTmp = RTxtWord.Text
         RTxtWord.Rtf = PhotoTitle(2, Page)
         DataTmp1 = RTxtWord.Text
-        If NowLayout = 0 And PageLayout(Page) <> 0 And (FilePath(2, Page) & PathTmp & DataTmp1) <> "" And Page = 100 Then
+        If NowLayout = 0 And PageLayout(Page) <> 0 And (FilePath(2, Page) & PathTmp & DataTmp1) <> "" And Page = ConstMaxP Then
 
             msg = MsgBox("イメージ３に読み込み済みの写真データもしくはテキストデータがあります。" & vbCr & vbCr & "イメージ３の消去してもよろしいですか？", vbOKCancel + vbCritical + vbQuestion, "レイアウト変更確認")
 
@@ -89,23 +89,23 @@ Partial Public Class FrmMain
 
 
 
-                RTxtWord.Rtf = TextData(2, 100)
+                RTxtWord.Rtf = TextData(2, ConstMaxP)
                 DataTmpText = RTxtWord.Text
 
-                RTxtWord.Rtf = PhotoTitle(2, 100)
+                RTxtWord.Rtf = PhotoTitle(2, ConstMaxP)
                 DataTmpPath = RTxtWord.Text
 
                 ' Joining the path, text and title gives a non-empty string if any of them is set,
                 ' so one comparison tests the whole slot.
-                PathTmp = FilePath(2, 100) & DataTmpText & DataTmpPath
-                RTxtWord.Rtf = TextData(1, 100)
-                DataTmp1 = FilePath(1, 100) & RTxtWord.Text
-                RTxtWord.Rtf = PhotoTitle(1, 100)
+                PathTmp = FilePath(2, ConstMaxP) & DataTmpText & DataTmpPath
+                RTxtWord.Rtf = TextData(1, ConstMaxP)
+                DataTmp1 = FilePath(1, ConstMaxP) & RTxtWord.Text
+                RTxtWord.Rtf = PhotoTitle(1, ConstMaxP)
                 DataTmp1 = DataTmp1 & RTxtWord.Text
 
-                If (PageLayout(100) = 0 And PathTmp <> "") Or (PageLayout(100) <> 0 And DataTmp1 <> "") Then
+                If (PageLayout(ConstMaxP) = 0 And PathTmp <> "") Or (PageLayout(ConstMaxP) <> 0 And DataTmp1 <> "") Then
 
-                    If MsgBox(100 & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & 100 & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & 100 & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") <> vbOK Then
+                    If MsgBox(ConstMaxP & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & ConstMaxP & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & ConstMaxP & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") <> vbOK Then
                         PageLayout(Page) = NowLayout
                         Exit Sub
                     End If
@@ -113,7 +113,7 @@ Partial Public Class FrmMain
                     ' Page 100's last slot is index 2 under layout 0 and index 1 otherwise. If it
                     ' holds data the user must agree to lose it, and declining restores the old
                     ' layout.
-                    If PageLayout(100) = 0 Then
+                    If PageLayout(ConstMaxP) = 0 Then
                         i = 2
                     Else
                         i = 1
@@ -121,18 +121,18 @@ Partial Public Class FrmMain
 
                     ' Every per-slot array is reset for that slot so no stale size, rotation or
                     ' caption row remains in it.
-                    FilePath(i, 100) = ""
-                    DrawPath(i, 100) = ""
-                    DrawSize(i, 100) = ""
-                    TextData(i, 100) = ""
-                    PhotoTitle(i, 100) = ""
-                    PhotoTurn(i, 100) = 0
-                    FileSize(i, 100) = ""
-                    MameSize(i, 100) = ""
-                    MameTurn(i, 100) = 0
+                    FilePath(i, ConstMaxP) = ""
+                    DrawPath(i, ConstMaxP) = ""
+                    DrawSize(i, ConstMaxP) = ""
+                    TextData(i, ConstMaxP) = ""
+                    PhotoTitle(i, ConstMaxP) = ""
+                    PhotoTurn(i, ConstMaxP) = 0
+                    FileSize(i, ConstMaxP) = ""
+                    MameSize(i, ConstMaxP) = ""
+                    MameTurn(i, ConstMaxP) = 0
 
                     For j = 0 To 7
-                        TextTmp(j, i, 100) = ""
+                        TextTmp(j, i, ConstMaxP) = ""
                     Next
 
                 End If

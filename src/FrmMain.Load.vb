@@ -305,7 +305,7 @@ Partial Public Class FrmMain
         '--------------------
         ' テキストLine配列の初期化（はじめて初期化）
         '--------------------
-        For i As Integer = 0 To 100
+        For i As Integer = 0 To ConstMaxP
             For j As Short = 0 To 2
                 TextLine(j, i) = 8
                 For k As Short = 0 To 8

@@ -276,7 +276,7 @@ Partial Public Class FrmMain
         End If
         ' These blocks only disable, so they must stay after the enabling block above. Page 100 is
         ' the hard limit. On the last page only Next and Nextpage can stay on.
-        If Page = 100 Then
+        If Page = ConstMaxP Then
             BtnLast.Enabled = False
             BtnNext.Enabled = False
             BtnNextpage.Enabled = False

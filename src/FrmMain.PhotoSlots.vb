@@ -741,7 +741,7 @@ Partial Public Class FrmMain
     Private Sub NextPage()
 
         ' The album has at most 100 pages, and on page 100 this does nothing.
-        If Page <> 100 Then
+        If Page <> ConstMaxP Then
 
             Page += 1
             lblStatus.Text = "ページ移動中．．．"

@@ -127,9 +127,9 @@ Public Class FrmPageDel
         ElseIf RdbIns.Checked = True Then
             ' At 100 pages the last page is pushed out. Setting MaxPage to 99 makes page 99
             ' overwrite page 100, and the += 1 below restores the count to 100.
-            If MaxPage = 100 Then
-                If MsgBox("作成済みのページが最大数に達している為、ページを挿入すると" & 100 & "ページ目のデータが消去されます。" & vbCr & vbCr & _
-                100 & "ページ目を消去してページを挿入してもよろしいですか？", vbQuestion + vbOKCancel, "ページ挿入確認") <> vbOK Then Exit Sub
+            If MaxPage = ConstMaxP Then
+                If MsgBox("作成済みのページが最大数に達している為、ページを挿入すると" & ConstMaxP & "ページ目のデータが消去されます。" & vbCr & vbCr & _
+                ConstMaxP & "ページ目を消去してページを挿入してもよろしいですか？", vbQuestion + vbOKCancel, "ページ挿入確認") <> vbOK Then Exit Sub
 
                 MaxPage = 99
             End If

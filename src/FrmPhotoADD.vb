@@ -64,8 +64,8 @@ Public Class FrmPhotoADD
         End If
         If rbIns.Checked Then
             ' In insert mode at 100 pages, nothing is changed before the dialog closes.
-            If MaxPage = 100 Then
-                MsgBox("作成済みページ数が上限の" & 100 & "ページに達しているため、写真の挿入はできません。", MsgBoxStyle.Critical, "写真データ一括取り込み")
+            If MaxPage = ConstMaxP Then
+                MsgBox("作成済みページ数が上限の" & ConstMaxP & "ページに達しているため、写真の挿入はできません。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                 Me.Close()
                 Exit Sub
             End If
@@ -81,8 +81,8 @@ Public Class FrmPhotoADD
                     If rbIns.Checked Then
                         ' A page is still needed only for photos left; the ones already in are a
                         ' change either way.
-                        If MaxPage = 100 And Ri <> FrmMain.DragList.Items.Count - 1 Then
-                            MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
+                        If MaxPage = ConstMaxP And Ri <> FrmMain.DragList.Items.Count - 1 Then
+                            MsgBox("ページ数が上限の" & ConstMaxP & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             Me.Close()
                             Exit For
                         End If
@@ -105,10 +105,10 @@ Public Class FrmPhotoADD
                         ' In overwrite mode the new page is created by raising MaxPage. 101 means
                         ' the limit was passed, so it is clamped back to 100 and the remaining
                         ' photos are skipped.
-                        If MaxPage = 101 Then
-                            MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
+                        If MaxPage = ConstMaxP + 1 Then
+                            MsgBox("ページ数が上限の" & ConstMaxP & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             Me.Close()
-                            MaxPage = 100
+                            MaxPage = ConstMaxP
                             Exit For
                         End If
                     End If
@@ -122,8 +122,8 @@ Public Class FrmPhotoADD
                 If Btn_No = 3 Or (Btn_No = 2 And PageLayout(Page) <> 0) Then
 
                     If rbIns.Checked Then
-                        If MaxPage = 100 And Ri <> 0 Then
-                            MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
+                        If MaxPage = ConstMaxP And Ri <> 0 Then
+                            MsgBox("ページ数が上限の" & ConstMaxP & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
                             Me.Close()
                             Exit For
                         End If
@@ -139,9 +139,9 @@ Public Class FrmPhotoADD
                             PageLayout(Page) = 0
                             If Page > MaxPage Then MaxPage = Page
                         End If
-                        If MaxPage = 101 Then
-                            MsgBox("ページ数が上限の" & 100 & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
-                            MaxPage = 100
+                        If MaxPage = ConstMaxP + 1 Then
+                            MsgBox("ページ数が上限の" & ConstMaxP & "ページを超えてしまうため、最後までデータを取り込むことができませんでした。", MsgBoxStyle.Critical, "写真データ一括取り込み")
+                            MaxPage = ConstMaxP
                             Exit For
                         End If
                     End If

@@ -90,37 +90,37 @@ Public Module MdlMain
     Public D_PrintSizeC As String
 
     '****************
-    Public PageLayout(100 + 1) As Short    'レイアウト保存
+    Public PageLayout(ConstMaxP + 1) As Short    'レイアウト保存
     ''' <summary>
     ''' The per-page arrays share the bounds (2, 101). The first index runs 0 to 2, giving three
     ''' slots; the second runs 0 to 101, giving 102 page entries. Keep the bounds equal so one slot
     ''' and page pair indexes all of them.
     ''' </summary>
-    Public FilePath(2, 100 + 1) As String      '写真フォルダ
-    Public DrawPath(2, 100 + 1) As String        '写真描画用フォルダ
-    Public DrawSize(2, 100 + 1) As String           '写真ファイルSIZE
-    Public FileSize(2, 100 + 1) As String           '写真ファイルSIZE
-    Public TextData(2, 100 + 1) As String            'テキストデーター
+    Public FilePath(2, ConstMaxP + 1) As String      '写真フォルダ
+    Public DrawPath(2, ConstMaxP + 1) As String        '写真描画用フォルダ
+    Public DrawSize(2, ConstMaxP + 1) As String           '写真ファイルSIZE
+    Public FileSize(2, ConstMaxP + 1) As String           '写真ファイルSIZE
+    Public TextData(2, ConstMaxP + 1) As String            'テキストデーター
     ''' <summary>
     ''' The last two bounds match the page arrays. The leading bound 8 adds nine entries, 0 to 8,
     ''' per slot.
     ''' </summary>
-    Public TextTmp(8, 2, 100 + 1) As String         'テキストデーター
+    Public TextTmp(8, 2, ConstMaxP + 1) As String         'テキストデーター
     ''' <summary>
     ''' Keep the same bounds as TextTmp.
     ''' </summary>
-    Public TextTmpF(8, 2, 100 + 1) As Short
-    Public PhotoTitle(2, 100 + 1) As String         '写真タイトル
-    Public TextLine(2, 100 + 1) As Short
-    Public Mamezu(2, 100 + 1) As Short        'マメ図
-    Public MamePath(2, 100 + 1) As String      'マメ図
-    Public MameSize(2, 100 + 1) As String           'マメ図ファイルSIZE
-    Public MameTurn(2, 100 + 1) As Short
-    Public PhotoTurn(2, 100 + 1) As Short           '写真回転
+    Public TextTmpF(8, 2, ConstMaxP + 1) As Short
+    Public PhotoTitle(2, ConstMaxP + 1) As String         '写真タイトル
+    Public TextLine(2, ConstMaxP + 1) As Short
+    Public Mamezu(2, ConstMaxP + 1) As Short        'マメ図
+    Public MamePath(2, ConstMaxP + 1) As String      'マメ図
+    Public MameSize(2, ConstMaxP + 1) As String           'マメ図ファイルSIZE
+    Public MameTurn(2, ConstMaxP + 1) As Short
+    Public PhotoTurn(2, ConstMaxP + 1) As Short           '写真回転
 
-    Public PhotoCutSave(2, 100 + 1) As String       '写真切取計算保存
-    Public MameCutSave(2, 100 + 1) As String       'マメ図切取計算保存
-    Public PT_Change(2, 100 + 1) As Boolean       '差し替え済みフラグ
+    Public PhotoCutSave(2, ConstMaxP + 1) As String       '写真切取計算保存
+    Public MameCutSave(2, ConstMaxP + 1) As String       'マメ図切取計算保存
+    Public PT_Change(2, ConstMaxP + 1) As Boolean       '差し替え済みフラグ
 
     ''' <summary>
     ''' Bound 2 gives indices 0 to 2, the same range as the first index of the page arrays.
@@ -154,8 +154,7 @@ Public Module MdlMain
 
     Public SetupTan As Boolean
     ''' <summary>
-    ''' The page arrays above are sized with a literal 100 + 1, not with this constant, so changing
-    ''' it leaves their upper bound at 101.
+    ''' The most pages an album holds. The page arrays above end one entry past it.
     ''' </summary>
     Public Const ConstMaxP As Short = 100
 
