@@ -7,17 +7,15 @@ Partial Public Class FrmMain
         Dim FileAtr As Short
         Dim ZZ As Short
         Dim Tmp As String
-        Dim DelFile As String
         Dim TmpText As String
 
         ' Moving focus off the active field lets its Leave and Validating events run before
         ' ChangeTag is checked.
         TabCon.Focus()
         If ChangeTag = "変更" Then
-            ' OkCancel (1) Or AbortRetryIgnore (2) gives style 3, the same as YesNoCancel, so the
-            ' answers are Yes, No or Cancel. No falls to Case Else and closes without saving.
+            ' The answers are Yes, No or Cancel. No falls to Case Else and closes without saving.
             Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", _
-                    MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+                    MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
                 Case MsgBoxResult.Yes
                     Cxl = False
                     Me.Refresh()
@@ -34,8 +32,6 @@ Partial Public Class FrmMain
         End If
         ' A cancelled close leaves the album open with its settings and working folders.
         If e.Cancel = True Then Exit Sub
-
-        DelFile = EnvPath & "/setup.ini"
 
         TmpText = ""
 

@@ -294,7 +294,7 @@ Partial Public Class FrmMain
         Dim i As Short
         Dim StrLength2 As Short
         TextTmpF(8, Btn_No, Page) = 8
-        For i = 1 To CShort(RTxtPhotoTitle.Text.Length)
+        For i = 1 To RTxtPhotoTitle.Text.Length
             RTxtPhotoTitle.SelectionStart = 0
             RTxtPhotoTitle.SelectionLength = i
             ' GetLineFromCharIndex returns a nonzero line number once the prefix reaches past the
@@ -553,7 +553,7 @@ Partial Public Class FrmMain
                         LstFile.Items.Add(lvi)
                         If RdoImageN.Checked = False Then
                             Using fs As FileStream = File.OpenRead(TxtFilePath.Text & "/" & fi.Name)
-                                Dim openedImage As Image = Image.FromStream(fs, (False), (False))
+                                Dim openedImage As Image = Image.FromStream(fs, False, False)
                                 Dim thumb As Image = createThumbnail(openedImage, W, H)
                                 openedImage.Dispose()
                                 ImgView.Images.Add(thumb)
@@ -605,14 +605,14 @@ Partial Public Class FrmMain
     Private Sub FrmMain_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Esc only raises Cxl here. imgListReflesh sees it on its next DoEvents pass and stops.
         ' Any key press also clears TxtFont.
-        If e.KeyChar = CChar(ChrW(Keys.Escape)) Then Cxl = True
+        If e.KeyChar = ChrW(Keys.Escape) Then Cxl = True
         TxtFont = False
     End Sub
 
     Private Sub RTxtboxR3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles RTxtBoxR3.KeyPress, RTxtBoxR2.KeyPress, RTxtBoxR1.KeyPress, RTxtPhotoTitleR3.KeyPress, RTxtPhotoTitleR2.KeyPress, RTxtPhotoTitleR1.KeyPress
         ' TxtFont is cleared before focus moves to TabCon. The LostFocus handler that follows then
         ' does not exit early, and the text is saved.
-        If e.KeyChar = CChar(ChrW(Keys.Escape)) Then
+        If e.KeyChar = ChrW(Keys.Escape) Then
             Cxl = True
             TxtFont = False
             TabCon.Focus()

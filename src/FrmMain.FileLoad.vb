@@ -432,8 +432,7 @@ Partial Public Class FrmMain
             End If
 
             ' The file is closed before any folder checks or copies touch the disk.
-            Dim ar As Integer() = {fn}
-            FileClose(ar)
+            FileClose(fn)
 
             'ファイルパスをチェック
             Dim FileNameBase As String = ""
@@ -577,8 +576,7 @@ Partial Public Class FrmMain
             ' Any failure lands here: a short file, a non-numeric count, a bad Boolean or a
             ' missing folder for GetFiles. Text boxes and arrays filled before the failure keep
             ' their values, and PathName is reset to "（無題）".
-            Dim ar As Integer() = {fn}
-            FileClose(ar)
+            FileClose(fn)
             lblStatus.Text = ""
             MsgBox("ファイルが壊れているか互換性がない為、読み込みできません。", MsgBoxStyle.OkOnly, "ファイルロードエラー")
             PathName = "（無題）"

@@ -199,7 +199,7 @@ Partial Public Class FrmMain
     'ファイルを開く（Mnu_Open、TolOpen）
     Private Sub FileOpen_Sub()
         If ChangeTag = "変更" Then
-            Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+            Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
                 Case MsgBoxResult.Yes
                     Cxl = False
                     FileUpdate()
@@ -372,9 +372,8 @@ Partial Public Class FrmMain
 #Region "V"
     Private Function NewFile() As Boolean
         If ChangeTag = "変更" Then
-            ' OkCancel (1) Or AbortRetryIgnore (2) gives 3, the Yes/No/Cancel button set. So Yes
-            ' saves first, No drops the changes, and only Cancel stops the new album.
-            Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question)
+            ' Yes saves first, No drops the changes, and only Cancel stops the new album.
+            Select Case MsgBox(System.IO.Path.GetFileNameWithoutExtension(PathName) & " の内容は変更されています。" & vbCrLf & "変更を保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
                 Case MsgBoxResult.Yes
                     FileUpdate()
                 Case MsgBoxResult.Cancel

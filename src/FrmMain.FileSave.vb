@@ -19,12 +19,9 @@ Partial Public Class FrmMain
 
     '写真帳ファイル保存処理
     Private Sub FileSave(ByRef tmpPathName As String)
-        Dim GosubNo As Short
         Dim tmpltxt As String
 
-        Dim objFnum As Short
-        Dim relativeUri As Uri 'この写真帳ファイルが存在する場所を基準としてそこからの相対パスを記録するために使用、尚元の写真データが削除されていてもよいように
-        Dim td, Fncnt, Lemp As Short
+        Dim td, Fncnt As Short
         '描画データ存在フォルダを一緒に保存する場合
         If System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(tmpPathName) & "/描画データ") Then
             '既存の描画データは破棄
@@ -142,7 +139,7 @@ Partial Public Class FrmMain
     Private Sub FileWrite(ByVal tmpPathName As String, ByVal FileCheck As String)
         Dim GosubNo As Short
         Dim objFnum As Short
-        Dim relativeUri As Uri
+        Dim relativeUri As Uri 'この写真帳ファイルが存在する場所を基準としてそこからの相対パスを記録するために使用、尚元の写真データが削除されていてもよいように
         Dim Fncnt, Lemp As Short
 
         '写真帳ファイルオープン

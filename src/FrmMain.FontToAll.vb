@@ -20,17 +20,17 @@ Partial Public Class FrmMain
         TxtFont = True
         ' Titles are changed when any title box is visible; otherwise the main texts are changed.
         If RTxtPhotoTitleR1.Visible = True Or RTxtPhotoTitleR2.Visible = True Or RTxtPhotoTitleR3.Visible = True Then
-            ck1 = MsgBox("現在選択中の書式をすべてのタイトルテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "タイトルフォント変更")
+            ck1 = MsgBox("現在選択中の書式をすべてのタイトルテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "タイトルフォント変更")
             If ck1 = vbYes Then
                 For j = 1 To MaxPage
                     For ab = 0 To 2
                         RTxtWord.Rtf = PhotoTitle(ab, j)
                         RTxtWord.SelectAll()
                         RTxtWord.SelectionColor = ColorBox.ForeColor
-                        ' A text longer than 32767 characters makes CShort throw.
-                        pos = CShort(RTxtWord.SelectionLength)
-                        ' Slot 8 holds the largest title font size, never below 8. CShort rounds
-                        ' half to even, so 10.5 is stored as 10.
+                        ' A text longer than 32767 characters makes the conversion to Short throw.
+                        pos = RTxtWord.SelectionLength
+                        ' Slot 8 holds the largest title font size, never below 8. The conversion to
+                        ' Short rounds half to even, so 10.5 is stored as 10.
                         TextTmpF(8, ab, j) = 8
                         If (pos = 0) = False Then
                             For i = 0 To (pos - 1)
@@ -38,7 +38,7 @@ Partial Public Class FrmMain
                                 RTxtWord.SelectionLength = 1
                                 RTxtWord.SelectionFont = cmbFontName
                                 If RTxtWord.SelectionFont.Size > TextTmpF(8, ab, j) Then
-                                    TextTmpF(8, ab, j) = CShort(RTxtWord.SelectionFont.Size)
+                                    TextTmpF(8, ab, j) = RTxtWord.SelectionFont.Size
                                 End If
                             Next
                         Else
@@ -57,7 +57,7 @@ Partial Public Class FrmMain
 
                 RTxtWord.SelectAll()
                 RTxtWord.SelectionColor = ColorBox.ForeColor
-                pos = CShort(RTxtWord.SelectionLength)
+                pos = RTxtWord.SelectionLength
                 ' If the visible box is empty, nothing is written back and the value stored by the
                 ' loop stays.
                 If (pos = 0) = False Then
@@ -88,14 +88,14 @@ Partial Public Class FrmMain
                 Exit Sub '実行しない
             End If
         Else
-            ck1 = MsgBox("現在選択中の書式をすべてのメインテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "テキストフォント変更")
+            ck1 = MsgBox("現在選択中の書式をすべてのメインテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "テキストフォント変更")
             If ck1 = vbYes Then
                 For j = 1 To MaxPage
                     For ab = 0 To 2
                         RTxtWord.Rtf = TextData(ab, j)
                         RTxtWord.SelectAll()
                         RTxtWord.SelectionColor = ColorBox.ForeColor
-                        pos = CShort(RTxtWord.SelectionLength)
+                        pos = RTxtWord.SelectionLength
                         If (pos = 0) = False Then
                             For i = 0 To (pos - 1)
                                 RTxtWord.SelectionStart = i
@@ -134,7 +134,7 @@ Partial Public Class FrmMain
                                         RTxtTemp.SelectionFont = cmbFontName
                                         RTxtTemp.SelectionColor = RTxtTemp.SelectionColor
                                         If RTxtTemp.SelectionFont.Size > TextTmpF(t, ab, j) Then
-                                            TextTmpF(t, ab, j) = CShort(RTxtTemp.SelectionFont.Size)
+                                            TextTmpF(t, ab, j) = RTxtTemp.SelectionFont.Size
                                         End If
                                     Next
                                     TextTmp(t, ab, j) = RTxtTemp.Rtf
@@ -152,7 +152,7 @@ Partial Public Class FrmMain
 
                 RTxtWord.SelectAll()
                 RTxtWord.SelectionColor = ColorBox.ForeColor
-                pos = CShort(RTxtWord.SelectionLength)
+                pos = RTxtWord.SelectionLength
                 If (pos = 0) = False Then
                     For i = 0 To (pos - 1)
                         RTxtWord.SelectionStart = i

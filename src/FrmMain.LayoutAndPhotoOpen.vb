@@ -78,7 +78,7 @@ Partial Public Class FrmMain
         ' leaving layout 0.
         If (NowLayout = 0 And PageLayout(Page) <> 0 And FilePath(2, Page) <> "") Or (NowLayout = 0 And PageLayout(Page) <> 0 And PathTmp <> "") Or (NowLayout = 0 And PageLayout(Page) <> 0 And DataTmp1 <> "") Then
 
-            msg = MsgBox("イメージ３に読み込み済みの写真データもしくはテキストデータがあります。" & vbCr & vbCr & "イメージ３の情報を次ページのイメージ１へ挿入しますか？" & vbCr & "（いいえを選択した場合、イメージ３の情報は消去されます）", vbOKCancel + vbAbortRetryIgnore + vbCritical + vbQuestion, "レイアウト変更確認")
+            msg = MsgBox("イメージ３に読み込み済みの写真データもしくはテキストデータがあります。" & vbCr & vbCr & "イメージ３の情報を次ページのイメージ１へ挿入しますか？" & vbCr & "（いいえを選択した場合、イメージ３の情報は消去されます）", vbYesNoCancel + vbCritical + vbQuestion, "レイアウト変更確認")
 
             If msg = vbCancel Then
                 PageLayout(Page) = NowLayout
@@ -736,7 +736,7 @@ Partial Public Class FrmMain
                     ' so wider photos are bound by width and taller ones by height. For example,
                     ' 4000 x 3000 gives 1.333 and scales to 276 x 207, while 3000 x 4000 gives
                     ' 0.75 and scales to 156 x 208.
-                    Dim newXY As Single = CSng(taFile.Width / taFile.Height)
+                    Dim newXY As Single = taFile.Width / taFile.Height
 
                         If newXY >= 1.33 Then
 
@@ -756,7 +756,7 @@ Partial Public Class FrmMain
 
                 Dim shb As New Bitmap(FilePath(Btn_No, Page))
 
-                Dim newXY As Single = CSng(shb.Width / shb.Height)
+                Dim newXY As Single = shb.Width / shb.Height
 
                 If newXY >= 1.33 Then
 

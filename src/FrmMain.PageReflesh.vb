@@ -515,18 +515,15 @@ Partial Public Class FrmMain
 #Region "リストデータをドロップ"
     Private Sub ListDrop()
         Dragpath = ""
-        Dim tmpDate, tmpPath As String
+        Dim tmpPath As String
         Dim bImg As Bitmap
         Dim nFmt As String
         Dim i As Short
         Dim prpItem As System.Drawing.Imaging.PropertyItem
         Dim wkary As String()
-        Dim f As String
-        Dim Shooting_flg As Short
         Dim imageDate As String
         Dim imageDateTime As DateTime
         Dim f2 As New FrmAccess
-        tmpDate = ""
         tmpPath = ""
         f2.Show()
         f2.Text = "写真データ確認中"
@@ -543,7 +540,6 @@ Partial Public Class FrmMain
                 ' A file that is no image is left out of the drop.
                 Continue For
             End Try
-            Shooting_flg = 0
             nFmt = "99" & IO.Path.GetFileName(tmpPath)
 
             For Each prpItem In bImg.PropertyItems
@@ -552,19 +548,17 @@ Partial Public Class FrmMain
                 ' usable tag keep "99" followed by the file name.
                 If prpItem.Id = 36867 And prpItem.Type = 2 Then
                     'id=36867(撮影日付)取得
-                    Shooting_flg = 1
 
                     'prpItem.value は byte型の配列なんでASCII変換で文字列に変換する
                     imageDate = System.Text.Encoding.ASCII.GetString(prpItem.Value)
 
-                    f = imageDate
                     ' The EXIF string ends with a NUL byte, which the parse would reject.
-                    imageDate = f.Trim(Microsoft.VisualBasic.ChrW(0))
+                    imageDate = imageDate.Trim(vbNullChar)
 
                     ' A year of 0000 marks an unset date, and the default text is kept; so does a
                     ' value not in this exact pattern, such as a blank date. The invariant culture
                     ' reads ":" as a colon whatever the current culture's time separator.
-                    If Strings.Left(imageDate.ToString, 4) = "0000" Then
+                    If Strings.Left(imageDate, 4) = "0000" Then
                     ElseIf DateTime.TryParseExact(imageDate, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, imageDateTime) Then
                         ' The date part follows the current culture; the time is zero-padded to
                         ' HH:mm:ss.

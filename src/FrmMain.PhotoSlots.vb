@@ -83,7 +83,6 @@ Partial Public Class FrmMain
                         End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
-                        Dim SoconBolTitle As Short = 0
                         Dim ExifDateAndTime As String
                         Dim ExifData As String
                         ' Default for the third column when the file has no usable shooting date.
@@ -93,12 +92,11 @@ Partial Public Class FrmMain
                             ' ASCII value such as "yyyy:MM:dd HH:mm:ss" padded with NUL bytes,
                             ' which are trimmed below.
                             If prupItem.Id = 36867 And prupItem.Type = 2 Then
-                                SoconBolTitle = 1
                                 ExifData = System.Text.Encoding.ASCII.GetString(prupItem.Value)
                                 ExifData = ExifData.Trim(vbNullChar)
                                 ' A date starting with "0000" is treated as unset, so the "99"
                                 ' plus file name value from above is kept.
-                                If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
+                                If Microsoft.VisualBasic.Left(ExifData, 4) <> "0000" Then
                                     ' The invariant culture reads ":" as a colon whatever the
                                     ' current culture's time separator; a value not in exactly
                                     ' this pattern, such as a blank date, also keeps the value
@@ -116,9 +114,7 @@ Partial Public Class FrmMain
                         bmp.Dispose()
                         item = New String() {FileNames(I), Path.GetFileName(FileNames(I)), ExifDateAndTime}
 
-                        Dim ldv As ListViewItem = Nothing
-                        ldv = New ListViewItem(item)
-                        DragList.Items.Add(ldv)
+                        DragList.Items.Add(New ListViewItem(item))
                     End If
                 Next
                 FrmAccessA.Close()
@@ -198,16 +194,14 @@ Partial Public Class FrmMain
                         End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
-                        Dim SoconBolTitle As Short = 0
                         Dim ExifDateAndTime As String
                         Dim ExifData As String
                         ExifDateAndTime = "99" & Path.GetFileName(FileNames(I))
                         For Each prupItem In bmp.PropertyItems
                             If prupItem.Id = 36867 And prupItem.Type = 2 Then
-                                SoconBolTitle = 1
                                 ExifData = System.Text.Encoding.ASCII.GetString(prupItem.Value)
                                 ExifData = ExifData.Trim(vbNullChar)
-                                If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
+                                If Microsoft.VisualBasic.Left(ExifData, 4) <> "0000" Then
                                     Dim dateForm As DateTime
                                     If DateTime.TryParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dateForm) Then
                                         ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
@@ -218,9 +212,7 @@ Partial Public Class FrmMain
                         bmp.Dispose()
                         item = New String() {FileNames(I), Path.GetFileName(FileNames(I)), ExifDateAndTime}
 
-                        Dim ldv As ListViewItem = Nothing
-                        ldv = New ListViewItem(item)
-                        DragList.Items.Add(ldv)
+                        DragList.Items.Add(New ListViewItem(item))
                     End If
                 Next
                 FrmAccessA.Close()
@@ -298,16 +290,14 @@ Partial Public Class FrmMain
                         End Try
                         Dim prupItem As PropertyItem
                         Dim item As String()
-                        Dim SoconBolTitle As Short = 0
                         Dim ExifDateAndTime As String
                         Dim ExifData As String
                         ExifDateAndTime = "99" & Path.GetFileName(FileNames(I))
                         For Each prupItem In bmp.PropertyItems
                             If prupItem.Id = 36867 And prupItem.Type = 2 Then
-                                SoconBolTitle = 1
                                 ExifData = System.Text.Encoding.ASCII.GetString(prupItem.Value)
                                 ExifData = ExifData.Trim(vbNullChar)
-                                If Microsoft.VisualBasic.Left(ExifData.ToString, 4) <> "0000" Then
+                                If Microsoft.VisualBasic.Left(ExifData, 4) <> "0000" Then
                                     Dim dateForm As DateTime
                                     If DateTime.TryParseExact(ExifData, "yyyy:MM:dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dateForm) Then
                                         ExifDateAndTime = dateForm.Date & " " & dateForm.Hour.ToString("00") & ":" & dateForm.Minute.ToString("00") & ":" & dateForm.Second.ToString("00")
@@ -318,9 +308,7 @@ Partial Public Class FrmMain
                         bmp.Dispose()
                         item = New String() {FileNames(I), Path.GetFileName(FileNames(I)), ExifDateAndTime}
 
-                        Dim ldv As ListViewItem = Nothing
-                        ldv = New ListViewItem(item)
-                        DragList.Items.Add(ldv)
+                        DragList.Items.Add(New ListViewItem(item))
                     End If
                 Next
                 FrmAccessA.Close()
@@ -680,7 +668,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub TopPage()
-        Dim BackPage As Short = Page
         ' Pages start at 1.
         Page = 1
 

@@ -58,7 +58,7 @@ Partial Public Class FrmMain
 				'標準2枚
 				Case 0 ' 52*38
 					'上のライン書く
-					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos, (Y_Pos))
+					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos, Y_Pos)
 					'ページ番号書く
                     If D_PagePrint = True Then
                         ' Example: D_CountStart 1 and PrtPage 1 print "P.1".
@@ -96,7 +96,7 @@ Partial Public Class FrmMain
                             End Select
                             ' Taken after rotation, so a 90 or 270 turn swaps landscape and
                             ' portrait before fitting.
-                            ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                            ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                             ' Fits into the 50x36 area inside the 52x38 frame. At a ratio of 1.33
                             ' or more the width fills: 4:3 gives 50 x 35.8. Otherwise the height
                             ' fills: a ratio of 1.0 gives 36x36.
@@ -135,12 +135,12 @@ Partial Public Class FrmMain
                         Cnt = Cnt + 1
                     Next 
 				Case 1 ' 38*52
-					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
+					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
 						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
-                    Cnt = (0)
+                    Cnt = 0
                     ' Two portrait frames 78 mm apart: 52 mm frame, caption line at +56, second
                     ' frame ending at Y_Pos + 130.
                     For Ypos = Y_Pos To Y_Pos + 78 Step 78
@@ -161,7 +161,7 @@ Partial Public Class FrmMain
                                 Case 3
                                     tmpImg(Cnt).RotateFlip(RotateFlipType.Rotate270FlipNone)
                             End Select
-                            ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                            ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                             ' Fits into the 36x50 area inside the 38x52 frame. At a ratio of 0.75
                             ' or more the width fills: 0.75 gives 36 x 50, and 1.0 gives 36 x
                             ' 37.5. Otherwise the height fills: 0.5 gives 24 x 50.
@@ -191,12 +191,12 @@ Partial Public Class FrmMain
                     Next
 				' Landscape on top, portrait at +78, matching the portrait slot of layout 1.
 				Case 2 ' 52*38 38*52
-					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
+					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
 						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
-                    Cnt = (0)
+                    Cnt = 0
                     Ypos = Y_Pos
                     e.Graphics.DrawRectangle(penBlack, X_Pos, Ypos, 52, 38)         '枠
                     e.Graphics.DrawLine(penBlack, X_Pos, Ypos + 42, X_Pos + 52, Ypos + 42) 'タイトル用の線
@@ -215,7 +215,7 @@ Partial Public Class FrmMain
                             Case 3
                                 tmpImg(Cnt).RotateFlip(RotateFlipType.Rotate270FlipNone)
                         End Select
-                        ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                        ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                         If ImgRate >= 1.33 Then
                             Ximg = 50 : Yimg = (50 / ImgRate) * 0.955
                         Else
@@ -236,7 +236,7 @@ Partial Public Class FrmMain
                     End If
                     RTxtWord.Rtf = TextTmp(8, Cnt, PrtPage)
                     PrtString(e.Graphics, RTxtWord.Text, New Font(FontName, 8), Brushes.Black, X_Pos, Ypos + 39)
-                    Cnt = (1)
+                    Cnt = 1
                     Ypos = Ypos + 78
                     e.Graphics.DrawRectangle(penBlack, X_Pos + 7, Ypos, 38, 52)
                     e.Graphics.DrawLine(penBlack, X_Pos, Ypos + 56, X_Pos + 52, Ypos + 56) 'タイトル用の線
@@ -255,7 +255,7 @@ Partial Public Class FrmMain
                             Case 3
                                 tmpImg(Cnt).RotateFlip(RotateFlipType.Rotate270FlipNone)
                         End Select
-                        ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                        ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                         If ImgRate >= 0.75 Then
                             Ximg = 36 : Yimg = (36 / ImgRate) / 0.96
                         Else
@@ -279,7 +279,7 @@ Partial Public Class FrmMain
                 ' Portrait on top, landscape at +92, so its bottom at +130 lines up with the lower
                 ' portrait in layouts 1 and 2.
                 Case 3 ' 38*52 52*38
-					e.Graphics.DrawLine(penBlack, X_Pos - 7, (Y_Pos), X_Pos + 7, (Y_Pos))
+					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
 						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
@@ -303,7 +303,7 @@ Partial Public Class FrmMain
                             Case 3
                                 tmpImg(Cnt).RotateFlip(RotateFlipType.Rotate270FlipNone)
                         End Select
-                        ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                        ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                         If ImgRate >= 0.75 Then
                             Ximg = 36 : Yimg = (36 / ImgRate) / 0.96
                         Else
@@ -343,7 +343,7 @@ Partial Public Class FrmMain
                             Case 3
                                 tmpImg(Cnt).RotateFlip(RotateFlipType.Rotate270FlipNone)
                         End Select
-                        ImgRate = CSng(tmpImg(Cnt).Width / tmpImg(Cnt).Height)
+                        ImgRate = tmpImg(Cnt).Width / tmpImg(Cnt).Height
                         If ImgRate >= 1.33 Then
                             Ximg = 50 : Yimg = (50 / ImgRate) * 0.955
                         Else

@@ -20,8 +20,6 @@ Partial Public Class FrmMain
         Dim hoseiP As Short
         Dim Ht As Short
         Dim DrawData As String
-        Dim InCount(2) As Short
-        Dim CountData(2) As Short
         Dim FontF As String
         Dim WW As Single
         Dim HH As Single
@@ -373,7 +371,6 @@ Partial Public Class FrmMain
                             Img2.Dispose()
                             If DrawPath(j, PrtPage) <> "" Then
                                 Dim Img3 As Bitmap
-                                Dim rect As Rectangle
 
                                 Img3 = New Bitmap(DrawPath(j, PrtPage))
                                 e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
@@ -633,7 +630,6 @@ Partial Public Class FrmMain
                         Img2.Dispose()
                         If DrawPath(1, PrtPage) <> "" Then
                             Dim Img3 As Bitmap
-                            Dim rect As Rectangle
 
                             Img3 = New Bitmap(DrawPath(1, PrtPage))
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
@@ -892,7 +888,6 @@ Partial Public Class FrmMain
                         Img2.Dispose()
                         If DrawPath(0, PrtPage) <> "" Then
                             Dim Img3 As Bitmap
-                            Dim rect As Rectangle
                             Img3 = New Bitmap(DrawPath(0, PrtPage))
                             e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
                             ' Same band cropping as layout 1, at y 17.

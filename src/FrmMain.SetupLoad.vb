@@ -286,7 +286,7 @@ Partial Public Class FrmMain
             Do
                 buf = LineInput(RecNum)
                 D_SText(i) = buf
-                i = CShort((i + 1))
+                i += 1
             Loop Until i >= 24
 
             FileClose(RecNum)
@@ -533,7 +533,7 @@ Partial Public Class FrmMain
             Do
                 buf = LineInput(RecNum)
                 D_SText(i) = buf
-                i = CShort((i + 1))
+                i += 1
             Loop Until i >= 24
 
             FileClose(RecNum)

@@ -4,7 +4,6 @@ Partial Public Class FrmMain
 #Region "プレビュー移動部分"
 
     Private Sub LastPage()
-        Dim OldPage As Short = Page
         Page = MaxPage
         lblStatus.Text = "ページ移動中．．．"
         BtnBack.Enabled = False
@@ -29,7 +28,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub TrackbarMove()
-        Dim OldPage As Short = Page
         Page = TrackBar.Value
         lblStatus.Text = "ページ移動中．．．"
         BtnBack.Enabled = False
@@ -78,7 +76,6 @@ Partial Public Class FrmMain
     Private Sub MameImgred()
         Try
             Dim tmpImgFrom As System.Drawing.Image
-            Dim tmpImgTo As System.Drawing.Bitmap
             Dim Rasio As Single
             ' Only the last four characters are checked, so "jpeg" also matches ".jpeg". Every
             ' other extension is loaded through Bitmap from the path.
@@ -360,8 +357,7 @@ Partial Public Class FrmMain
         Next
         ' The arrays need room for index MaxPage + 1. The page count grows only when the overflow
         ' slot holds a path, text or title. An empty overflow slot leaves MaxPage unchanged.
-        Dim erT As Boolean = FilePath(0, MaxPage + 1) <> "" Or TextData(0, MaxPage + 1) <> "" Or PhotoTitle(0, MaxPage + 1) <> ""
-        If erT = True Then
+        If FilePath(0, MaxPage + 1) <> "" Or TextData(0, MaxPage + 1) <> "" Or PhotoTitle(0, MaxPage + 1) <> "" Then
             MaxPage += 1
         End If
         PageReflesh()
