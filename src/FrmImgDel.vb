@@ -494,7 +494,7 @@ Public Class FrmImgDel
         ' Copies every per-slot field of slot (A_BtnNo, A_Page) into (B_BtnNo, B_Page) and leaves
         ' the source unchanged. A new per-slot array must be added here and in DataClr, or shifts
         ' and clears will leave it behind.
-        Dim Storage As Short
+        Dim TxtLineIdx As Short
 
         FilePath(B_BtnNo, B_Page) = FilePath(A_BtnNo, A_Page)
         DrawPath(B_BtnNo, B_Page) = DrawPath(A_BtnNo, A_Page)
@@ -509,9 +509,9 @@ Public Class FrmImgDel
         PhotoCutSave(B_BtnNo, B_Page) = PhotoCutSave(A_BtnNo, A_Page)
         MameCutSave(B_BtnNo, B_Page) = MameCutSave(A_BtnNo, A_Page)
         PT_Change(B_BtnNo, B_Page) = PT_Change(A_BtnNo, A_Page)
-        For Storage = 0 To 7
-            TextTmp(Storage, B_BtnNo, B_Page) = TextTmp(Storage, A_BtnNo, A_Page)
-        Next Storage
+        For TxtLineIdx = 0 To 7
+            TextTmp(TxtLineIdx, B_BtnNo, B_Page) = TextTmp(TxtLineIdx, A_BtnNo, A_Page)
+        Next TxtLineIdx
     End Sub
 
     '----------------------------------------------------------------------------------
@@ -520,7 +520,7 @@ Public Class FrmImgDel
     Private Sub DataClr()
         ' Resets slot (A_BtnNo, A_Page) to the empty state: TextLine returns to 8 and all eight
         ' TextTmp entries are blanked. Only arrays change; no file is deleted.
-        Dim Storage As Short
+        Dim TxtLineIdx As Short
 
         FilePath(A_BtnNo, A_Page) = ""
         DrawPath(A_BtnNo, A_Page) = ""
@@ -535,9 +535,9 @@ Public Class FrmImgDel
         PhotoCutSave(A_BtnNo, A_Page) = ""
         MameCutSave(A_BtnNo, A_Page) = ""
         PT_Change(A_BtnNo, A_Page) = False
-        For Storage = 0 To 7
-            TextTmp(Storage, A_BtnNo, A_Page) = ""
-        Next Storage
+        For TxtLineIdx = 0 To 7
+            TextTmp(TxtLineIdx, A_BtnNo, A_Page) = ""
+        Next TxtLineIdx
 
     End Sub
     '----------------------------------------------------------------------------------

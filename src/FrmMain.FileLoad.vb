@@ -52,7 +52,7 @@ Partial Public Class FrmMain
         Dim MojiWk2 As String = ""
         Dim i As Short
         Dim n As Short
-        Dim FileNameB As String
+        Dim FileCheck As String
 
         ' Refresh makes the status text paint before the blocking file read starts.
         lblStatus.Text = "ファイルロード中．．．   "
@@ -63,7 +63,7 @@ Partial Public Class FrmMain
             FileOpen(fn, PathName, OpenMode.Input)
             ' The first line is a format tag. It selects how the text boxes and titles are stored
             ' and whether trimming data follows.
-            FileNameB = LineInput(fn)
+            FileCheck = LineInput(fn)
             MojiWk = LineInput(fn)
             ' Implicit conversion from String. A non-numeric value throws into the Catch. Pages
             ' are read as 1 to MaxPage with three slots (0 to 2) each.
@@ -158,7 +158,7 @@ Partial Public Class FrmMain
 
             ' wpf4 and wpf4b files store each of the 8 text-box lines per slot as a single line.
             ' Other tags store each one as a block ending with the sentinel.
-            If "ファイルチェック：wpf4" = FileNameB Or "ファイルチェック：wpf4b" = FileNameB Then
+            If "ファイルチェック：wpf4" = FileCheck Or "ファイルチェック：wpf4b" = FileCheck Then
                 'サブタイトル
                 For n = 1 To MaxPage
                     For i = 0 To 2
@@ -194,7 +194,7 @@ Partial Public Class FrmMain
 
             ' Same format split for photo titles: one line in wpf4 and wpf4b, a sentinel-ended
             ' block otherwise.
-            If "ファイルチェック：wpf4" = FileNameB Or "ファイルチェック：wpf4b" = FileNameB Then
+            If "ファイルチェック：wpf4" = FileCheck Or "ファイルチェック：wpf4b" = FileCheck Then
                 'サブタイトル
                 For n = 1 To MaxPage
                     For i = 0 To 2
@@ -380,7 +380,7 @@ Partial Public Class FrmMain
             ' Only the "ファイルチェック：wpf5" and "ファイルチェック：wpf5b" tags carry trimming sections. For any
             ' other tag, PT_Change, PhotoCutSave and MameCutSave are not assigned here and keep
             ' the values they held before this call.
-            If "ファイルチェック：wpf5" = FileNameB Or "ファイルチェック：wpf5b" = FileNameB Then
+            If "ファイルチェック：wpf5" = FileCheck Or "ファイルチェック：wpf5b" = FileCheck Then
                 'トリミング状態
                 For n = 1 To MaxPage
                     For i = 0 To 2

@@ -140,7 +140,7 @@ Partial Public Class FrmMain
         Dim GosubNo As Short
         Dim objFnum As Short
         Dim relativeUri As Uri 'この写真帳ファイルが存在する場所を基準としてそこからの相対パスを記録するために使用、尚元の写真データが削除されていてもよいように
-        Dim Fncnt, Lemp As Short
+        Dim Fncnt, TxtLineIdx As Short
 
         '写真帳ファイルオープン
         objFnum = FreeFile()    '書込用にオープン
@@ -212,10 +212,10 @@ Partial Public Class FrmMain
         'テンプレコメント　写真帳ファイル追加
         For GosubNo = 1 To MdlMain.MaxPage
             For Fncnt = 0 To 2
-                For Lemp = 0 To 7
+                For TxtLineIdx = 0 To 7
                     ' Each photo has eight template comments (0 to 7), each ending with the marker
                     ' line.
-                    PrintLine(objFnum, MdlMain.TextTmp(Lemp, Fncnt, GosubNo))
+                    PrintLine(objFnum, MdlMain.TextTmp(TxtLineIdx, Fncnt, GosubNo))
                     PrintLine(objFnum, "コメント終了サイン")
                 Next
             Next

@@ -6,15 +6,15 @@ Partial Public Class FrmMain
     Private Sub MenuFontStyle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFontStyle.Click
         Dim ck1 As Integer
         ' Any style text other than the four names below keeps Regular.
-        Dim cmbFontName As New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
+        Dim NewFont As New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
         Dim i As Integer, j As Integer, t As Integer
         Dim pos As Short
         Dim ab As Integer
         Select Case cmbStyle.Text
-            Case "標準" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
-            Case "斜体" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Italic)
-            Case "太字" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold)
-            Case "太字斜体" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold Or FontStyle.Italic)
+            Case "標準" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
+            Case "斜体" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Italic)
+            Case "太字" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold)
+            Case "太字斜体" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold Or FontStyle.Italic)
         End Select
 
         TxtFont = True
@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                             For i = 0 To (pos - 1)
                                 RTxtWord.SelectionStart = i
                                 RTxtWord.SelectionLength = 1
-                                RTxtWord.SelectionFont = cmbFontName
+                                RTxtWord.SelectionFont = NewFont
                                 If RTxtWord.SelectionFont.Size > TextTmpF(8, ab, j) Then
                                     TextTmpF(8, ab, j) = RTxtWord.SelectionFont.Size
                                 End If
@@ -44,7 +44,7 @@ Partial Public Class FrmMain
                         Else
                             ' On empty text the font is set at the caret, so it is kept in the
                             ' stored RTF.
-                            RTxtWord.SelectionFont = cmbFontName
+                            RTxtWord.SelectionFont = NewFont
                         End If
                         PhotoTitle(ab, j) = RTxtWord.Rtf
                     Next
@@ -64,7 +64,7 @@ Partial Public Class FrmMain
                     For i = 0 To (pos - 1)
                         RTxtWord.SelectionStart = i
                         RTxtWord.SelectionLength = 1
-                        RTxtWord.SelectionFont = cmbFontName
+                        RTxtWord.SelectionFont = NewFont
                     Next
                     If RTxtPhotoTitleR1.Visible = True Then
                         RTxtPhotoTitleR1.Rtf = RTxtWord.Rtf
@@ -100,10 +100,10 @@ Partial Public Class FrmMain
                             For i = 0 To (pos - 1)
                                 RTxtWord.SelectionStart = i
                                 RTxtWord.SelectionLength = 1
-                                RTxtWord.SelectionFont = cmbFontName
+                                RTxtWord.SelectionFont = NewFont
                             Next
                         Else
-                            RTxtWord.SelectionFont = cmbFontName
+                            RTxtWord.SelectionFont = NewFont
                         End If
                         ' The whole text is stored before the split below, because the split
                         ' appends a break to RTxtWord and deletes from it.
@@ -131,7 +131,7 @@ Partial Public Class FrmMain
                                     For ck1 = 0 To RTxtTemp.Text.Length - 1
                                         RTxtTemp.SelectionStart = ck1
                                         RTxtTemp.SelectionLength = 1
-                                        RTxtTemp.SelectionFont = cmbFontName
+                                        RTxtTemp.SelectionFont = NewFont
                                         RTxtTemp.SelectionColor = RTxtTemp.SelectionColor
                                         If RTxtTemp.SelectionFont.Size > TextTmpF(t, ab, j) Then
                                             TextTmpF(t, ab, j) = RTxtTemp.SelectionFont.Size
@@ -157,7 +157,7 @@ Partial Public Class FrmMain
                     For i = 0 To (pos - 1)
                         RTxtWord.SelectionStart = i
                         RTxtWord.SelectionLength = 1
-                        RTxtWord.SelectionFont = cmbFontName
+                        RTxtWord.SelectionFont = NewFont
                     Next
                     If RTxtBoxR1.Visible = True Then
                         RTxtBoxR1.Rtf = RTxtWord.Rtf

@@ -428,9 +428,9 @@ Partial Public Class FrmMain
     Private Sub FileOpen_Path()
         Dim ZipBufferBytes() As SByte
         Dim ZipBytesRead As Integer
-        Dim ReadPath As String
+        Dim EntryPath As String
         Dim OutPath As String
-        Dim OutFilePath As String
+        Dim OutFolder As String
         Dim OutFileName As String
         Dim fis As java.io.FileInputStream = Nothing
         Dim fos As java.io.FileOutputStream = Nothing
@@ -457,15 +457,15 @@ Partial Public Class FrmMain
                         If ze.isDirectory() Then
                         Else
                             OutFileName = System.IO.Path.GetFileName(ze.getName())
-                            OutFilePath = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
-                            ReadPath = System.IO.Path.Combine(OutFilePath, OutFileName)
+                            OutFolder = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
+                            EntryPath = System.IO.Path.Combine(OutFolder, OutFileName)
                             ' Entries whose names would land outside the Temp folder are
                             ' skipped without any message, so extraction goes on with the next
                             ' entry.
-                            If IsInsideFolder(OutPath, ReadPath) Then
-                                System.IO.Directory.CreateDirectory(OutFilePath)
+                            If IsInsideFolder(OutPath, EntryPath) Then
+                                System.IO.Directory.CreateDirectory(OutFolder)
 
-                                fos = New java.io.FileOutputStream(ReadPath)
+                                fos = New java.io.FileOutputStream(EntryPath)
                                 ' The J# stream API reads into SByte arrays. Each copy uses an
                                 ' 8192-byte buffer.
                                 ReDim ZipBufferBytes(8191)

@@ -905,7 +905,7 @@ Partial Public Class FrmMain
     ''' DrawTemp files then take the names of their new slots, and the current page is redrawn.
     ''' </summary>
     Private Sub DataChange(ByVal A_BtnNo As Short, ByVal A_Page As Short, ByVal B_BtnNo As Short, ByVal B_Page As Short)
-        Dim Storage As Short
+        Dim TxtLineIdx As Short
 
         DataSwap(FilePath(A_BtnNo, A_Page), FilePath(B_BtnNo, B_Page))
         DataSwap(DrawPath(A_BtnNo, A_Page), DrawPath(B_BtnNo, B_Page))
@@ -923,10 +923,10 @@ Partial Public Class FrmMain
         DataSwap(MameCutSave(A_BtnNo, A_Page), MameCutSave(B_BtnNo, B_Page))
         DataSwap(PT_Change(A_BtnNo, A_Page), PT_Change(B_BtnNo, B_Page))
         ' Rows 0 to 7 are the caption rows and 8 is the title.
-        For Storage = 0 To 8
-            DataSwap(TextTmp(Storage, A_BtnNo, A_Page), TextTmp(Storage, B_BtnNo, B_Page))
-            DataSwap(TextTmpF(Storage, A_BtnNo, A_Page), TextTmpF(Storage, B_BtnNo, B_Page))
-        Next Storage
+        For TxtLineIdx = 0 To 8
+            DataSwap(TextTmp(TxtLineIdx, A_BtnNo, A_Page), TextTmp(TxtLineIdx, B_BtnNo, B_Page))
+            DataSwap(TextTmpF(TxtLineIdx, A_BtnNo, A_Page), TextTmpF(TxtLineIdx, B_BtnNo, B_Page))
+        Next TxtLineIdx
 
         'イメージデータの変更
         FrmImgDel.PhotoChange()
