@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         ' フォームサイズ設定
         '-------------------
         SS = False
-        ' The Screen label stays visible while the controls are built and is hidden at 366, before
+        ' The Screen label stays visible while the controls are built and is hidden below, before
         ' the start dialog opens.
         Screen.Width = 648
         Screen.Height = 632

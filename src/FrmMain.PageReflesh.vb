@@ -10,7 +10,7 @@ Partial Public Class FrmMain
         Screen.Visible = True
         Me.Refresh()
         AutoScroll = False
-        If MaxPage = 100 Then
+        If MaxPage = ConstMaxP Then
             LblPage.Font = New Font("ＭＳ ゴシック", 13)
         Else
             LblPage.Font = New Font("ＭＳ ゴシック", 14)

@@ -62,7 +62,7 @@ Partial Public Class FrmMain
 					'ページ番号書く
                     If D_PagePrint = True Then
                         ' Example: D_CountStart 1 and PrtPage 1 print "P.1".
-                        PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+                        PrtString(e.Graphics, "P." & (D_CountStart + PrtPage - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
                     End If
                     Cnt = 0
                     ' Two landscape frames 46 mm apart: 38 mm frame plus caption, with the caption
@@ -138,7 +138,7 @@ Partial Public Class FrmMain
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
-						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & (D_CountStart + PrtPage - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = 0
                     ' Two portrait frames 78 mm apart: 52 mm frame, caption line at +56, second
@@ -194,7 +194,7 @@ Partial Public Class FrmMain
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
-						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & (D_CountStart + PrtPage - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = 0
                     Ypos = Y_Pos
@@ -282,7 +282,7 @@ Partial Public Class FrmMain
 					e.Graphics.DrawLine(penBlack, X_Pos - 7, Y_Pos, X_Pos + 7, Y_Pos)
 					'ページ番号書く
 					If D_PagePrint = True Then
-						PrtString(e.Graphics, "P." & CStr((D_CountStart + PrtPage) - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
+						PrtString(e.Graphics, "P." & (D_CountStart + PrtPage - 1), New Font(FontName, 7), Brushes.Black, X_Pos - 7, Y_Pos + 1)
 					End If
                     Cnt = 0
                     Ypos = Y_Pos
