@@ -243,21 +243,21 @@ Public Class FrmImgDel
 
             ' The last slot of page 100 is slot 2 in layout 0 and slot 1 otherwise. Inserting
             ' would push its data out, so it is checked and cleared first.
-            Imgtext1ch1 = FilePath(2, 100) & TextData(2, 100) & PhotoTitle(2, 100) & MamePath(2, 100) & DrawPath(2, 100)
-            Imgtext2ch1 = FilePath(1, 100) & TextData(1, 100) & PhotoTitle(1, 100) & MamePath(1, 100) & DrawPath(1, 100)
+            Imgtext1ch1 = FilePath(2, ConstMaxP) & TextData(2, ConstMaxP) & PhotoTitle(2, ConstMaxP) & MamePath(2, ConstMaxP) & DrawPath(2, ConstMaxP)
+            Imgtext2ch1 = FilePath(1, ConstMaxP) & TextData(1, ConstMaxP) & PhotoTitle(1, ConstMaxP) & MamePath(1, ConstMaxP) & DrawPath(1, ConstMaxP)
 
             ' And binds tighter than Or, so this reads as (layout 0 and slot 2 has data) or (other
             ' layout and slot 1 has data).
-            If PageLayout(100) = 0 And Imgtext1ch1 <> "" Or PageLayout(100) <> 0 And Imgtext2ch1 <> "" Then
-                If MsgBox(100 & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & 100 & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & _
-                          100 & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") = vbOK Then
-                    If PageLayout(100) = 0 Then
+            If PageLayout(ConstMaxP) = 0 And Imgtext1ch1 <> "" Or PageLayout(ConstMaxP) <> 0 And Imgtext2ch1 <> "" Then
+                If MsgBox(ConstMaxP & "ページ目最後のイメージにデータが存在する為、イメージを挿入すると" & ConstMaxP & "ページ目最後のイメージが消去されます。" & vbCr & vbCr & _
+                          ConstMaxP & "ページ目最後のイメージを消去して挿入を続けてもよろしいですか？", vbOKCancel + vbQuestion, "イメージ挿入確認") = vbOK Then
+                    If PageLayout(ConstMaxP) = 0 Then
                         Btnnno = 2
                     Else
                         Btnnno = 1
                     End If
                     A_BtnNo = Btnnno
-                    A_Page = 100
+                    A_Page = ConstMaxP
                     'ボタンデータを初期化
                     Call DataClr()
                 Else
@@ -494,7 +494,7 @@ Public Class FrmImgDel
         ' Copies every per-slot field of slot (A_BtnNo, A_Page) into (B_BtnNo, B_Page) and leaves
         ' the source unchanged. A new per-slot array must be added here and in DataClr, or shifts
         ' and clears will leave it behind.
-        Dim Storage As Short
+        Dim TxtLineIdx As Short
 
         FilePath(B_BtnNo, B_Page) = FilePath(A_BtnNo, A_Page)
         DrawPath(B_BtnNo, B_Page) = DrawPath(A_BtnNo, A_Page)
@@ -509,9 +509,9 @@ Public Class FrmImgDel
         PhotoCutSave(B_BtnNo, B_Page) = PhotoCutSave(A_BtnNo, A_Page)
         MameCutSave(B_BtnNo, B_Page) = MameCutSave(A_BtnNo, A_Page)
         PT_Change(B_BtnNo, B_Page) = PT_Change(A_BtnNo, A_Page)
-        For Storage = 0 To 7
-            TextTmp(Storage, B_BtnNo, B_Page) = TextTmp(Storage, A_BtnNo, A_Page)
-        Next Storage
+        For TxtLineIdx = 0 To 7
+            TextTmp(TxtLineIdx, B_BtnNo, B_Page) = TextTmp(TxtLineIdx, A_BtnNo, A_Page)
+        Next TxtLineIdx
     End Sub
 
     '----------------------------------------------------------------------------------
@@ -520,7 +520,7 @@ Public Class FrmImgDel
     Private Sub DataClr()
         ' Resets slot (A_BtnNo, A_Page) to the empty state: TextLine returns to 8 and all eight
         ' TextTmp entries are blanked. Only arrays change; no file is deleted.
-        Dim Storage As Short
+        Dim TxtLineIdx As Short
 
         FilePath(A_BtnNo, A_Page) = ""
         DrawPath(A_BtnNo, A_Page) = ""
@@ -535,9 +535,9 @@ Public Class FrmImgDel
         PhotoCutSave(A_BtnNo, A_Page) = ""
         MameCutSave(A_BtnNo, A_Page) = ""
         PT_Change(A_BtnNo, A_Page) = False
-        For Storage = 0 To 7
-            TextTmp(Storage, A_BtnNo, A_Page) = ""
-        Next Storage
+        For TxtLineIdx = 0 To 7
+            TextTmp(TxtLineIdx, A_BtnNo, A_Page) = ""
+        Next TxtLineIdx
 
     End Sub
     '----------------------------------------------------------------------------------

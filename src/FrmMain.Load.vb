@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         ' フォームサイズ設定
         '-------------------
         SS = False
-        ' The Screen label stays visible while the controls are built and is hidden at 366, before
+        ' The Screen label stays visible while the controls are built and is hidden below, before
         ' the start dialog opens.
         Screen.Width = 648
         Screen.Height = 632
@@ -305,7 +305,7 @@ Partial Public Class FrmMain
         '--------------------
         ' テキストLine配列の初期化（はじめて初期化）
         '--------------------
-        For i As Integer = 0 To 100
+        For i As Integer = 0 To ConstMaxP
             For j As Short = 0 To 2
                 TextLine(j, i) = 8
                 For k As Short = 0 To 8
@@ -428,9 +428,9 @@ Partial Public Class FrmMain
     Private Sub FileOpen_Path()
         Dim ZipBufferBytes() As SByte
         Dim ZipBytesRead As Integer
-        Dim ReadPath As String
+        Dim EntryPath As String
         Dim OutPath As String
-        Dim OutFilePath As String
+        Dim OutFolder As String
         Dim OutFileName As String
         Dim fis As java.io.FileInputStream = Nothing
         Dim fos As java.io.FileOutputStream = Nothing
@@ -457,15 +457,15 @@ Partial Public Class FrmMain
                         If ze.isDirectory() Then
                         Else
                             OutFileName = System.IO.Path.GetFileName(ze.getName())
-                            OutFilePath = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
-                            ReadPath = System.IO.Path.Combine(OutFilePath, OutFileName)
+                            OutFolder = System.IO.Path.Combine(OutPath, System.IO.Path.GetDirectoryName(ze.getName()))
+                            EntryPath = System.IO.Path.Combine(OutFolder, OutFileName)
                             ' Entries whose names would land outside the Temp folder are
                             ' skipped without any message, so extraction goes on with the next
                             ' entry.
-                            If IsInsideFolder(OutPath, ReadPath) Then
-                                System.IO.Directory.CreateDirectory(OutFilePath)
+                            If IsInsideFolder(OutPath, EntryPath) Then
+                                System.IO.Directory.CreateDirectory(OutFolder)
 
-                                fos = New java.io.FileOutputStream(ReadPath)
+                                fos = New java.io.FileOutputStream(EntryPath)
                                 ' The J# stream API reads into SByte arrays. Each copy uses an
                                 ' 8192-byte buffer.
                                 ReDim ZipBufferBytes(8191)

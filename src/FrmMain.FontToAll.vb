@@ -6,45 +6,45 @@ Partial Public Class FrmMain
     Private Sub MenuFontStyle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFontStyle.Click
         Dim ck1 As Integer
         ' Any style text other than the four names below keeps Regular.
-        Dim cmbFontName As New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
+        Dim NewFont As New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
         Dim i As Integer, j As Integer, t As Integer
         Dim pos As Short
         Dim ab As Integer
         Select Case cmbStyle.Text
-            Case "標準" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
-            Case "斜体" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Italic)
-            Case "太字" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold)
-            Case "太字斜体" : cmbFontName = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold Or FontStyle.Italic)
+            Case "標準" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Regular)
+            Case "斜体" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Italic)
+            Case "太字" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold)
+            Case "太字斜体" : NewFont = New Font(cmbFont.SelectedItem.ToString(), CSng(cmbSize.SelectedItem), FontStyle.Bold Or FontStyle.Italic)
         End Select
 
         TxtFont = True
         ' Titles are changed when any title box is visible; otherwise the main texts are changed.
         If RTxtPhotoTitleR1.Visible = True Or RTxtPhotoTitleR2.Visible = True Or RTxtPhotoTitleR3.Visible = True Then
-            ck1 = MsgBox("現在選択中の書式をすべてのタイトルテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "タイトルフォント変更")
+            ck1 = MsgBox("現在選択中の書式をすべてのタイトルテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "タイトルフォント変更")
             If ck1 = vbYes Then
                 For j = 1 To MaxPage
                     For ab = 0 To 2
                         RTxtWord.Rtf = PhotoTitle(ab, j)
                         RTxtWord.SelectAll()
                         RTxtWord.SelectionColor = ColorBox.ForeColor
-                        ' A text longer than 32767 characters makes CShort throw.
-                        pos = CShort(RTxtWord.SelectionLength)
-                        ' Slot 8 holds the largest title font size, never below 8. CShort rounds
-                        ' half to even, so 10.5 is stored as 10.
+                        ' A text longer than 32767 characters makes the conversion to Short throw.
+                        pos = RTxtWord.SelectionLength
+                        ' Slot 8 holds the largest title font size, never below 8. The conversion to
+                        ' Short rounds half to even, so 10.5 is stored as 10.
                         TextTmpF(8, ab, j) = 8
                         If (pos = 0) = False Then
                             For i = 0 To (pos - 1)
                                 RTxtWord.SelectionStart = i
                                 RTxtWord.SelectionLength = 1
-                                RTxtWord.SelectionFont = cmbFontName
+                                RTxtWord.SelectionFont = NewFont
                                 If RTxtWord.SelectionFont.Size > TextTmpF(8, ab, j) Then
-                                    TextTmpF(8, ab, j) = CShort(RTxtWord.SelectionFont.Size)
+                                    TextTmpF(8, ab, j) = RTxtWord.SelectionFont.Size
                                 End If
                             Next
                         Else
                             ' On empty text the font is set at the caret, so it is kept in the
                             ' stored RTF.
-                            RTxtWord.SelectionFont = cmbFontName
+                            RTxtWord.SelectionFont = NewFont
                         End If
                         PhotoTitle(ab, j) = RTxtWord.Rtf
                     Next
@@ -57,14 +57,14 @@ Partial Public Class FrmMain
 
                 RTxtWord.SelectAll()
                 RTxtWord.SelectionColor = ColorBox.ForeColor
-                pos = CShort(RTxtWord.SelectionLength)
+                pos = RTxtWord.SelectionLength
                 ' If the visible box is empty, nothing is written back and the value stored by the
                 ' loop stays.
                 If (pos = 0) = False Then
                     For i = 0 To (pos - 1)
                         RTxtWord.SelectionStart = i
                         RTxtWord.SelectionLength = 1
-                        RTxtWord.SelectionFont = cmbFontName
+                        RTxtWord.SelectionFont = NewFont
                     Next
                     If RTxtPhotoTitleR1.Visible = True Then
                         RTxtPhotoTitleR1.Rtf = RTxtWord.Rtf
@@ -88,22 +88,22 @@ Partial Public Class FrmMain
                 Exit Sub '実行しない
             End If
         Else
-            ck1 = MsgBox("現在選択中の書式をすべてのメインテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", CType(MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "テキストフォント変更")
+            ck1 = MsgBox("現在選択中の書式をすべてのメインテキストへコピーしますか？" & vbCr & vbCr & "実行後は元に戻せませんのでご注意ください。", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "テキストフォント変更")
             If ck1 = vbYes Then
                 For j = 1 To MaxPage
                     For ab = 0 To 2
                         RTxtWord.Rtf = TextData(ab, j)
                         RTxtWord.SelectAll()
                         RTxtWord.SelectionColor = ColorBox.ForeColor
-                        pos = CShort(RTxtWord.SelectionLength)
+                        pos = RTxtWord.SelectionLength
                         If (pos = 0) = False Then
                             For i = 0 To (pos - 1)
                                 RTxtWord.SelectionStart = i
                                 RTxtWord.SelectionLength = 1
-                                RTxtWord.SelectionFont = cmbFontName
+                                RTxtWord.SelectionFont = NewFont
                             Next
                         Else
-                            RTxtWord.SelectionFont = cmbFontName
+                            RTxtWord.SelectionFont = NewFont
                         End If
                         ' The whole text is stored before the split below, because the split
                         ' appends a break to RTxtWord and deletes from it.
@@ -131,10 +131,10 @@ Partial Public Class FrmMain
                                     For ck1 = 0 To RTxtTemp.Text.Length - 1
                                         RTxtTemp.SelectionStart = ck1
                                         RTxtTemp.SelectionLength = 1
-                                        RTxtTemp.SelectionFont = cmbFontName
+                                        RTxtTemp.SelectionFont = NewFont
                                         RTxtTemp.SelectionColor = RTxtTemp.SelectionColor
                                         If RTxtTemp.SelectionFont.Size > TextTmpF(t, ab, j) Then
-                                            TextTmpF(t, ab, j) = CShort(RTxtTemp.SelectionFont.Size)
+                                            TextTmpF(t, ab, j) = RTxtTemp.SelectionFont.Size
                                         End If
                                     Next
                                     TextTmp(t, ab, j) = RTxtTemp.Rtf
@@ -152,12 +152,12 @@ Partial Public Class FrmMain
 
                 RTxtWord.SelectAll()
                 RTxtWord.SelectionColor = ColorBox.ForeColor
-                pos = CShort(RTxtWord.SelectionLength)
+                pos = RTxtWord.SelectionLength
                 If (pos = 0) = False Then
                     For i = 0 To (pos - 1)
                         RTxtWord.SelectionStart = i
                         RTxtWord.SelectionLength = 1
-                        RTxtWord.SelectionFont = cmbFontName
+                        RTxtWord.SelectionFont = NewFont
                     Next
                     If RTxtBoxR1.Visible = True Then
                         RTxtBoxR1.Rtf = RTxtWord.Rtf
