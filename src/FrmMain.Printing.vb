@@ -82,7 +82,9 @@ Partial Public Class FrmMain
         PrtDocPage.PrinterSettings.PrinterName = PrinterN
         PrtIndexPage.PrinterSettings.PrinterName = PrinterN
         ' A preview under Mono leaves its own controller on the document it showed, which would
-        ' print into the preview again; these are the default controllers of Windows Forms.
+        ' print into the preview again; these are the default controllers of Windows Forms. A
+        ' preview in turn keeps a status-dialog controller that it finds, which would send its
+        ' pages to the printer, so they are cleared after the print below.
         PrtCoverPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
         PrtIndexPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
         PrtDocPage.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
@@ -159,6 +161,9 @@ Partial Public Class FrmMain
             End If
 
         Next
+        PrtCoverPage.PrintController = Nothing
+        PrtIndexPage.PrintController = Nothing
+        PrtDocPage.PrintController = Nothing
 
         Screen.Visible = True
         ImgCash()

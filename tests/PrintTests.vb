@@ -58,12 +58,13 @@ Public Class PrintTests
     Public Sub PrintsCoverIndexAndPagesToThePdfPrinter()
         Dim main As FrmMain = StartAlbum()
         Dim before As String() = PdfFiles()
+        Dim closePreview As Action(Of PrintPreviewDialog) = Sub(f)
+                                                                 Application.DoEvents()
+                                                                 f.Close()
+                                                             End Sub
         Run(Sub()
                 ' The pages are previewed first, as a user does before printing.
-                Answer(Of PrintPreviewDialog)(Sub(f)
-                                                  Application.DoEvents()
-                                                  f.Close()
-                                              End Sub)
+                Answer(closePreview)
                 main.TolMainP.PerformClick()
                 Answer(Of FrmPrint)(Sub(f)
                                         Assert.Equal("PDF", f.CmbPrinter.Text)
@@ -75,6 +76,9 @@ Public Class PrintTests
                                         f.BtnOK.PerformClick()
                                     End Sub)
                 main.Mnu_Print.PerformClick()
+                ' A preview after the print shows the pages again and sends nothing to the printer.
+                Answer(closePreview)
+                main.TolMainP.PerformClick()
             End Sub)
         ' The padded caption rows read back, as the page's caption boxes read them, as the caption
         ' and blanks.
